@@ -1,0 +1,154 @@
+Imports System.Data.OleDb
+Imports MySql.Data.MySqlClient
+Imports System.Net.Mail
+Imports AlreTor
+Namespace App.Editing
+Partial Friend Class DataEntryForm
+    Inherits App.Forms9.SkinForm
+
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents PngButton1 As Buttons.PngButton
+    Friend WithEvents RightClickMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 剪切ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 复制ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 粘贴ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 全选ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 删除ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Worker As System.ComponentModel.BackgroundWorker
+
+    Private Sub HandleTitleBarMouseDown(ByVal s As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        ' A maximized window is never dragged.
+        If e.Button = Windows.Forms.MouseButtons.Left And Me.WindowState <> FormWindowState.Maximized Then
+            DragWindow()
+        End If
+    End Sub
+
+    Private Sub DragWindow()
+        ' Mouse capture is released before the message is sent, so this form no longer holds the
+        ' mouse when the drag starts.
+        ReleaseCapture()
+        SendMessage(Me.Handle, 161, 2, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Any result other than OK, including closing from the window frame, is reported as No, so
+    ''' callers only need to test for OK.
+    ''' </summary>
+    Private Sub ConfirmClose(ByVal o As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+        AddHandler Application2.AppState.Events.DocumentChange, AddressOf CloseForm
+        AddHandler Application2.AppState.Events.DocumentAction, AddressOf CloseOnInput
+        If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
+            Me.DialogResult = Windows.Forms.DialogResult.No
+        End If
+    End Sub
+
+    Private Sub ApplyFormLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
+        RemoveHandler Application2.AppState.Events.DocumentChange, AddressOf CloseForm
+        ReservedHandlerOne()
+        RemoveHandler Application2.AppState.Events.DocumentAction, AddressOf CloseOnInput
+        ReservedHandlerTwo()
+        LoadSettings(_cachedObjectA)
+        Worker.WorkerReportsProgress = True
+        Worker.WorkerSupportsCancellation = True
+        If Not Worker.IsBusy Then
+            ' RunWorkerAsync throws if the worker is already running, so it is only started when
+            ' idle.
+            Worker.RunWorkerAsync()
+        End If
+    End Sub
+
+    Private Sub CloseForm(ByVal i As Integer)
+        ReservedHandlerOne()
+    End Sub
+
+    Private Sub ReservedHandlerOne()
+    End Sub
+
+    Private Sub ReservedHandlerTwo()
+    End Sub
+
+    Private Sub CloseOnInput(ByVal s As String)
+        ReservedHandlerTwo()
+    End Sub
+
+    Private Sub OkButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' If SaveSettings throws, the record is not handed to the application and the dialog stays
+        ' open.
+        SaveSettings()
+        Application2.AppState.EditedRecord = _cachedObjectA
+        ' The result is set before Close so that ConfirmClose keeps OK instead of turning it into
+        ' No.
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub CancelButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.DialogResult = Windows.Forms.DialogResult.No
+        Me.Close()
+    End Sub
+
+    Private Sub DiscardButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PngButton1.Click
+        Me.DialogResult = Windows.Forms.DialogResult.No
+        Me.Close()
+    End Sub
+
+    Private Sub LoadSettings(ByVal rf As App.Models.TimingState)
+        With rf
+            TextBox1.Value = .FirstCapturedAt
+            TextBox2.Value = .SecondCapturedAt
+            TextBox3.Text = .Caption
+            TextBox4.Text = .Subtitle
+            TextBox5.Text = .Header
+            ' CStr and CDbl both use the current culture, so scores round-trip only while the
+            ' culture is unchanged.
+            TextBox6.Text = CStr(.ScoreOne)
+            TextBox7.Text = CStr(.ScoreTwo)
+            TextBox8.Text = .Prefix
+            TextBox9.Text = .Suffix
+            TextBox10.Text = .Placeholder
+            TextBox11.Text = .Hint
+            TextBox12.Text = .Notes
+            TextBox13.Text = .Title
+            TextBox14.Text = .Heading
+            TextBox15.Text = .Description
+            TextBox16.Text = .Comment
+            TextBox17.Text = .ResourceValueA
+            TextBox18.Value = .ThirdCapturedAt
+            TextBox19.Text = .Summary
+            TextBox20.Text = .Remark
+        End With
+    End Sub
+
+    Private Sub SaveSettings()
+        ' DirectCast throws if the cached object is not a TimingState; it is never converted.
+        With DirectCast(_cachedObjectA, App.Models.TimingState)
+            .FirstCapturedAt = TextBox1.Value
+            .SecondCapturedAt = TextBox2.Value
+            .Caption = TextBox3.Text
+            .Subtitle = TextBox4.Text
+            .Header = TextBox5.Text
+            ' CDbl throws on empty or non-numeric text. The fields above are already written by
+            ' then, so the record is left partly updated.
+            .ScoreOne = CDbl(TextBox6.Text)
+            .ScoreTwo = CDbl(TextBox7.Text)
+            .Prefix = TextBox8.Text
+            .Suffix = TextBox9.Text
+            .Placeholder = TextBox10.Text
+            .Hint = TextBox11.Text
+            .Notes = TextBox12.Text
+            .Title = TextBox13.Text
+            .Heading = TextBox14.Text
+            .Description = TextBox15.Text
+            .Comment = TextBox16.Text
+            .ResourceValueA = TextBox17.Text
+            .ThirdCapturedAt = TextBox18.Value
+            .Summary = TextBox19.Text
+            .Remark = TextBox20.Text
+        End With
+    End Sub
+
+End Class
+
+End Namespace

@@ -1,0 +1,355 @@
+Namespace App.Editor2
+    Partial Friend Class MainForm
+        Inherits Form
+
+        Private _cachedState As Object
+        Private _isBusy As Boolean
+        Private _dataSource As Object
+        Private _isRunning As Boolean
+        Private _selectedValue As Object
+        Private _context As Object
+        Private _lastState As Object
+
+        ''' <summary>
+        ''' Subscribes the progress and message handlers before the first InvokeYid and InvokeYie
+        ''' calls, so events raised from then on reach this form.
+        ''' </summary>
+        Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            CallEmnWithItemAction(Global.Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf OnStepCompleted))
+            InvokeYid(Me)
+            CallEmkWithItemState(Global.Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf OnMessageReceived))
+            InvokeYie(Me)
+
+            ' The picker value is formatted with a resource pattern and parsed back, which drops
+            ' whatever part of the date that pattern leaves out.
+            Dim baseDate As Date = ParseDate(FormatText(GetPickerValue(GetDateTimePicker2(Me)), ResolveResource(25520)))
+            ' Both pickers start from the same base date; the resource suffixes appended to the
+            ' date text set each picker's position in the range.
+            SetPickerValue(GetDateTimePicker2(Me), ParseDate(ConcatStrings(DateToText(baseDate), ResolveResource(26108))))
+            SetPickerValue(GetDateTimePicker3(Me), ParseDate(ConcatStrings(DateToText(baseDate), ResolveResource(26130))))
+
+            ' These hold the picker controls, not their dates, so later reads see whatever the
+            ' pickers show at that moment.
+            _context = GetDateTimePicker2(Me)
+            _lastState = GetDateTimePicker3(Me)
+            InvokeYig(Me)
+        End Sub
+
+        Private Sub OnStepCompleted(ByVal value As System.Int32)
+            InvokeYid(Me)
+        End Sub
+
+        Private Sub OnIdleTick()
+        End Sub
+
+        Private Sub OnIdleRefresh()
+        End Sub
+
+        Private Sub OnMessageReceived(ByVal message As String)
+            InvokeYie(Me)
+        End Sub
+
+        Private Sub ConfigureColumns()
+            ClearColumns(GetColumns(GetDataGridView2(Me)))
+            SetDataSource(GetDataGridView2(Me), Nothing)
+
+            ' Column names "0" to "4" and the widths below go by index, so they must stay in the
+            ' cell order FillRowFromRecord writes.
+            AddColumn(GetColumns(GetDataGridView2(Me)), IntToText(0), ResolveResource(66098))
+            AddColumn(GetColumns(GetDataGridView2(Me)), IntToText(1), ResolveResource(65944))
+            AddColumn(GetColumns(GetDataGridView2(Me)), IntToText(2), ResolveResource(66034))
+            AddColumn(GetColumns(GetDataGridView2(Me)), IntToText(3), ResolveResource(66044))
+            AddColumn(GetColumns(GetDataGridView2(Me)), IntToText(4), ResolveResource(66054))
+
+            SetColumnWidth(GetColumnAt(GetColumns(GetDataGridView2(Me)), 0), 140)
+            SetColumnWidth(GetColumnAt(GetColumns(GetDataGridView2(Me)), 1), 200)
+            SetColumnWidth(GetColumnAt(GetColumns(GetDataGridView2(Me)), 2), 80)
+            SetColumnWidth(GetColumnAt(GetColumns(GetDataGridView2(Me)), 3), 90)
+            SetColumnWidth(GetColumnAt(GetColumns(GetDataGridView2(Me)), 4), 100)
+        End Sub
+
+        Private Sub FillRowFromRecord(ByVal record As Global.Timestamps.TimestampRecord)
+            Try
+                ' Cells 0 to 4 take CreatedAt, Label, Tag, Note and Extra; OnCellMouseDown reads
+                ' cell 1 as the Label.
+                Dim rowIndex As Integer = AddRow(GetRows(GetDataGridView2(Me)))
+                SetCellValue(GetCellAt(GetRowCells(GetRowAt(GetRows(GetDataGridView2(Me)), rowIndex)), 0), record.CreatedAt)
+                SetCellValue(GetCellAt(GetRowCells(GetRowAt(GetRows(GetDataGridView2(Me)), rowIndex)), 1), record.Label)
+                SetCellValue(GetCellAt(GetRowCells(GetRowAt(GetRows(GetDataGridView2(Me)), rowIndex)), 2), record.Tag)
+                SetCellValue(GetCellAt(GetRowCells(GetRowAt(GetRows(GetDataGridView2(Me)), rowIndex)), 3), record.Note)
+                SetCellValue(GetCellAt(GetRowCells(GetRowAt(GetRows(GetDataGridView2(Me)), rowIndex)), 4), record.Extra)
+
+                ClearGridSelection(GetDataGridView2(Me))
+                ' Row 0 always exists here because a row was just added; this stops the first cell
+                ' from showing as selected.
+                SetCellSelected(GetCellAt(GetRowCells(GetRowAt(GetRows(GetDataGridView2(Me)), 0)), 0), False)
+            Catch ex As Exception
+                RecordProjectError(ex)
+                ClearProjectError()
+            End Try
+        End Sub
+
+        Private Sub RefreshStatus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            Dim statusText As String = ""
+            Global.Application2.AppState.LoadStatus(statusText)
+
+            ' Only under this status must both pickers fall on the same calendar day; the time of
+            ' day is ignored.
+            Dim isMatch As Boolean = CompareText(statusText, ResolveResource(4606), False) = 0
+            Dim proceed As Boolean
+            If isMatch Then
+                Dim startDate As Date = GetPickerValue(GetDateTimePicker3(Me))
+                ' Or does not short-circuit, so all six picker reads run every time.
+                proceed = startDate.Year <> GetPickerValue(GetDateTimePicker2(Me)).Year Or GetPickerValue(GetDateTimePicker3(Me)).Month <> GetPickerValue(GetDateTimePicker2(Me)).Month Or GetPickerValue(GetDateTimePicker3(Me)).Day <> GetPickerValue(GetDateTimePicker2(Me)).Day
+                If proceed Then
+                    Dim dialog As New App.Dialogs.DraggableForm(DirectCast(ResolveResource(26152), String), DirectCast(ResolveResource(3332), String))
+                    ShowFormDialog(dialog)
+                    Return
+                End If
+            End If
+
+            SetWorkerReportsProgress(InvokeStep3dc(Me), True)
+            SetWorkerSupportsCancellation(InvokeStep3dc(Me), True)
+            ' If the worker is already running, the click is ignored with no message.
+            proceed = Not IsWorkerBusy(InvokeStep3dc(Me))
+            If proceed Then
+                ' The range is captured again just before the start, so the completion handler
+                ' uses the pickers as they were at start time.
+                _context = GetDateTimePicker2(Me)
+                _lastState = GetDateTimePicker3(Me)
+                SetProgressValue(GetMyProgress1(Me), 0)
+                InvokeProgressAction2(GetMyProgress1(Me), ResolveResource(26188))
+                RefreshReportHost(GetMyProgress1(Me))
+                SetControlVisible(GetMyProgress1(Me), True)
+                ' Reset to a one-element array whose only element is Nothing before the worker
+                ' starts.
+                _cachedState = New String(0) {}
+                StartWorker(InvokeStep3dc(Me))
+            End If
+        End Sub
+
+        Private Sub PopulateListView(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+            ' The list is emptied even when _isBusy is False, which leaves it blank.
+            ClearListViewItems(GetListViewItems(GetListView1(Me)))
+
+            Dim flag As Boolean = _isBusy
+            If flag Then
+                ' GetUpperBound is inclusive: a three-element array gives indices 0 to 2.
+                For index As Long = 0 To GetUpperBound(_cachedState, 1)
+                    ' Lets the UI handle pending events between items while a long list is built.
+                    ProcessPendingEvents()
+
+                    ' The item text is empty, so the key lands in subitem 1; OnFormMouseClick
+                    ' reads it from there.
+                    Dim lvi As New System.Windows.Forms.ListViewItem("")
+                    AddSubItem(GetSubItems(lvi), DirectCast(_cachedState, Object())(CInt(index)))
+
+                    Dim record As New z.ChartDataRecord()
+                    record = DirectCast(ExecuteNjXod(DirectCast(_cachedState, Object())(CInt(index)), _context, _lastState), z.ChartDataRecord)
+                    AddSubItem(GetSubItems(lvi), LongToText(record.Count))
+                    AddSubItem(GetSubItems(lvi), DoubleToText(record.Amount))
+
+                    ' flag is reused here; _isRunning is read into it again below, so this value
+                    ' does not carry over.
+                    flag = IsValidMu(DirectCast(_cachedState, Object())(CInt(index)))
+                    If flag Then
+                        AddSubItem(GetSubItems(lvi), ResolveResource(13134))
+                    Else
+                        AddSubItem(GetSubItems(lvi), ResolveResource(12904))
+                    End If
+
+                    AddListViewItem(GetListViewItems(GetListView1(Me)), lvi)
+                Next
+            End If
+
+            InvokeYig(Me)
+
+            flag = _isRunning
+            If flag Then
+                '开始读取的位置
+                For position As Long = 0 To GetUpperBound(_dataSource, 1)
+                    ' Each _dataSource element must be a String, or DirectCast throws here with no
+                    ' handler in this method.
+                    Dim entry As String = DirectCast(DirectCast(_dataSource, Object())(CInt(position)), String)
+                    ApplyListEntry(Me, ExecuteNjXoe(entry))
+                Next
+            End If
+
+            SetControlVisible(GetMyProgress1(Me), False)
+        End Sub
+
+        Private Sub OnDataTableChanged(ByVal table As DataTable, ByVal e As System.EventArgs)
+            SetDataSource(GetDataGridView1(Me), table)
+            ' The count is taken after binding, so it matches the table just shown.
+            SetLabelText(GetLabel4(Me), IntToText(GetRowCount(GetDataGridView1(Me))))
+        End Sub
+
+        Private Sub OnSelectAllLinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+            Try
+                Dim zz As Integer
+                ' For an empty list the upper bound is -1 and the loop never runs.
+                For zz = 0 To GetListViewItemCount(GetListViewItems(GetListView1(Me))) - 1
+                    SetItemChecked(GetListViewItemAt(GetListViewItems(GetListView1(Me)), zz), True)
+                Next
+            Catch ex As Exception
+                RecordProjectError(ex)
+                ClearProjectError()
+            End Try
+        End Sub
+
+        Private Sub OnClearAllLinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+            Try
+                Dim zz As Integer
+                For zz = 0 To GetListViewItemCount(GetListViewItems(GetListView1(Me))) - 1
+                    SetItemChecked(GetListViewItemAt(GetListViewItems(GetListView1(Me)), zz), False)
+                Next
+            Catch ex As Exception
+                RecordProjectError(ex)
+                ClearProjectError()
+            End Try
+        End Sub
+
+        Private Sub OnToggleAllLinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+            Try
+                Dim zz As Integer
+                For zz = 0 To GetListViewItemCount(GetListViewItems(GetListView1(Me))) - 1
+                    SetItemChecked(GetListViewItemAt(GetListViewItems(GetListView1(Me)), zz), IsItemChecked(GetListViewItemAt(GetListViewItems(GetListView1(Me)), zz)) = False)
+                Next
+            Catch ex As Exception
+                RecordProjectError(ex)
+                ClearProjectError()
+            End Try
+        End Sub
+
+        Private Sub OnSaveRequested(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            ' Text of only spaces counts as empty, yet the worker reads the untrimmed text box.
+            Dim hasText As Boolean = CompareText(TrimText(GetTextBoxText(GetTextBox1(Me))), "", False) <> 0
+            If Not hasText Then Return
+
+            SetWorkerReportsProgress(InvokeNf58(Me), True)
+            SetWorkerSupportsCancellation(InvokeNf58(Me), True)
+
+            Dim isIdle As Boolean = Not IsWorkerBusy(InvokeNf58(Me))
+            If isIdle Then
+                SetProgressValue(GetMyProgress1(Me), 0)
+                InvokeProgressAction2(GetMyProgress1(Me), ResolveResource(47868))
+                RefreshReportHost(GetMyProgress1(Me))
+                SetControlVisible(GetMyProgress1(Me), True)
+                StartWorker(InvokeNf58(Me))
+            End If
+        End Sub
+
+        Private Sub StartBackgroundLoad(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+            ' DoWork runs off the UI thread; the ExecuteNjXnz result is passed as the single
+            ' argument to HandleTableEventTwo through InvokeOnControl.
+            InvokeOnControl(Me, New System.EventHandler(AddressOf HandleTableEventTwo), New Object() {ExecuteNjXnz(GetTextBoxText(GetTextBox1(Me)))})
+        End Sub
+
+        Private Sub OnLoadWorkerFinished(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+            SetControlVisible(GetMyProgress1(Me), False)
+        End Sub
+
+        Private Sub OnRefreshRequested(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            Dim hasText As Boolean = CompareText(TrimText(GetTextBoxText(GetTextBox2(Me))), "", False) <> 0
+            If Not hasText Then Return
+
+            SetWorkerReportsProgress(InvokeNbb7(Me), True)
+            SetWorkerSupportsCancellation(InvokeNbb7(Me), True)
+
+            Dim isIdle As Boolean = Not IsWorkerBusy(InvokeNbb7(Me))
+            If isIdle Then
+                SetProgressValue(GetMyProgress1(Me), 0)
+                InvokeProgressAction2(GetMyProgress1(Me), ResolveResource(47868))
+                RefreshReportHost(GetMyProgress1(Me))
+                SetControlVisible(GetMyProgress1(Me), True)
+                StartWorker(InvokeNbb7(Me))
+            End If
+        End Sub
+
+        Private Sub StartBackgroundSave(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+            InvokeOnControl(Me, New System.EventHandler(AddressOf HandleTableEventThree), New Object() {ExecuteNjXoa(GetTextBoxText(GetTextBox2(Me)))})
+        End Sub
+
+        Private Sub OnSaveWorkerFinished(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+            SetControlVisible(GetMyProgress1(Me), False)
+        End Sub
+
+        Private Sub OnCellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+            Try
+                '鼠标右击
+                Dim isHit As Boolean = GetMouseButton(e) = System.Windows.Forms.MouseButtons.Right And GetCellRowIndex(e) > -1 And GetCellColumnIndex(e) > -1
+                If isHit Then
+                    ClearGridSelection(GetDataGridView2(Me))
+                    SetRowSelected(GetCurrentRow(GetDataGridView2(Me)), False)
+                    SetRowSelected(GetRowAt(GetRows(GetDataGridView2(Me)), GetCellRowIndex(e)), True)
+                    ' Making the clicked cell current moves focus to the row that was
+                    ' right-clicked.
+                    SetCurrentCell(GetDataGridView2(Me), GetCellAt(GetRowCells(GetRowAt(GetRows(GetDataGridView2(Me)), GetCellRowIndex(e))), GetCellColumnIndex(e)))
+                Else
+                    ' Left-click needs only a row, so a row-header click also counts; column 1 is
+                    ' read whatever column was clicked.
+                    isHit = GetMouseButton(e) = System.Windows.Forms.MouseButtons.Left And GetCellRowIndex(e) > -1
+                    If isHit Then
+                        Dim cellText As String = DirectCast(ValueToText(GetCellValue(GetCellAt(GetRowCells(GetRowAt(GetRows(GetDataGridView2(Me)), GetCellRowIndex(e))), 1))), String)
+                        ' Unlike OnSaveRequested, there is no empty-text check before the load
+                        ' starts.
+                        SetTextBoxText(GetTextBox1(Me), cellText)
+
+                        SetWorkerReportsProgress(InvokeNf58(Me), True)
+                        SetWorkerSupportsCancellation(InvokeNf58(Me), True)
+
+                        isHit = Not IsWorkerBusy(InvokeNf58(Me))
+                        If isHit Then
+                            SetProgressValue(GetMyProgress1(Me), 0)
+                            InvokeProgressAction2(GetMyProgress1(Me), ResolveResource(47868))
+                            RefreshReportHost(GetMyProgress1(Me))
+                            SetControlVisible(GetMyProgress1(Me), True)
+                            StartWorker(InvokeNf58(Me))
+                        End If
+                    End If
+                End If
+            Catch ex As Exception
+                RecordProjectError(ex)
+                ClearProjectError()
+            End Try
+        End Sub
+
+        Private Sub OnFormMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+            Dim hasSelection As Boolean = GetSelectedCount(GetSelectedItems(GetListView1(Me))) <> 0
+            If Not hasSelection Then Return
+
+            ' Only the first selected item is used; the value is set before the busy check, so it
+            ' changes even when no new run starts.
+            _selectedValue = GetSubItemText(GetSubItemAt(GetSubItems(GetSelectedItemAt(GetSelectedItems(GetListView1(Me)), 0)), 1))
+
+            SetWorkerReportsProgress(InvokeNefb(Me), True)
+            SetWorkerSupportsCancellation(InvokeNefb(Me), True)
+
+            Dim isIdle As Boolean = Not IsWorkerBusy(InvokeNefb(Me))
+            If isIdle Then
+                SetProgressValue(GetMyProgress1(Me), 0)
+                InvokeProgressAction2(GetMyProgress1(Me), ResolveResource(47868))
+                RefreshReportHost(GetMyProgress1(Me))
+                SetControlVisible(GetMyProgress1(Me), True)
+                StartWorker(InvokeNefb(Me))
+            End If
+        End Sub
+
+        Private Sub PopulateRecordsFromTable(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+            ' Same tail as PopulateListView, without rebuilding the list.
+            InvokeYig(Me)
+
+            Dim flag As Boolean = _isRunning
+            If flag Then
+                '开始读取的位置
+                For position As Long = 0 To GetUpperBound(_dataSource, 1)
+                    Dim entry As String = DirectCast(DirectCast(_dataSource, Object())(CInt(position)), String)
+                    ApplyListEntry(Me, ExecuteNjXoe(entry))
+                Next
+            End If
+
+            SetControlVisible(GetMyProgress1(Me), False)
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,204 @@
+Namespace App.Ui7
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class MainForm
+    Inherits Global.App.Forms9.SkinForm
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.MyPanel2 = New Global.App.Controls.TrackingPanel()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.MyPanel1 = New Global.App.Controls.TrackingPanel()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.PngButton1 = New Global.Buttons.PngButton()
+        Me.MyPanel3 = New Global.App.Controls.TrackingPanel()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.MyTextBox2 = New Global.TextControls.ContextTextBox()
+        Me.MyTextBox1 = New Global.TextControls.ContextTextBox()
+        Me.MyPanel2.SuspendLayout()
+        Me.MyPanel1.SuspendLayout()
+        Me.MyPanel3.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MyPanel2
+        '
+        Me.MyPanel2.BackColor = System.Drawing.Color.FromArgb(240, 240, 240)
+        Me.MyPanel2.Controls.Add(Me.Button2)
+        Me.MyPanel2.Controls.Add(Me.Button1)
+        Me.MyPanel2.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.MyPanel2.Location = New System.Drawing.Point(0, 194)
+        Me.MyPanel2.Name = "MyPanel2"
+        Me.MyPanel2.Size = New System.Drawing.Size(349, 53)
+        Me.MyPanel2.TabIndex = 4
+        '
+        'Button2
+        '
+        Me.Button2.BackColor = System.Drawing.Color.FromArgb(0, 144, 111)
+        Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button2.ForeColor = System.Drawing.Color.White
+        Me.Button2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Button2.Location = New System.Drawing.Point(181, 12)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(93, 29)
+        Me.Button2.TabIndex = 9
+        Me.Button2.Text = CStr(Global.Localization3.ResourceLookup.GetString(5240))
+        Me.Button2.UseVisualStyleBackColor = False
+        '
+        'Button1
+        '
+        Me.Button1.BackColor = System.Drawing.Color.FromArgb(0, 144, 111)
+        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button1.ForeColor = System.Drawing.Color.White
+        Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Button1.Location = New System.Drawing.Point(75, 12)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(93, 29)
+        Me.Button1.TabIndex = 8
+        Me.Button1.Text = CStr(Global.Localization3.ResourceLookup.GetString(8718))
+        Me.Button1.UseVisualStyleBackColor = False
+        '
+        'MyPanel1
+        '
+        Me.MyPanel1.BackgroundImage = Global.Localization2.LocalizedResources.Background2
+        Me.MyPanel1.Controls.Add(Me.Label6)
+        Me.MyPanel1.Controls.Add(Me.PngButton1)
+        Me.MyPanel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.MyPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.MyPanel1.Name = "MyPanel1"
+        Me.MyPanel1.Size = New System.Drawing.Size(349, 69)
+        Me.MyPanel1.TabIndex = 3
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.BackColor = System.Drawing.Color.Transparent
+        Me.Label6.Font = New System.Drawing.Font(CStr(Global.Localization3.ResourceLookup.GetString(5214)), 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.Label6.ForeColor = System.Drawing.Color.White
+        Me.Label6.Location = New System.Drawing.Point(7, 8)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(110, 16)
+        Me.Label6.TabIndex = 21
+        Me.Label6.Text = CStr(Global.Localization3.ResourceLookup.GetString(71872))
+        '
+        'PngButton1
+        '
+        Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.PngButton1.BackColor = System.Drawing.Color.Transparent
+        Me.PngButton1.BackgroundImage = Global.Localization2.LocalizedResources.ResourceBitmap17()
+        Me.PngButton1.aexr(Global.Localization2.LocalizedResources.ResourceBitmap19())
+        Me.PngButton1.aext("")
+        Me.PngButton1.aexp(Global.Localization2.LocalizedResources.ResourceBitmap18())
+        Me.PngButton1.aexx(255)
+        Me.PngButton1.aexv(System.Drawing.Color.White)
+        Me.PngButton1.aexn(Global.Localization2.LocalizedResources.ResourceBitmap17())
+        Me.PngButton1.Location = New System.Drawing.Point(304, 0)
+        Me.PngButton1.Name = "PngButton1"
+        Me.PngButton1.Size = New System.Drawing.Size(45, 30)
+        Me.PngButton1.TabIndex = 1
+        '
+        'MyPanel3
+        '
+        Me.MyPanel3.BackColor = System.Drawing.Color.FromArgb(252, 252, 252)
+        Me.MyPanel3.Controls.Add(Me.Label2)
+        Me.MyPanel3.Controls.Add(Me.Label1)
+        Me.MyPanel3.Controls.Add(Me.MyTextBox2)
+        Me.MyPanel3.Controls.Add(Me.MyTextBox1)
+        Me.MyPanel3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MyPanel3.Location = New System.Drawing.Point(0, 69)
+        Me.MyPanel3.Name = "MyPanel3"
+        Me.MyPanel3.Size = New System.Drawing.Size(349, 125)
+        Me.MyPanel3.TabIndex = 6
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.BackColor = System.Drawing.Color.Transparent
+        Me.Label2.Location = New System.Drawing.Point(68, 73)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(53, 12)
+        Me.Label2.TabIndex = 15
+        Me.Label2.Text = CStr(Global.Localization3.ResourceLookup.GetString(71888))
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Location = New System.Drawing.Point(68, 34)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(53, 12)
+        Me.Label1.TabIndex = 14
+        Me.Label1.Text = CStr(Global.Localization3.ResourceLookup.GetString(71900))
+        '
+        'MyTextBox2
+        '
+        Me.MyTextBox2.Location = New System.Drawing.Point(134, 68)
+        Me.MyTextBox2.MaxLength = 20
+        Me.MyTextBox2.Name = "MyTextBox2"
+        Me.MyTextBox2.PasswordChar = Global.Microsoft.VisualBasic.ChrW(9679)
+        Me.MyTextBox2.HintText = ""
+        Me.MyTextBox2.ShowContextMenu = True
+        Me.MyTextBox2.Size = New System.Drawing.Size(144, 21)
+        Me.MyTextBox2.TabIndex = 13
+        '
+        'MyTextBox1
+        '
+        Me.MyTextBox1.Location = New System.Drawing.Point(134, 28)
+        Me.MyTextBox1.MaxLength = 20
+        Me.MyTextBox1.Name = "MyTextBox1"
+        Me.MyTextBox1.PasswordChar = Global.Microsoft.VisualBasic.ChrW(9679)
+        Me.MyTextBox1.HintText = ""
+        Me.MyTextBox1.ShowContextMenu = True
+        Me.MyTextBox1.Size = New System.Drawing.Size(144, 21)
+        Me.MyTextBox1.TabIndex = 12
+        '
+        'MainForm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(349, 247)
+        Me.Controls.Add(Me.MyPanel3)
+        Me.Controls.Add(Me.MyPanel2)
+        Me.Controls.Add(Me.MyPanel1)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = CStr(Global.Localization3.ResourceLookup.GetString(71872))
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = CStr(Global.Localization3.ResourceLookup.GetString(71872))
+        Me.MyPanel2.ResumeLayout(False)
+        Me.MyPanel1.ResumeLayout(False)
+        Me.MyPanel1.PerformLayout()
+        Me.MyPanel3.ResumeLayout(False)
+        Me.MyPanel3.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents MyPanel2 As Global.App.Controls.TrackingPanel
+    Friend WithEvents MyPanel1 As Global.App.Controls.TrackingPanel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents PngButton1 As Global.Buttons.PngButton
+    Friend WithEvents MyPanel3 As Global.App.Controls.TrackingPanel
+    Friend WithEvents MyTextBox2 As Global.TextControls.ContextTextBox
+    Friend WithEvents MyTextBox1 As Global.TextControls.ContextTextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+End Class
+End Namespace

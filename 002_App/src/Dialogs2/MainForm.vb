@@ -1,0 +1,5 @@
+Namespace Dialogs2
+Partial Class MainForm
+
+End Class
+End Namespace

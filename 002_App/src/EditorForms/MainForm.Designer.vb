@@ -1,0 +1,190 @@
+Namespace EditorForms
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class MainForm
+    Inherits App.Forms9.SkinForm
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.myPanel1 = New System.Windows.Forms.Panel()
+        Me.PngButton1 = New Buttons.PngButton()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.TextBox5 = New System.Windows.Forms.TextBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.剪切ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.复制ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.粘贴ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.全选ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.删除ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.MyPanel2 = New App.Controls.TrackingPanel()
+        Me.myPanel1.SuspendLayout()
+        Me.ContextMenuStrip2.SuspendLayout()
+        Me.MyPanel2.SuspendLayout()
+        Me.SuspendLayout()
+        Me.myPanel1.BackColor = System.Drawing.Color.FromArgb(16, 124, 16)
+        Me.myPanel1.BackgroundImage = Localization2.LocalizedResources.Background2
+        Me.myPanel1.Controls.Add(Me.PngButton1)
+        Me.myPanel1.Controls.Add(Me.Label6)
+        Me.myPanel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.myPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.myPanel1.Name = Localization3.ResourceLookup.GetString(48182)
+        Me.myPanel1.Size = New System.Drawing.Size(404, 39)
+        Me.myPanel1.TabIndex = 12
+        Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.PngButton1.BackColor = System.Drawing.Color.Transparent
+        Me.PngButton1.BackgroundImage = Localization2.LocalizedResources.ResourceBitmap17()
+        Me.PngButton1.SetImage(Localization2.LocalizedResources.ResourceBitmap19())
+        Me.PngButton1.SetText("")
+        Me.PngButton1.SetBackImage(Localization2.LocalizedResources.ResourceBitmap18())
+        Me.PngButton1.SetIndex(255)
+        Me.PngButton1.SetColor(System.Drawing.Color.White)
+        Me.PngButton1.SetIconImage(Localization2.LocalizedResources.ResourceBitmap17())
+        Me.PngButton1.Location = New System.Drawing.Point(359, 0)
+        Me.PngButton1.Name = Localization3.ResourceLookup.GetString(5296)
+        Me.PngButton1.Size = New System.Drawing.Size(45, 30)
+        Me.PngButton1.TabIndex = 6
+        Me.Label6.AutoSize = True
+        Me.Label6.BackColor = System.Drawing.Color.Transparent
+        Me.Label6.Font = New System.Drawing.Font(Localization3.ResourceLookup.GetString(5214), 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.Label6.ForeColor = System.Drawing.Color.White
+        Me.Label6.Location = New System.Drawing.Point(7, 9)
+        Me.Label6.Name = Localization3.ResourceLookup.GetString(5268)
+        Me.Label6.Size = New System.Drawing.Size(161, 16)
+        Me.Label6.TabIndex = 5
+        Me.Label6.Text = Localization3.ResourceLookup.GetString(48456)
+        Me.TextBox5.Location = New System.Drawing.Point(103, 110)
+        Me.TextBox5.Name = Localization3.ResourceLookup.GetString(24022)
+        Me.TextBox5.ShortcutsEnabled = False
+        Me.TextBox5.Size = New System.Drawing.Size(275, 21)
+        Me.TextBox5.TabIndex = 177
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label1.Location = New System.Drawing.Point(32, 116)
+        Me.Label1.Name = Localization3.ResourceLookup.GetString(5440)
+        Me.Label1.Size = New System.Drawing.Size(29, 12)
+        Me.Label1.TabIndex = 183
+        Me.Label1.Text = Localization3.ResourceLookup.GetString(24738)
+        Me.Label3.AutoSize = True
+        Me.Label3.BackColor = System.Drawing.Color.Transparent
+        Me.Label3.ForeColor = System.Drawing.Color.Blue
+        Me.Label3.Location = New System.Drawing.Point(32, 71)
+        Me.Label3.Name = Localization3.ResourceLookup.GetString(8058)
+        Me.Label3.Size = New System.Drawing.Size(65, 12)
+        Me.Label3.TabIndex = 182
+        Me.Label3.Text = Localization3.ResourceLookup.GetString(47764)
+        Me.TextBox1.ContextMenuStrip = Me.ContextMenuStrip2
+        Me.TextBox1.Location = New System.Drawing.Point(103, 66)
+        Me.TextBox1.Name = Localization3.ResourceLookup.GetString(8560)
+        Me.TextBox1.Size = New System.Drawing.Size(276, 21)
+        Me.TextBox1.TabIndex = 176
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.剪切ToolStripMenuItem1, Me.复制ToolStripMenuItem1, Me.粘贴ToolStripMenuItem1, Me.ToolStripSeparator1, Me.全选ToolStripMenuItem1, Me.删除ToolStripMenuItem1})
+        Me.ContextMenuStrip2.Name = Localization3.ResourceLookup.GetString(15540)
+        Me.ContextMenuStrip2.Size = New System.Drawing.Size(101, 120)
+        Me.剪切ToolStripMenuItem1.Name = Localization3.ResourceLookup.GetString(23382)
+        Me.剪切ToolStripMenuItem1.Size = New System.Drawing.Size(100, 22)
+        Me.剪切ToolStripMenuItem1.Text = Localization3.ResourceLookup.GetString(23426)
+        Me.复制ToolStripMenuItem1.Name = Localization3.ResourceLookup.GetString(23434)
+        Me.复制ToolStripMenuItem1.Size = New System.Drawing.Size(100, 22)
+        Me.复制ToolStripMenuItem1.Text = Localization3.ResourceLookup.GetString(8580)
+        Me.粘贴ToolStripMenuItem1.Name = Localization3.ResourceLookup.GetString(23478)
+        Me.粘贴ToolStripMenuItem1.Size = New System.Drawing.Size(100, 22)
+        Me.粘贴ToolStripMenuItem1.Text = Localization3.ResourceLookup.GetString(8532)
+        Me.ToolStripSeparator1.Name = Localization3.ResourceLookup.GetString(23522)
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(97, 6)
+        Me.全选ToolStripMenuItem1.Name = Localization3.ResourceLookup.GetString(23564)
+        Me.全选ToolStripMenuItem1.Size = New System.Drawing.Size(100, 22)
+        Me.全选ToolStripMenuItem1.Text = Localization3.ResourceLookup.GetString(23608)
+        Me.删除ToolStripMenuItem1.Name = Localization3.ResourceLookup.GetString(23616)
+        Me.删除ToolStripMenuItem1.Size = New System.Drawing.Size(100, 22)
+        Me.删除ToolStripMenuItem1.Text = Localization3.ResourceLookup.GetString(11082)
+        Me.Button2.BackColor = System.Drawing.Color.FromArgb(0, 144, 111)
+        Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button2.ForeColor = System.Drawing.Color.White
+        Me.Button2.Location = New System.Drawing.Point(183, 7)
+        Me.Button2.Name = Localization3.ResourceLookup.GetString(7754)
+        Me.Button2.Size = New System.Drawing.Size(95, 32)
+        Me.Button2.TabIndex = 180
+        Me.Button2.Text = Localization3.ResourceLookup.GetString(5240)
+        Me.Button2.UseVisualStyleBackColor = False
+        Me.Button1.BackColor = System.Drawing.Color.FromArgb(0, 144, 111)
+        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button1.ForeColor = System.Drawing.Color.White
+        Me.Button1.Location = New System.Drawing.Point(294, 7)
+        Me.Button1.Name = Localization3.ResourceLookup.GetString(5222)
+        Me.Button1.Size = New System.Drawing.Size(95, 32)
+        Me.Button1.TabIndex = 181
+        Me.Button1.Text = Localization3.ResourceLookup.GetString(48224)
+        Me.Button1.UseVisualStyleBackColor = False
+        Me.MyPanel2.BackColor = System.Drawing.Color.FromArgb(240, 240, 240)
+        Me.MyPanel2.Controls.Add(Me.Button1)
+        Me.MyPanel2.Controls.Add(Me.Button2)
+        Me.MyPanel2.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.MyPanel2.Location = New System.Drawing.Point(0, 165)
+        Me.MyPanel2.Name = Localization3.ResourceLookup.GetString(5194)
+        Me.MyPanel2.Size = New System.Drawing.Size(404, 46)
+        Me.MyPanel2.TabIndex = 184
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.FromArgb(252, 252, 252)
+        Me.ClientSize = New System.Drawing.Size(404, 211)
+        Me.Controls.Add(Me.MyPanel2)
+        Me.Controls.Add(Me.TextBox5)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.myPanel1)
+        Me.WindowBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = Localization3.ResourceLookup.GetString(48456)
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = Localization3.ResourceLookup.GetString(48456)
+        Me.myPanel1.ResumeLayout(False)
+        Me.myPanel1.PerformLayout()
+        Me.ContextMenuStrip2.ResumeLayout(False)
+        Me.MyPanel2.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents myPanel1 As System.Windows.Forms.Panel
+    Friend WithEvents PngButton1 As Buttons.PngButton
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 剪切ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 复制ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 粘贴ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 全选ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 删除ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents MyPanel2 As App.Controls.TrackingPanel
+End Class
+End Namespace

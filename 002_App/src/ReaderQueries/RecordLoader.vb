@@ -1,0 +1,34 @@
+Imports Application2
+Imports Localization3
+Imports Samples
+
+Namespace ReaderQueries
+Friend Class RecordLoader
+    Public Shared Function LoadRecord(AddCode As Object, BeginPicker As Object, EndPicker As Object) As SampleStats
+        Dim myReader As MySql.Data.MySqlClient.MySqlDataReader = Nothing
+        Dim Testok As New SampleStats
+        Try
+            Dim MySqlConn As MySql.Data.MySqlClient.MySqlConnection = AppState.DdtDatabase.GetFirstValue()
+            Dim SQL As String = ResourceLookup.GetString(35852) & DirectCast(AddCode, String) & ResourceLookup.GetString(22064) & Format(DirectCast(BeginPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(16446) & Format(DirectCast(EndPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(4328)
+            Dim cmd As New MySql.Data.MySqlClient.MySqlCommand(SQL, MySqlConn)
+            myReader = cmd.ExecuteReader()
+            If myReader.Read Then
+                Testok.Index = myReader.GetInt32(0)
+                Testok.High = CDbl(myReader.GetValue(1))
+                Testok.Low = CDbl(myReader.GetValue(2))
+                myReader.Close()
+                Return Testok
+            Else
+                myReader.Close()
+                Return Testok
+            End If
+        Catch ex As Exception
+            Try
+                myReader.Close()
+            Catch ex2 As Exception
+            End Try
+            Return Testok
+        End Try
+    End Function
+End Class
+End Namespace
