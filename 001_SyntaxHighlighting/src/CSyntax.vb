@@ -117,7 +117,7 @@ Public Class CSyntax
     '===================================================================
     '               Rtf相关
     '===================================================================
-    Private Const HEAD_FIRST As String = "{\rtf1\ansi\ansicpg936\deff0{\fonttbl}{\colortbl ;"
+    Private Const HEAD_FIRST As String = "{\rtf1\ansi\ansicpg936\deff0{\fonttbl{\f0\fnil;}}{\colortbl ;"
     Private Const HEAD_LAST As String = "}\viewkind4\uc1\pard\lang2052\f0\fs"
     Private Const HEAD_HTML As String = "<PRE>"
     Private Const TAIL_HTML As String = "</PRE>"

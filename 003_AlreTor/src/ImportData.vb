@@ -22,7 +22,7 @@ Public Class ImportData
         Try
             Dim file As New FileStream(filepath, FileMode.Open, FileAccess.Read)
             Dim fbyte(CInt(file.Length - 1)) As Byte
-            file.Read(fbyte, 0, CInt(file.Length - 1))
+            file.Read(fbyte, 0, CInt(file.Length))
             file.Close()
             datalist = Deserialize(fbyte)
             Return True

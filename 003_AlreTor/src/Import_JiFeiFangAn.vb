@@ -31,7 +31,7 @@ Public Class Import_JiFeiFangAn
         Try
             Dim file As New FileStream(filepath, FileMode.Open, FileAccess.Read)
             Dim fbyte(CInt(file.Length - 1)) As Byte
-            file.Read(fbyte, 0, CInt(file.Length - 1))
+            file.Read(fbyte, 0, CInt(file.Length))
             file.Close()
             datalist = Deserialize(fbyte)
 
