@@ -23,7 +23,7 @@ Namespace App
         '设置默认配置文件
         Public Sub New()
             '配置文件有的话，先加载配置文件
-            _filePath = IniFile.ReadValue(AppState.ConfigPath, ResourceLookup.GetString(3612), ResourceLookup.GetString(12462), "")
+            _filePath = IniFile.ReadValue(AppState.IniFilePath, ResourceLookup.GetString(3612), ResourceLookup.GetString(12462), "")
             ' An empty setting falls back to the default theme folder.
             If _filePath = "" Then
                 _filePath = ResourceLookup.GetString(12482)
@@ -44,7 +44,7 @@ Namespace App
                 Exit Sub
             End If
             _filePath = value
-            IniFile.WriteValue(AppState.ConfigPath, ResourceLookup.GetString(3612), ResourceLookup.GetString(12462), _filePath)
+            IniFile.WriteValue(AppState.IniFilePath, ResourceLookup.GetString(3612), ResourceLookup.GetString(12462), _filePath)
             '加载相应的配置
             LoadImages(_filePath)
             LoadColors(_filePath)

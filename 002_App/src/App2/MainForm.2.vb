@@ -205,7 +205,7 @@ Namespace App2
             SetControlVisible(GetProgressBar1(Me), True)
             ProcessPendingEvents()
             record = New Calibrator
-            record = CType(Application2.AppState.CurrentRecord, Calibrator)
+            record = CType(Application2.AppState.CurrentCalibration, Calibrator)
             ReDim rows(0)
             DatabaseHelper.ReadStringRows(rows)
             Try

@@ -37,7 +37,7 @@ Partial Class MainForm
         Me.MyPanel1.Controls.Add(Me.PngButtonLable1)
         Me.MyPanel1.Dock = System.Windows.Forms.DockStyle.Left
         Me.MyPanel1.Location = New System.Drawing.Point(0, 0)
-        Me.MyPanel1.Name = Global.fw.ResourceLookup.GetString(5248)
+        Me.MyPanel1.Name = Global.Localization3.ResourceLookup.GetString(5248)
         Me.MyPanel1.Size = New System.Drawing.Size(70, 90)
         Me.MyPanel1.TabIndex = 4
         '
@@ -46,13 +46,13 @@ Partial Class MainForm
         Me.PngButtonLable1.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLable1.BackgroundImage = Global.Localization2.LocalizedResources.ResourceBitmap23
         Me.PngButtonLable1.HoverImage = Global.Localization2.LocalizedResources.ResourceBitmap25
-        Me.PngButtonLable1.Caption = Global.fw.ResourceLookup.GetString(8794)
+        Me.PngButtonLable1.Caption = Global.Localization3.ResourceLookup.GetString(8794)
         Me.PngButtonLable1.SecondaryImage = Global.Localization2.LocalizedResources.ResourceBitmap24
         Me.PngButtonLable1.Alpha = 255
         Me.PngButtonLable1.TextColor = System.Drawing.Color.Black
         Me.PngButtonLable1.PrimaryImage = Global.Localization2.LocalizedResources.ResourceBitmap23
         Me.PngButtonLable1.Location = New System.Drawing.Point(5, 5)
-        Me.PngButtonLable1.Name = Global.fw.ResourceLookup.GetString(14940)
+        Me.PngButtonLable1.Name = Global.Localization3.ResourceLookup.GetString(14940)
         Me.PngButtonLable1.Size = New System.Drawing.Size(60, 60)
         Me.PngButtonLable1.TabIndex = 0
         Me.PngButtonLable1.ItemHeight = 20
@@ -63,7 +63,7 @@ Partial Class MainForm
         Me.MyPanel2.Controls.Add(Me.PngButtonLable2)
         Me.MyPanel2.Dock = System.Windows.Forms.DockStyle.Left
         Me.MyPanel2.Location = New System.Drawing.Point(70, 0)
-        Me.MyPanel2.Name = Global.fw.ResourceLookup.GetString(5194)
+        Me.MyPanel2.Name = Global.Localization3.ResourceLookup.GetString(5194)
         Me.MyPanel2.Size = New System.Drawing.Size(70, 90)
         Me.MyPanel2.TabIndex = 5
         '
@@ -72,13 +72,13 @@ Partial Class MainForm
         Me.PngButtonLable2.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLable2.BackgroundImage = Global.Localization2.LocalizedResources.ResourceBitmap23
         Me.PngButtonLable2.HoverImage = Global.Localization2.LocalizedResources.ResourceBitmap25
-        Me.PngButtonLable2.Caption = Global.fw.ResourceLookup.GetString(14974)
+        Me.PngButtonLable2.Caption = Global.Localization3.ResourceLookup.GetString(14974)
         Me.PngButtonLable2.SecondaryImage = Global.Localization2.LocalizedResources.ResourceBitmap24
         Me.PngButtonLable2.Alpha = 255
         Me.PngButtonLable2.TextColor = System.Drawing.Color.Black
         Me.PngButtonLable2.PrimaryImage = Global.Localization2.LocalizedResources.ResourceBitmap23
         Me.PngButtonLable2.Location = New System.Drawing.Point(5, 5)
-        Me.PngButtonLable2.Name = Global.fw.ResourceLookup.GetString(14986)
+        Me.PngButtonLable2.Name = Global.Localization3.ResourceLookup.GetString(14986)
         Me.PngButtonLable2.Size = New System.Drawing.Size(60, 60)
         Me.PngButtonLable2.TabIndex = 0
         Me.PngButtonLable2.ItemHeight = 20
@@ -91,8 +91,8 @@ Partial Class MainForm
         Me.ClientSize = New System.Drawing.Size(801, 90)
         Me.Controls.Add(Me.MyPanel2)
         Me.Controls.Add(Me.MyPanel1)
-        Me.Name = Global.fw.ResourceLookup.GetString(15020)
-        Me.Text = Global.fw.ResourceLookup.GetString(15028)
+        Me.Name = Global.Localization3.ResourceLookup.GetString(15020)
+        Me.Text = Global.Localization3.ResourceLookup.GetString(15028)
         Me.MyPanel1.ResumeLayout(False)
         Me.MyPanel2.ResumeLayout(False)
         Me.ResumeLayout(False)

@@ -17,7 +17,7 @@ Partial Class MainForm
 
     Private Sub PngButtonLable2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PngButtonLable2.StateChanged
         ' Process.Start hands the string to the shell's default handler.
-        System.Diagnostics.Process.Start(Global.fw.ResourceLookup.GetString(8316))
+        System.Diagnostics.Process.Start(Global.Localization3.ResourceLookup.GetString(8316))
     End Sub
 
 

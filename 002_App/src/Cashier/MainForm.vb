@@ -18,7 +18,7 @@ Partial Class MainForm
     ''' </summary>
     Private Sub MainForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgressChanged
-        RemoveHandler Application2.AppState.Events.MessageRaised, AddressOf OnMessageRaised
+        RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf OnMessageRaised
     End Sub
 
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -29,19 +29,19 @@ Partial Class MainForm
         '添加事件
         AddHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgressChanged
         Call RefreshPanel()
-        AddHandler Application2.AppState.Events.MessageRaised, AddressOf OnMessageRaised
+        AddHandler Application2.AppState.Events.StatusChanged, AddressOf OnMessageRaised
         Call NotifyPanelHidden()
 
         ' The button is enabled only when this check passes. CType throws if CurrentWorkflow is
         ' not a WorkflowState.
-        allowed = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(36406), CType(Application2.AppState.CurrentWorkflow, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentWorkflow, App.Workflow.WorkflowState).IsReady)
+        allowed = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(36406), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
         If allowed = True Then
             PngButtonLable1.Enabled = True
         Else
             PngButtonLable1.Enabled = False
         End If
 
-        allowed = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(36418), CType(Application2.AppState.CurrentWorkflow, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentWorkflow, App.Workflow.WorkflowState).IsReady)
+        allowed = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(36418), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
         If allowed = True Then
             PngButtonLable2.Enabled = True
         Else

@@ -78,11 +78,11 @@ Partial Friend Class SettingsLoader
         Dim loaded As Boolean
         Dim database, userName, port, password As String
         Try
-            Dim server As String = CStr(IniFile.czn(Application.StartupPath & ResourceLookup.GetString(3586), ResourceLookup.GetString(3828), ResourceLookup.GetString(3852), ""))
-            database = CStr(IniFile.czn(Application.StartupPath & ResourceLookup.GetString(3586), ResourceLookup.GetString(3828), ResourceLookup.GetString(3860), ""))
-            userName = CStr(IniFile.czn(Application.StartupPath & ResourceLookup.GetString(3586), ResourceLookup.GetString(3828), ResourceLookup.GetString(3872), ""))
-            port = CStr(IniFile.czn(Application.StartupPath & ResourceLookup.GetString(3586), ResourceLookup.GetString(3828), ResourceLookup.GetString(3892), ""))
-            password = CStr(IniFile.czn(Application.StartupPath & ResourceLookup.GetString(3586), ResourceLookup.GetString(3828), ResourceLookup.GetString(3912), ""))
+            Dim server As String = CStr(IniFile.ReadValue(Application.StartupPath & ResourceLookup.GetString(3586), ResourceLookup.GetString(3828), ResourceLookup.GetString(3852), ""))
+            database = CStr(IniFile.ReadValue(Application.StartupPath & ResourceLookup.GetString(3586), ResourceLookup.GetString(3828), ResourceLookup.GetString(3860), ""))
+            userName = CStr(IniFile.ReadValue(Application.StartupPath & ResourceLookup.GetString(3586), ResourceLookup.GetString(3828), ResourceLookup.GetString(3872), ""))
+            port = CStr(IniFile.ReadValue(Application.StartupPath & ResourceLookup.GetString(3586), ResourceLookup.GetString(3828), ResourceLookup.GetString(3892), ""))
+            password = CStr(IniFile.ReadValue(Application.StartupPath & ResourceLookup.GetString(3586), ResourceLookup.GetString(3828), ResourceLookup.GetString(3912), ""))
 
             _server = server
             _database = database
@@ -113,23 +113,23 @@ Partial Friend Class SettingsLoader
             Case 1
                 ' In modes 1 and 2 only the password goes through des; the other values are used
                 ' as stored in the file.
-                _server = IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3852), "")
-                _database = IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3860), "")
-                _userName = IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3872), "")
-                _port = IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3892), "")
-                _password = AppState.des(IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3912), ""), ResourceLookup.GetString(6972))
+                _server = IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3852), "")
+                _database = IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3860), "")
+                _userName = IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3872), "")
+                _port = IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3892), "")
+                _password = AppState.des(IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3912), ""), ResourceLookup.GetString(6972))
                 DirectCast(PrimaryStore, SqlServerConnector).SetConnectionParameters(CStr(_server), CStr(_database), CStr(_userName), CStr(_password), CStr(_port))
             Case 2
-                _server = IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3852), "")
-                _database = IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3860), "")
-                _userName = IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3872), "")
-                _port = IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3892), "")
-                _password = AppState.des(IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3912), ""), ResourceLookup.GetString(6972))
+                _server = IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3852), "")
+                _database = IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3860), "")
+                _userName = IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3872), "")
+                _port = IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3892), "")
+                _password = AppState.des(IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3912), ""), ResourceLookup.GetString(6972))
                 DirectCast(Files, MySqlConnector).SetConnectionParameters(CStr(_server), CStr(_database), CStr(_userName), CStr(_password), CStr(_port))
             Case 3
-                _databasePath = IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(7022), "")
-                _password = AppState.des(IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3912), ""), ResourceLookup.GetString(6972))
-                useDefaultPath = CStr(IniFile.czn(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(7034), ""))
+                _databasePath = IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(7022), "")
+                _password = AppState.des(IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(3912), ""), ResourceLookup.GetString(6972))
+                useDefaultPath = CStr(IniFile.ReadValue(CStr(iniPath), ResourceLookup.GetString(7006), ResourceLookup.GetString(7034), ""))
                 ' CDbl throws on an empty or non-numeric value, and this method does not catch it,
                 ' so the exception reaches the caller. A value of 1 means the database file under
                 ' the startup folder is used, and the stored path is ignored.

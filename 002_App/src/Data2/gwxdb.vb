@@ -21,7 +21,7 @@ Class MySqlDataAccess
         par = myparameters
 
         ' The shared connection is used as is, so it must already be open.
-        sqlConnection = CType(AppState.ddu.GetFirstValue(), MySqlConnection)
+        sqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         sqlCommand = New MySqlCommand(sqlString, sqlConnection)
         If par IsNot Nothing Then
             sqlCommand.Parameters.AddRange(par)
@@ -44,7 +44,7 @@ Class MySqlDataAccess
         Dim dr As MySqlDataReader
         Dim tx As DateTime
         tx = Now
-        sqlConnection = CType(AppState.ddu.GetFirstValue(), MySqlConnection)
+        sqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         sqlString = "select * from [site.example] where id=@id"
         sqlCommand = New MySqlCommand(sqlString, sqlConnection)
         sqlCommand.Parameters.AddWithValue("@id", id)

@@ -36,7 +36,7 @@ Partial Friend Class DbQueries
         ' The connection comes from shared app state and is neither opened nor closed here.
         ' Connector/NET allows one open reader per connection, so every path below closes the
         ' reader before returning.
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
         ' The five pieces must stay in this order: fixed text, start date, fixed text, end date,
         ' fixed text. Both dates use the same format string (id 16046), so they always match each
@@ -106,7 +106,7 @@ Partial Friend Class DbQueries
         Dim st() As String
         Dim hasrows As Boolean
 
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
         ReDim st(6)
 
@@ -162,7 +162,7 @@ Partial Friend Class DbQueries
         Dim sql As String
         Dim st() As String
 
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
         ReDim st(4)
 
@@ -196,7 +196,7 @@ Partial Friend Class DbQueries
         Dim sql As String
         Dim st() As String
 
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
         ReDim st(6)
 
@@ -229,7 +229,7 @@ Partial Friend Class DbQueries
         Dim sql As String
         Dim st() As String
 
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
         ReDim st(6)
 
@@ -262,7 +262,7 @@ Partial Friend Class DbQueries
         Dim tableName As String
         Dim sql As String
 
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
         sql = GetResourceString(17664) & EscapeValue(條件) & GetResourceString(4328)
 
@@ -327,7 +327,7 @@ Partial Friend Class DbQueries
         Dim sql As String
 
         Try
-            conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+            conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
             Dim st(6) As String
 
@@ -383,7 +383,7 @@ Partial Friend Class DbQueries
         Dim sql As String
 
         Try
-            conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+            conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
             Dim st(4) As String
 
@@ -431,7 +431,7 @@ Partial Friend Class DbQueries
         Dim same As Boolean
         Dim hasrows As Boolean
 
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
         sql = GetResourceString(18304) & EscapeValue(當前快遞單號) & GetResourceString(4328)
 
@@ -464,7 +464,7 @@ Partial Friend Class DbQueries
         Dim sql As String
         Dim hasrows As Boolean
 
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
         sql = GetResourceString(18304) & EscapeValue(當前快遞單號) & GetResourceString(18368)
 
@@ -498,7 +498,7 @@ Partial Friend Class DbQueries
         Dim sql As String
         Dim hasrows As Boolean
 
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
 
         sql = GetResourceString(18304) & EscapeValue(當前快遞單號) & GetResourceString(18404)
 
@@ -534,7 +534,7 @@ Partial Friend Class DbQueries
 
         Dim out As New TimingState
 
-        cn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        cn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
         sql = GetResourceString(18436) & EscapeValue(單號) & GetResourceString(4328)
         command = New MySqlCommand(sql, cn)
 
@@ -630,7 +630,7 @@ Partial Friend Class DbQueries
         ' enough.
         backup = Par
 
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
         comm = New MySqlCommand(sql, conn)
 
         ' Par is declared with a fixed size, so this test is always True.
@@ -731,7 +731,7 @@ Partial Friend Class DbQueries
 
         backup = Par
 
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
         comm = New MySqlCommand(sql, conn)
 
         hasPar = backup IsNot Nothing
@@ -791,7 +791,7 @@ Partial Friend Class DbQueries
         Dim rows As Integer
 
         sql = GetResourceString(20382) & EscapeValue(enu) & GetResourceString(4328)
-        conn = CType(CType(AppState.ConnectionSource, SettingsLoader).GetFirstValue(), MySqlConnection)
+        conn = CType(CType(AppState.ddt, SettingsLoader).GetFirstValue(), MySqlConnection)
         comm = New MySqlCommand(sql, conn)
         rows = comm.ExecuteNonQuery
 

@@ -18,7 +18,7 @@ Friend Class QueryGateway
         Dim dr As MySql.Data.MySqlClient.MySqlDataReader
         Dim i As Long
         Dim strsql As String
-        mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+        mycon = Application2.AppState.ddt.GetFirstValue()
         Dim arrstr(4) As String
         arrstr(0) = ResourceLookup.GetString(31506)
         ' Both range ends use the same format string, so the fragments around them must match what
@@ -59,7 +59,7 @@ Friend Class QueryGateway
         Dim dr As MySql.Data.MySqlClient.MySqlDataReader
         Dim i As Long
         Dim strsql As String
-        mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+        mycon = Application2.AppState.ddt.GetFirstValue()
         Dim arrstr(6) As String
         arrstr(0) = ResourceLookup.GetString(31706)
         arrstr(1) = EscapeValue(strName)
@@ -92,7 +92,7 @@ Friend Class QueryGateway
         Dim dr As MySql.Data.MySqlClient.MySqlDataReader
         Dim i As Long
         Dim strsql As String
-        mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+        mycon = Application2.AppState.ddt.GetFirstValue()
         Dim arrstr(4) As String
         arrstr(0) = ResourceLookup.GetString(62162)
         arrstr(1) = Format(CType(dtpBegin, DateTimePicker).Value, ResourceLookup.GetString(16046))
@@ -123,7 +123,7 @@ Friend Class QueryGateway
         Dim dr As MySql.Data.MySqlClient.MySqlDataReader
         Dim i As Long
         Dim strsql As String
-        mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+        mycon = Application2.AppState.ddt.GetFirstValue()
         Dim arrstr(6) As String
         arrstr(0) = ResourceLookup.GetString(62270)
         arrstr(1) = EscapeValue(strName)
@@ -156,7 +156,7 @@ Friend Class QueryGateway
         Dim dr As MySql.Data.MySqlClient.MySqlDataReader
         Dim i As Long
         Dim strsql As String
-        mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+        mycon = Application2.AppState.ddt.GetFirstValue()
         Dim arrstr(6) As String
         arrstr(0) = ResourceLookup.GetString(62362)
         arrstr(1) = EscapeValue(strName)
@@ -191,7 +191,7 @@ Friend Class QueryGateway
         Dim mycon As MySql.Data.MySqlClient.MySqlConnection
         Dim strTable As String
         Dim strWhere As String
-        mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+        mycon = Application2.AppState.ddt.GetFirstValue()
         Dim arrinfo(4) As String
         arrinfo(0) = ResourceLookup.GetString(31856)
         arrinfo(1) = Format(CType(dtpBegin, DateTimePicker).Value, ResourceLookup.GetString(16046))
@@ -208,7 +208,7 @@ Friend Class QueryGateway
         Dim mycon As MySql.Data.MySqlClient.MySqlConnection
         Dim strTable As String
         Dim strWhere As String
-        mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+        mycon = Application2.AppState.ddt.GetFirstValue()
         Dim arrinfo(6) As String
         arrinfo(0) = ResourceLookup.GetString(32184)
         arrinfo(1) = EscapeValue(strName)
@@ -226,7 +226,7 @@ Friend Class QueryGateway
         Dim mycon As MySql.Data.MySqlClient.MySqlConnection
         Dim strTable As String
         Dim strWhere As String
-        mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+        mycon = Application2.AppState.ddt.GetFirstValue()
         Dim arrinfo(6) As String
         arrinfo(0) = ResourceLookup.GetString(32540)
         arrinfo(1) = EscapeValue(strName)
@@ -248,7 +248,7 @@ Friend Class QueryGateway
         Dim mycon As MySql.Data.MySqlClient.MySqlConnection
         Dim strTable As String
         Dim strWhere As String
-        mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+        mycon = Application2.AppState.ddt.GetFirstValue()
         strWhere = ResourceLookup.GetString(62560) & EscapeValue(strName) & ResourceLookup.GetString(62100)
         strTable = ResourceLookup.GetString(14102)
         QueryNamedTable = FillTable(strWhere, strTable, mycon)
@@ -258,7 +258,7 @@ Friend Class QueryGateway
         Dim mycon As MySql.Data.MySqlClient.MySqlConnection
         Dim strTable As String
         Dim strWhere As String
-        mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+        mycon = Application2.AppState.ddt.GetFirstValue()
         strWhere = ResourceLookup.GetString(62872) & EscapeValue(strKey) & ResourceLookup.GetString(62100)
         strTable = ResourceLookup.GetString(14102)
         QueryTableByKey = FillTable(strWhere, strTable, mycon)
@@ -299,7 +299,7 @@ Friend Class QueryGateway
         Dim mycon As MySql.Data.MySqlClient.MySqlConnection
         Dim strsql As String
         Try
-            mycon = Application2.AppState.ConnectionSettings.GetFirstValue()
+            mycon = Application2.AppState.ddt.GetFirstValue()
             Dim arrstr(6) As String
             arrstr(0) = ResourceLookup.GetString(32864)
             arrstr(1) = Format(CType(dtpBegin, DateTimePicker).Value, ResourceLookup.GetString(16046))
@@ -348,7 +348,7 @@ Friend Class QueryGateway
         rec.CreatedAt = GetServerTime(strKey)
         Try
             Dim cmd As MySql.Data.MySqlClient.MySqlCommand
-            Dim mycon As MySql.Data.MySqlClient.MySqlConnection = Application2.AppState.ConnectionSettings.GetFirstValue()
+            Dim mycon As MySql.Data.MySqlClient.MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim strsql As String = ResourceLookup.GetString(63244) & EscapeValue(strKey) & ResourceLookup.GetString(62100)
             cmd = New MySql.Data.MySqlClient.MySqlCommand(strsql, mycon)
             dr = cmd.ExecuteReader
@@ -381,7 +381,7 @@ Friend Class QueryGateway
         Dim dr As MySql.Data.MySqlClient.MySqlDataReader
         Dim strsql As String
         Try
-            Dim mycon As MySql.Data.MySqlClient.MySqlConnection = Application2.AppState.ConnectionSettings.GetFirstValue()
+            Dim mycon As MySql.Data.MySqlClient.MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             strsql = ResourceLookup.GetString(63400) & EscapeValue(strKey) & ResourceLookup.GetString(4328)
             cmd = New MySql.Data.MySqlClient.MySqlCommand(strsql, mycon)
             dr = cmd.ExecuteReader

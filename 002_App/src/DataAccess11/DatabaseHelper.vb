@@ -15,7 +15,7 @@ Namespace DataAccess11
             Dim sql As String
             Dim parts() As String
             Dim hasRows As Boolean
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(4) {}
             parts(0) = Localization3.ResourceLookup.GetString(63474)
             parts(1) = Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046))
@@ -51,7 +51,7 @@ Namespace DataAccess11
             Dim sql As String
             Dim parts() As String
             Dim hasRows As Boolean
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(6) {}
             parts(0) = Localization3.ResourceLookup.GetString(31706)
             parts(1) = keyword
@@ -89,7 +89,7 @@ Namespace DataAccess11
             Dim sql As String
             Dim parts() As String
             Dim hasRows As Boolean
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(4) {}
             parts(0) = Localization3.ResourceLookup.GetString(63698)
             parts(1) = Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046))
@@ -125,7 +125,7 @@ Namespace DataAccess11
             Dim sql As String
             Dim parts() As String
             Dim hasRows As Boolean
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(6) {}
             parts(0) = Localization3.ResourceLookup.GetString(62270)
             parts(1) = keyword
@@ -163,7 +163,7 @@ Namespace DataAccess11
             Dim sql As String
             Dim parts() As String
             Dim hasRows As Boolean
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(6) {}
             parts(0) = Localization3.ResourceLookup.GetString(62362)
             parts(1) = keyword
@@ -198,7 +198,7 @@ Namespace DataAccess11
             Dim sql As String
             Dim parts() As String
             Dim tableName As String
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(4) {}
             parts(0) = Localization3.ResourceLookup.GetString(63858)
             parts(1) = Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046))
@@ -216,7 +216,7 @@ Namespace DataAccess11
             Dim dt As DataTable
             Dim sql, tableName As String
             Dim parts() As String
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(6) {}
             parts(0) = Localization3.ResourceLookup.GetString(32184)
             parts(1) = keyword
@@ -236,7 +236,7 @@ Namespace DataAccess11
             Dim dt As DataTable
             Dim sql, tableName As String
             Dim parts() As String
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(6) {}
             parts(0) = Localization3.ResourceLookup.GetString(32540)
             parts(1) = keyword
@@ -255,7 +255,7 @@ Namespace DataAccess11
             Dim conn As MySql.Data.MySqlClient.MySqlConnection
             Dim dt As DataTable
             Dim tableName, sql As String
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             sql = Localization3.ResourceLookup.GetString(62560) & key & Localization3.ResourceLookup.GetString(63586)
             tableName = Localization3.ResourceLookup.GetString(14102)
             dt = FillDataTable(sql, tableName, conn)
@@ -266,7 +266,7 @@ Namespace DataAccess11
             Dim conn As MySql.Data.MySqlClient.MySqlConnection
             Dim dt As DataTable
             Dim tableName, sql As String
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             sql = Localization3.ResourceLookup.GetString(62872) & key & Localization3.ResourceLookup.GetString(63586)
             tableName = Localization3.ResourceLookup.GetString(14102)
             dt = FillDataTable(sql, tableName, conn)
@@ -303,7 +303,7 @@ Namespace DataAccess11
             Dim cmd As MySql.Data.MySqlClient.MySqlCommand
             Dim conn As MySql.Data.MySqlClient.MySqlConnection
             Dim sql As String
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             sql = Localization3.ResourceLookup.GetString(64292) & key & Localization3.ResourceLookup.GetString(4328)
             cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
             reader = cmd.ExecuteReader
@@ -324,7 +324,7 @@ Namespace DataAccess11
             Dim sql As String, reader As MySql.Data.MySqlClient.MySqlDataReader = Nothing
             Dim record As New z.ChartDataRecord
             Try
-                conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+                conn = Application2.AppState.ddt.GetFirstValue()
                 sql = String.Concat(New String() {Localization3.ResourceLookup.GetString(64412), Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046)), Localization3.ResourceLookup.GetString(16446), Format(CType(endPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046)), Localization3.ResourceLookup.GetString(18108), key, Localization3.ResourceLookup.GetString(64554)})
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader
@@ -352,7 +352,7 @@ Namespace DataAccess11
             record.Label = key
             record.CreatedAt = QueryLatestDate(key)
             Try
-                conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+                conn = Application2.AppState.ddt.GetFirstValue()
                 sql = Localization3.ResourceLookup.GetString(63244) & key & Localization3.ResourceLookup.GetString(63586)
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader
@@ -379,7 +379,7 @@ Namespace DataAccess11
             Dim found As Boolean, sql As String
             Dim result As DateTime
             Try
-                conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+                conn = Application2.AppState.ddt.GetFirstValue()
                 sql = Localization3.ResourceLookup.GetString(64618) & key & Localization3.ResourceLookup.GetString(4328)
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader
@@ -414,7 +414,7 @@ Namespace DataAccess11
             parameters(0) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19640), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             parameters(1) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19676), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             values = parameters
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
             hasParameters = (values IsNot Nothing)
             If hasParameters Then
@@ -439,7 +439,7 @@ Namespace DataAccess11
             parameters(0) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19640), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             parameters(1) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19676), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             values = parameters
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
             hasParameters = (values IsNot Nothing)
             If hasParameters Then
@@ -464,7 +464,7 @@ Namespace DataAccess11
             parameters(0) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19640), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             parameters(1) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19676), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             values = parameters
-            conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+            conn = Application2.AppState.ddt.GetFirstValue()
             cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
             hasParameters = (values IsNot Nothing)
             If hasParameters Then
@@ -513,7 +513,7 @@ Namespace DataAccess11
                 parameters(23) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19714), MySql.Data.MySqlClient.MySqlDbType.DateTime)
                 parameters(24) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19728), MySql.Data.MySqlClient.MySqlDbType.VarChar)
                 values = parameters
-                conn = Application2.AppState.ConnectionSettings.GetFirstValue()
+                conn = Application2.AppState.ddt.GetFirstValue()
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
                 hasParameters = (values IsNot Nothing)
                 If hasParameters Then

@@ -357,7 +357,7 @@ Namespace DataAccess2
 #Region "数据读取"
         Public Shared Function ReadRecord(ByVal suffix As Object) As dk.DataRecord
             Dim rec As New dk.DataRecord()
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(20468) & CStr(suffix) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -388,7 +388,7 @@ Namespace DataAccess2
                 tooltip = GetLocalizedText(16332)
             End If
             Dim item As New cd.ExportItem()
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(20660) & CStr(code) & GetLocalizedText(20810) & CStr(footer) & GetLocalizedText(20834) & CStr(tooltip) & GetLocalizedText(20860)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -413,7 +413,7 @@ Namespace DataAccess2
 
         Public Shared Function LoadRateInfo(ByVal code As Object, ByVal area As Object) As Calibration.Calibrator
             Dim rateRow As New Calibration.Calibrator()
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(20916) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -434,7 +434,7 @@ Namespace DataAccess2
 
         Public Shared Function LoadTermInfo(ByVal code As Object, ByVal area As Object) As App.Defaults.DefaultValues
             Dim termRow As New App.Defaults.DefaultValues()
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(21032) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -453,7 +453,7 @@ Namespace DataAccess2
 
         Public Shared Function LoadScheduleInfo(ByVal code As Object, ByVal area As Object) As Controls.InitState
             Dim scheduleRow As New Controls.InitState()
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(21128) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -477,7 +477,7 @@ Namespace DataAccess2
 
         Public Shared Function LoadDetailInfo(ByVal code As Object, ByVal area As Object, ByVal weight As Double) As cq.DetailInfo
             Dim detailRow As New cq.DetailInfo()
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(21278) & CStr(weight) & GetLocalizedText(21430) & CStr(weight) & GetLocalizedText(21456) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -502,7 +502,7 @@ Namespace DataAccess2
 
         Public Shared Function LoadItemInfo(ByVal code As Object, ByVal weight As Double) As App.State.SessionState
             Dim item As New App.State.SessionState()
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(21484) & CStr(code) & GetLocalizedText(21608) & CStr(weight) & GetLocalizedText(21430) & CStr(weight)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -522,7 +522,7 @@ Namespace DataAccess2
         End Function
 
         Public Shared Function LoadItems(ByVal code As Object, ByVal weight As Double, ByRef items() As App.State.SessionState) As Boolean
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(21484) & CStr(code) & GetLocalizedText(21608) & CStr(weight)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -548,7 +548,7 @@ Namespace DataAccess2
         End Function
 
         Public Shared Function FillKeyArray(ByRef keys() As String, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(16340) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -568,7 +568,7 @@ Namespace DataAccess2
         End Function
 
         Public Shared Function FillParameterArray(ByVal category As Object, ByRef values() As String, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(16472) & CStr(category) & GetLocalizedText(16574) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -588,7 +588,7 @@ Namespace DataAccess2
         End Function
 
         Public Shared Function FillNameArray(ByRef names() As String, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(21634) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -608,42 +608,42 @@ Namespace DataAccess2
         End Function
 
         Public Shared Function LoadTable(ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(16620) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
 
         Public Shared Function LoadTableById(ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(21740) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
 
         Public Shared Function LoadReportTable(ByVal category As Object, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(16944) & CStr(category) & GetLocalizedText(17252) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
 
         Public Shared Function LoadSummaryTable(ByVal category As Object, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(17296) & CStr(category) & GetLocalizedText(16574) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
 
         Public Shared Function LoadDetailTable(ByVal category As Object, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(16944) & CStr(category) & GetLocalizedText(22064) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
 
         Public Shared Function LoadTableByName(ByVal code As Object) As DataTable
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(22108) & CStr(code) & GetLocalizedText(4328)
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
@@ -670,7 +670,7 @@ Namespace DataAccess2
             Dim reader As MySqlDataReader = Nothing
             Dim result As New z.ChartDataRecord()
             Try
-                Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+                Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
                 Dim sql As String = GetLocalizedText(17970) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
                 Dim cmd As New MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader()
@@ -695,7 +695,7 @@ Namespace DataAccess2
             Dim reader As MySqlDataReader = Nothing
             Dim result As New z.ChartDataRecord()
             Try
-                Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+                Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
                 Dim sql As String = GetLocalizedText(22438) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
                 Dim cmd As New MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader()
@@ -721,7 +721,7 @@ Namespace DataAccess2
         Public Shared Function InsertRecord(ByVal code As Object, ByVal value As Object, ByVal category As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
             Dim sql As String = GetLocalizedText(22580) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
             Dim sqlParams As MySqlParameter() = {New MySqlParameter(GetLocalizedText(19518), MySqlDbType.VarChar)}
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
             If sqlParams IsNot Nothing Then
                 cmd.Parameters.AddRange(sqlParams)
@@ -737,7 +737,7 @@ Namespace DataAccess2
         Public Shared Function UpdateRecord(ByVal code As Object, ByVal value As Object, ByVal category As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
             Dim sql As String = GetLocalizedText(22684) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
             Dim sqlParams As MySqlParameter() = {New MySqlParameter(GetLocalizedText(19518), MySqlDbType.VarChar)}
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
             If sqlParams IsNot Nothing Then
                 cmd.Parameters.AddRange(sqlParams)
@@ -752,7 +752,7 @@ Namespace DataAccess2
 
         Public Shared Function DeleteRecord(ByVal code As Object, ByVal category As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
             Dim sql As String = GetLocalizedText(22788) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
             If cmd.ExecuteNonQuery() > 0 Then
                 Return True
@@ -763,7 +763,7 @@ Namespace DataAccess2
 
         Public Shared Function InsertItem(ByVal code As Object, ByVal category As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
             Dim sql As String = GetLocalizedText(22894) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
             If cmd.ExecuteNonQuery() > 0 Then
                 Return True
@@ -774,7 +774,7 @@ Namespace DataAccess2
 
         Public Shared Function RowExists(ByVal code As Object) As Boolean
             Dim sql As String = GetLocalizedText(23000) & CStr(code) & GetLocalizedText(4328)
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
             If cmd.ExecuteNonQuery() > 0 Then
                 Return True
@@ -784,7 +784,7 @@ Namespace DataAccess2
         End Function
 
         Public Shared Function HasRecord(ByVal code As Object) As Boolean
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = GetLocalizedText(23114) & CStr(code) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
@@ -827,7 +827,7 @@ Namespace DataAccess2
                 New MySqlParameter(GetLocalizedText(19714), MySqlDbType.DateTime),
                 New MySqlParameter(GetLocalizedText(19728), MySqlDbType.VarChar)
             }
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
             If sqlParams IsNot Nothing Then
                 cmd.Parameters.AddRange(sqlParams)
@@ -871,7 +871,7 @@ Namespace DataAccess2
                 New MySqlParameter(GetLocalizedText(19490), MySqlDbType.Decimal),
                 New MySqlParameter(GetLocalizedText(19500), MySqlDbType.VarChar)
             }
-            Dim conn As MySqlConnection = aa.AppState.ddt.GetFirstValue()
+            Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
             If sqlParams IsNot Nothing Then
                 cmd.Parameters.AddRange(sqlParams)
@@ -887,7 +887,7 @@ Namespace DataAccess2
 #End Region
 
         Friend Shared Function GetLocalizedText(ByVal id As Integer) As String
-            Return CStr(fw.ResourceLookup.GetString(id))
+            Return CStr(Localization3.ResourceLookup.GetString(id))
         End Function
 
     End Class

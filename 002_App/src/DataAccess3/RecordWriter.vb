@@ -39,7 +39,7 @@ Namespace DataAccess3
             Parameters(16) = New MySql.Data.MySqlClient.MySqlParameter(CStr(GetLabel(19690)), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             ' The first stored connection setting is cast directly; a value that is not a
             ' MySqlConnection throws here.
-            Dim Conn As MySql.Data.MySqlClient.MySqlConnection = CType(Application2.AppState.ConnectionSettings.GetFirstValue(), MySql.Data.MySqlClient.MySqlConnection)
+            Dim Conn As MySql.Data.MySqlClient.MySqlConnection = CType(Application2.AppState.ddt.GetFirstValue(), MySql.Data.MySqlClient.MySqlConnection)
             Dim Cmd As New MySql.Data.MySqlClient.MySqlCommand(TmpSql, Conn)            'MySql查询
             Dim LcPar As Boolean = Not (Parameters Is Nothing)
             If LcPar Then

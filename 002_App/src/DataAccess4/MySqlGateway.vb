@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 Namespace DataAccess4
     ''' <summary>
     ''' Shared gateway whose methods all run on the connection returned by
-    ''' AppState.ConnectionSource.GetFirstValue(). Only FillDataTable's adapter opens a closed
+    ''' AppState.ddt.GetFirstValue(). Only FillDataTable's adapter opens a closed
     ''' connection, so every other method needs that connection already open. No method closes it.
     ''' Values pasted into SQL go through SqlText, and ids go through CStr.
     ''' </summary>
@@ -20,7 +20,7 @@ Namespace DataAccess4
             Dim result As Boolean
             Dim index As Long
             Dim sql As String
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             sql = CStr(Localization3.ResourceLookup.GetString(38934))
             command = New MySqlCommand(sql, connection)
             ' The reader is closed in both branches because the shared connection accepts no
@@ -58,7 +58,7 @@ Namespace DataAccess4
             Dim result As Boolean
             Dim index As Long
             Dim sql As String
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             sql = CStr(Localization3.ResourceLookup.GetString(39342)) & SqlText(filter) & CStr(Localization3.ResourceLookup.GetString(37556))
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -87,7 +87,7 @@ Namespace DataAccess4
             Dim table As DataTable
             Dim tableName As String
             Dim sql As String
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             sql = CStr(Localization3.ResourceLookup.GetString(39450)) & SqlText(name) & CStr(Localization3.ResourceLookup.GetString(4328))
             tableName = CStr(Localization3.ResourceLookup.GetString(14102))
             table = FillDataTable(sql, tableName, connection)
@@ -99,7 +99,7 @@ Namespace DataAccess4
             Dim table As DataTable
             Dim tableName As String
             Dim sql As String
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             sql = CStr(Localization3.ResourceLookup.GetString(39546)) & SqlText(value) & CStr(Localization3.ResourceLookup.GetString(37556))
             tableName = CStr(Localization3.ResourceLookup.GetString(14102))
             table = FillDataTable(sql, tableName, connection)
@@ -148,7 +148,7 @@ Namespace DataAccess4
             Dim result As Boolean
             Dim sql As String
             Dim found As Boolean
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             sql = CStr(Localization3.ResourceLookup.GetString(39654)) & CStr(id)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -171,7 +171,7 @@ Namespace DataAccess4
             Dim result As Boolean
             Dim sql As String
             Dim found As Boolean
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             sql = CStr(Localization3.ResourceLookup.GetString(39718)) & SqlText(name) & CStr(Localization3.ResourceLookup.GetString(4328))
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -198,7 +198,7 @@ Namespace DataAccess4
             Dim sql As String
             Dim parts() As String
             Dim found As Boolean
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             ' The five parts alternate between fixed fragments and escaped values, giving
             ' fragment, first value, fragment, second value, fragment.
             ReDim parts(4)
@@ -233,7 +233,7 @@ Namespace DataAccess4
             Dim sql As String
             Dim found As Boolean
             record = New App.Defaults.DefaultValues
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             sql = CStr(Localization3.ResourceLookup.GetString(39868)) & SqlText(name) & CStr(Localization3.ResourceLookup.GetString(4328))
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -274,7 +274,7 @@ Namespace DataAccess4
             newParameters(1) = New MySqlParameter(CStr(Localization3.ResourceLookup.GetString(38288)), MySqlDbType.VarChar)
             newParameters(2) = New MySqlParameter(CStr(Localization3.ResourceLookup.GetString(19490)), MySqlDbType.Decimal)
             parameters = newParameters
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             command = New MySqlCommand(sql, connection)
             hasParameters = Not (parameters Is Nothing)
             If hasParameters Then
@@ -315,7 +315,7 @@ Namespace DataAccess4
             newParameters(1) = New MySqlParameter(CStr(Localization3.ResourceLookup.GetString(38288)), MySqlDbType.VarChar)
             newParameters(2) = New MySqlParameter(CStr(Localization3.ResourceLookup.GetString(19490)), MySqlDbType.Decimal)
             parameters = newParameters
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             command = New MySqlCommand(sql, connection)
             hasParameters = Not (parameters Is Nothing)
             If hasParameters Then
@@ -344,7 +344,7 @@ Namespace DataAccess4
             newParameters(1) = New MySqlParameter(CStr(Localization3.ResourceLookup.GetString(38288)), MySqlDbType.VarChar)
             newParameters(2) = New MySqlParameter(CStr(Localization3.ResourceLookup.GetString(19490)), MySqlDbType.Decimal)
             parameters = newParameters
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             command = New MySqlCommand(sql, connection)
             hasParameters = Not (parameters Is Nothing)
             If hasParameters Then
@@ -368,7 +368,7 @@ Namespace DataAccess4
             Dim connection As MySqlConnection
             Dim sql As String
             sql = CStr(Localization3.ResourceLookup.GetString(40324)) & SqlText(name) & CStr(Localization3.ResourceLookup.GetString(4328))
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             command = New MySqlCommand(sql, connection)
             If command.ExecuteNonQuery() > 0 Then
                 Return True
@@ -392,7 +392,7 @@ Namespace DataAccess4
             parts(3) = SqlText(secondValue)
             parts(4) = CStr(Localization3.ResourceLookup.GetString(4328))
             sql = String.Concat(parts)
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             command = New MySqlCommand(sql, connection)
             If command.ExecuteNonQuery() > 0 Then
                 Return True
@@ -405,7 +405,7 @@ Namespace DataAccess4
             Dim connection As MySqlConnection
             Dim sql As String
             sql = CStr(Localization3.ResourceLookup.GetString(40384)) & SqlText(name) & CStr(Localization3.ResourceLookup.GetString(4328))
-            connection = CType(Application2.AppState.ConnectionSource.GetFirstValue(), MySqlConnection)
+            connection = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
             command = New MySqlCommand(sql, connection)
             If command.ExecuteNonQuery() > 0 Then
                 Return True

@@ -4,7 +4,7 @@ Imports Telemetry
 
 Namespace DataAccess6
 ''' <summary>
-''' Every method takes its connection from Application2.AppState.Settings.GetFirstValue() and never
+''' Every method takes its connection from Application2.AppState.ddt.GetFirstValue() and never
 ''' opens, closes or disposes it, so that connection must already be open before any of these calls.
 ''' </summary>
 Class DatabaseGateway
@@ -15,7 +15,7 @@ Class DatabaseGateway
     ''' </summary>
     Public Shared Function FillStringColumn(ByRef items As String()) As Boolean
         Dim mycmd As MySqlCommand
-        Dim con As MySqlConnection = Application2.AppState.Settings.GetFirstValue()
+        Dim con As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
         Dim sql As String
         Dim myrader As MySqlDataReader
 
@@ -49,7 +49,7 @@ Class DatabaseGateway
     End Function
     Public Shared Function FillStringsFromQuery(ByRef items As String(), id As Object) As Boolean
         Dim mycmd As MySqlCommand
-        Dim con As MySqlConnection = Application2.AppState.Settings.GetFirstValue()
+        Dim con As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
         Dim sql As String
         Dim myrader As MySqlDataReader
         Dim x As Long
@@ -78,14 +78,14 @@ Class DatabaseGateway
     End Function
     Public Shared Function GetDataTableByKey(key As Object) As DataTable
         Dim sql As String
-        Dim con As MySqlConnection = Application2.AppState.Settings.GetFirstValue()
+        Dim con As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
         ' The key is concatenated into the SQL text rather than bound, so it is escaped first.
         sql = ResourceLookup.GetString(43564) & MySqlHelper.EscapeString(Convert.ToString(key)) & ResourceLookup.GetString(4328)
         GetDataTableByKey = FillDataTable(sql, "salesguide", con)
     End Function
     Public Shared Function GetDataTable(id As Object) As DataTable
         Dim sql As String
-        Dim con As MySqlConnection = Application2.AppState.Settings.GetFirstValue()
+        Dim con As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
         ' ancestorID is compared as a quoted string literal, so the id is escaped before it is
         ' placed inside the quotes.
         sql = "select * from salesguide where ancestorID = '" & MySqlHelper.EscapeString(Convert.ToString(id)) & "'"
@@ -121,7 +121,7 @@ Class DatabaseGateway
     End Function
     Public Shared Function ExistsById(id As Long) As Boolean
         Dim mycmd As MySqlCommand
-        Dim con As MySqlConnection = Application2.AppState.Settings.GetFirstValue()
+        Dim con As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
         Dim sql As String
         Dim myrader As MySqlDataReader
 
@@ -140,7 +140,7 @@ Class DatabaseGateway
     End Function
     Public Shared Function HasRecordsByKey(key As Object) As Boolean
         Dim mycmd As MySqlCommand
-        Dim con As MySqlConnection = Application2.AppState.Settings.GetFirstValue()
+        Dim con As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
         Dim sql As String
         Dim myrader As MySqlDataReader
 
@@ -157,7 +157,7 @@ Class DatabaseGateway
     End Function
     Public Shared Function InsertRecordText(key As Object, value1 As Double, value2 As Double, note As Object) As Boolean
         Dim mycmd As MySqlCommand
-        Dim con As MySqlConnection = Application2.AppState.Settings.GetFirstValue()
+        Dim con As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
         Dim sql As String
         Dim myrader As MySqlDataReader
 
@@ -182,7 +182,7 @@ Class DatabaseGateway
     Public Shared Function LoadRecord(id As Long) As SampleState
         Dim mycmd As MySqlCommand
         Dim record As New SampleState
-        Dim con As MySqlConnection = Application2.AppState.Settings.GetFirstValue()
+        Dim con As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
         Dim sql As String
         Dim myrader As MySqlDataReader
 
@@ -220,7 +220,7 @@ Class DatabaseGateway
             New MySqlParameter(ResourceLookup.GetString(19456), MySqlDbType.VarChar),
             New MySqlParameter(ResourceLookup.GetString(44386), MySqlDbType.VarChar),
             New MySqlParameter(ResourceLookup.GetString(44400), MySqlDbType.Decimal)}
-        con = Application2.AppState.Settings.GetFirstValue()
+        con = Application2.AppState.ddt.GetFirstValue()
         mycmd = New MySqlCommand(sql, con)
         If parameters IsNot Nothing Then
             mycmd.Parameters.AddRange(parameters)
@@ -254,7 +254,7 @@ Class DatabaseGateway
             New MySqlParameter(ResourceLookup.GetString(19456), MySqlDbType.VarChar),
             New MySqlParameter(ResourceLookup.GetString(44386), MySqlDbType.VarChar),
             New MySqlParameter(ResourceLookup.GetString(44400), MySqlDbType.Decimal)}
-        con = Application2.AppState.Settings.GetFirstValue()
+        con = Application2.AppState.ddt.GetFirstValue()
         mycmd = New MySqlCommand(sql, con)
         If parameters IsNot Nothing Then
             mycmd.Parameters.AddRange(parameters)
@@ -286,7 +286,7 @@ Class DatabaseGateway
             New MySqlParameter(ResourceLookup.GetString(19456), MySqlDbType.VarChar),
             New MySqlParameter(ResourceLookup.GetString(44386), MySqlDbType.VarChar),
             New MySqlParameter(ResourceLookup.GetString(44400), MySqlDbType.Decimal)}
-        con = Application2.AppState.Settings.GetFirstValue()
+        con = Application2.AppState.ddt.GetFirstValue()
         mycmd = New MySqlCommand(sql, con)
         If parameters IsNot Nothing Then
             mycmd.Parameters.AddRange(parameters)
@@ -313,7 +313,7 @@ Class DatabaseGateway
         Dim sql As String
 
         sql = ResourceLookup.GetString(44804) & MySqlHelper.EscapeString(Convert.ToString(key)) & ResourceLookup.GetString(4328)
-        con = Application2.AppState.Settings.GetFirstValue()
+        con = Application2.AppState.ddt.GetFirstValue()
         mycmd = New MySqlCommand(sql, con)
         If mycmd.ExecuteNonQuery > 0 Then
             Return True
@@ -327,7 +327,7 @@ Class DatabaseGateway
         Dim sql As String
 
         sql = ResourceLookup.GetString(44862) & MySqlHelper.EscapeString(Convert.ToString(key)) & ResourceLookup.GetString(43974) & value1 & ResourceLookup.GetString(44000) & value2 & ResourceLookup.GetString(44024) & MySqlHelper.EscapeString(Convert.ToString(note)) & ResourceLookup.GetString(4328)
-        con = Application2.AppState.Settings.GetFirstValue()
+        con = Application2.AppState.ddt.GetFirstValue()
         mycmd = New MySqlCommand(sql, con)
         If mycmd.ExecuteNonQuery > 0 Then
             Return True
@@ -342,7 +342,7 @@ Class DatabaseGateway
 
         ' Returns False rather than failing when the key matches no row.
         sql = ResourceLookup.GetString(44862) & MySqlHelper.EscapeString(Convert.ToString(key)) & ResourceLookup.GetString(4328)
-        con = Application2.AppState.Settings.GetFirstValue()
+        con = Application2.AppState.ddt.GetFirstValue()
         mycmd = New MySqlCommand(sql, con)
         If mycmd.ExecuteNonQuery > 0 Then
             Return True

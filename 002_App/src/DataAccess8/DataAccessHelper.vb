@@ -25,7 +25,7 @@ Friend Class DataAccessHelper
         Dim 数据库连接器 As MySqlConnection
         Dim 查询字符串 As String
 
-        数据库连接器 = CType(AppState.ConnectionProvider.GetFirstValue(), MySqlConnection)
+        数据库连接器 = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         查询字符串 = ResourceLookup.GetString(51442)
         查询 = New MySqlCommand(查询字符串, 数据库连接器)
         数据表读取器 = 查询.ExecuteReader()
@@ -59,7 +59,7 @@ Friend Class DataAccessHelper
         Dim 数据库连接器 As MySqlConnection
         Dim 查询字符串 As String
 
-        数据库连接器 = CType(AppState.ConnectionProvider.GetFirstValue(), MySqlConnection)
+        数据库连接器 = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         查询字符串 = ResourceLookup.GetString(51714) & 转义文本(参数1) & ResourceLookup.GetString(51776) & 转义文本(参数2) & ResourceLookup.GetString(4328)
         查询 = New MySqlCommand(查询字符串, 数据库连接器)
         数据表读取器 = 查询.ExecuteReader()
@@ -81,7 +81,7 @@ Friend Class DataAccessHelper
         Dim 数据库连接器 As MySqlConnection
         Dim 查询字符串 As String
 
-        数据库连接器 = CType(AppState.ConnectionProvider.GetFirstValue(), MySqlConnection)
+        数据库连接器 = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         查询字符串 = ResourceLookup.GetString(51714) & 转义文本(参数1) & ResourceLookup.GetString(51798) & 转义文本(参数2) & ResourceLookup.GetString(4328)
         查询 = New MySqlCommand(查询字符串, 数据库连接器)
         数据表读取器 = 查询.ExecuteReader()
@@ -102,7 +102,7 @@ Friend Class DataAccessHelper
         Dim 数据库连接器 As MySqlConnection
         Dim 查询字符串 As String
 
-        数据库连接器 = CType(AppState.ConnectionProvider.GetFirstValue(), MySqlConnection)
+        数据库连接器 = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         查询字符串 = ResourceLookup.GetString(51822)
         查询 = New MySqlCommand(查询字符串, 数据库连接器)
         数据表读取器 = 查询.ExecuteReader()
@@ -124,12 +124,12 @@ Friend Class DataAccessHelper
         Dim 数据库连接器 As MySqlConnection
         Dim 查询字符串 As String
 
-        数据库连接器 = CType(AppState.ConnectionProvider.GetFirstValue(), MySqlConnection)
+        数据库连接器 = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         查询字符串 = ResourceLookup.GetString(51886) & 转义文本(参数1) & ResourceLookup.GetString(4328)
         查询 = New MySqlCommand(查询字符串, 数据库连接器)
         数据表读取器 = 查询.ExecuteReader()
         ' The reader is closed on both branches because the connection comes from
-        ' AppState.ConnectionProvider and is reused. Connector/NET allows only one open reader per
+        ' AppState.ddt and is reused. Connector/NET allows only one open reader per
         ' connection.
         If 数据表读取器.Read() Then
             数据表读取器.Close()
@@ -162,7 +162,7 @@ Friend Class DataAccessHelper
         参数数组(5) = New MySqlParameter(ResourceLookup.GetString(52184), MySqlDbType.VarChar)
         参数数组(6) = New MySqlParameter(ResourceLookup.GetString(52194), MySqlDbType.VarChar)
         查询参数 = 参数数组
-        数据库连接器 = CType(AppState.ConnectionProvider.GetFirstValue(), MySqlConnection)
+        数据库连接器 = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         查询 = New MySqlCommand(查询字符串, 数据库连接器)
         If 查询参数 IsNot Nothing Then
             查询.Parameters.AddRange(查询参数)
@@ -199,7 +199,7 @@ Friend Class DataAccessHelper
         参数数组(2) = New MySqlParameter(ResourceLookup.GetString(52152), MySqlDbType.VarChar)
         参数数组(3) = New MySqlParameter(ResourceLookup.GetString(52194), MySqlDbType.VarChar)
         查询参数 = 参数数组
-        数据库连接器 = CType(AppState.ConnectionProvider.GetFirstValue(), MySqlConnection)
+        数据库连接器 = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         查询 = New MySqlCommand(查询字符串, 数据库连接器)
         If 查询参数 IsNot Nothing Then
             查询.Parameters.AddRange(查询参数)
@@ -229,7 +229,7 @@ Friend Class DataAccessHelper
         参数数组 = New MySqlParameter(0) {}
         参数数组(0) = New MySqlParameter(ResourceLookup.GetString(52184), MySqlDbType.VarChar)
         查询参数 = 参数数组
-        数据库连接器 = CType(AppState.ConnectionProvider.GetFirstValue(), MySqlConnection)
+        数据库连接器 = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         查询 = New MySqlCommand(查询字符串, 数据库连接器)
         If 查询参数 IsNot Nothing Then
             查询.Parameters.AddRange(查询参数)
@@ -250,7 +250,7 @@ Friend Class DataAccessHelper
         Dim 查询字符串 As String
 
         查询字符串 = ResourceLookup.GetString(52398) & 转义文本(参数1) & ResourceLookup.GetString(51798) & 转义文本(参数2) & ResourceLookup.GetString(4328)
-        数据库连接器 = CType(AppState.ConnectionProvider.GetFirstValue(), MySqlConnection)
+        数据库连接器 = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         查询 = New MySqlCommand(查询字符串, 数据库连接器)
         If 查询.ExecuteNonQuery() > 0 Then
             Return True

@@ -18,7 +18,7 @@ Namespace DataAccess9
             Dim sql As String
             Dim hasData As Boolean
 
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             sql = ResourceLookup.GetString(57678)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -53,7 +53,7 @@ Namespace DataAccess9
             Dim sql As String
             Dim hasData As Boolean
 
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             sql = ResourceLookup.GetString(57728)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -86,7 +86,7 @@ Namespace DataAccess9
             Dim sql As String
             Dim hasData As Boolean
 
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             sql = ResourceLookup.GetString(57772) & condition & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -116,7 +116,7 @@ Namespace DataAccess9
             Dim table As DataTable
             Dim tableName, sql As String
 
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             sql = ResourceLookup.GetString(57842) & Format(CType(startPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(16446) & Format(CType(endPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(4328)
             tableName = ResourceLookup.GetString(14102)
             table = FillDataTable(sql, tableName, connection)
@@ -157,7 +157,7 @@ Namespace DataAccess9
             Dim sql As String
             Dim hasRow As Boolean
 
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             sql = ResourceLookup.GetString(57982) & firstValue & ResourceLookup.GetString(51776) & secondValue & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -181,7 +181,7 @@ Namespace DataAccess9
             Dim hasRow As Boolean
 
             record = New Startup.StartupState
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             sql = ResourceLookup.GetString(58048) & key & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -213,7 +213,7 @@ Namespace DataAccess9
             Dim result, sql As String
             Dim hasRow As Boolean
 
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             sql = ResourceLookup.GetString(58172) & key & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -237,7 +237,7 @@ Namespace DataAccess9
             Dim sql, result As String
             Dim hasRow As Boolean
 
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             sql = ResourceLookup.GetString(58238) & key & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
@@ -272,7 +272,7 @@ Namespace DataAccess9
                 New MySqlParameter(ResourceLookup.GetString(56680), MySqlDbType.VarChar),
                 New MySqlParameter(ResourceLookup.GetString(52194), MySqlDbType.VarChar)}
 
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             command = New MySqlCommand(sql, connection)
 
             hasParameters = Not (parameters Is Nothing)
@@ -314,7 +314,7 @@ Namespace DataAccess9
                 New MySqlParameter(ResourceLookup.GetString(56680), MySqlDbType.VarChar),
                 New MySqlParameter(ResourceLookup.GetString(52194), MySqlDbType.VarChar)}
 
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             command = New MySqlCommand(sql, connection)
 
             hasParameters = Not (parameters Is Nothing)
@@ -344,7 +344,7 @@ Namespace DataAccess9
             Dim sql As String
 
             sql = ResourceLookup.GetString(58750) & key & ResourceLookup.GetString(4328)
-            connection = AppState.DatabaseConnection.GetFirstValue()
+            connection = AppState.ddt.GetFirstValue()
             command = New MySqlCommand(sql, connection)
 
             If command.ExecuteNonQuery() > 0 Then

@@ -14,7 +14,7 @@ Namespace DataExport2
             Dim extension As String
 
             permission = ""
-            Application2.AppState.dfi(permission)
+            Application2.AppState.GetState(permission)
             ' Export proceeds only when the permission string from dfi equals resource 3298;
             ' otherwise the message form is shown and False is returned without setting the error
             ' text.

@@ -8,7 +8,7 @@ Namespace Database
     Friend Class DatabaseHelper
 
         Public Shared Function ReadRecordValues(ByRef values As String(), ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
-            Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+            Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim parts As String() = New String(4) {}
             parts(0) = CStr(ResourceLookup.GetString(28642))
             parts(1) = Format(CType(startPicker, DateTimePicker).Value, CStr(ResourceLookup.GetString(16046)))
@@ -34,7 +34,7 @@ Namespace Database
         End Function
 
         Public Shared Function FetchRecordValues(ByVal key As Object, ByRef values As String(), ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
-            Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+            Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim parts As String() = New String(6) {}
             parts(0) = CStr(ResourceLookup.GetString(28752))
             parts(1) = DirectCast(key, String)
@@ -62,7 +62,7 @@ Namespace Database
         End Function
 
         Public Shared Function ReadStringRows(ByRef values As String()) As Boolean
-            Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+            Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim sql As String = CStr(ResourceLookup.GetString(28904))
             Dim command As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = command.ExecuteReader()
@@ -82,7 +82,7 @@ Namespace Database
         End Function
 
         Public Shared Function QueryTable(ByVal key As Object) As DataTable
-            Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+            Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim sql As String = CStr(ResourceLookup.GetString(28968)) & DirectCast(key, String) & CStr(ResourceLookup.GetString(4328))
             Dim name As String = CStr(ResourceLookup.GetString(14102))
             Dim dt As DataTable = FillDataTable(sql, name, conn)
@@ -90,7 +90,7 @@ Namespace Database
         End Function
 
         Public Shared Function LoadTable(ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
-            Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+            Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim parts As String() = New String(4) {}
             parts(0) = CStr(ResourceLookup.GetString(29280))
             parts(1) = Format(CType(startPicker, DateTimePicker).Value, CStr(ResourceLookup.GetString(16046)))
@@ -104,7 +104,7 @@ Namespace Database
         End Function
 
         Public Shared Function LoadAllTable() As DataTable
-            Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+            Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim sql As String = CStr(ResourceLookup.GetString(29604))
             Dim name As String = CStr(ResourceLookup.GetString(14102))
             Dim dt As DataTable = FillDataTable(sql, name, conn)
@@ -112,7 +112,7 @@ Namespace Database
         End Function
 
         Public Shared Function QueryTableByKey(ByVal key As Object) As DataTable
-            Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+            Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim sql As String = CStr(ResourceLookup.GetString(29876)) & DirectCast(key, String) & CStr(ResourceLookup.GetString(29562))
             Dim name As String = CStr(ResourceLookup.GetString(14102))
             Dim dt As DataTable = FillDataTable(sql, name, conn)
@@ -120,7 +120,7 @@ Namespace Database
         End Function
 
         Public Shared Function LoadFilteredTable(ByVal key As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
-            Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+            Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim parts As String() = New String(6) {}
             parts(0) = CStr(ResourceLookup.GetString(29876))
             parts(1) = DirectCast(key, String)
@@ -136,7 +136,7 @@ Namespace Database
         End Function
 
         Public Shared Function SearchTable(ByVal key As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
-            Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+            Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim parts As String() = New String(6) {}
             parts(0) = CStr(ResourceLookup.GetString(30186))
             parts(1) = DirectCast(key, String)
@@ -174,7 +174,7 @@ Namespace Database
             Dim reader As MySqlDataReader = Nothing
             Dim result As New Vector3()
             Try
-                Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+                Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
                 Dim parts As String() = New String(6) {}
                 parts(0) = CStr(ResourceLookup.GetString(30460))
                 parts(1) = Format(CType(startPicker, DateTimePicker).Value, CStr(ResourceLookup.GetString(16046)))
@@ -208,7 +208,7 @@ Namespace Database
             Dim reader As MySqlDataReader = Nothing
             Dim result As New Vector3()
             Try
-                Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+                Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
                 Dim sql As String = CStr(ResourceLookup.GetString(30644)) & DirectCast(key, String) & CStr(ResourceLookup.GetString(4328))
                 Dim command As New MySqlCommand(sql, conn)
                 reader = command.ExecuteReader()
@@ -252,7 +252,7 @@ Namespace Database
             parameters(15) = New MySqlParameter(CStr(ResourceLookup.GetString(31492)), MySqlDbType.VarString)
             parameters(16) = New MySqlParameter(CStr(ResourceLookup.GetString(19690)), MySqlDbType.VarString)
             Dim values As MySqlParameter() = parameters
-            Dim conn As MySqlConnection = CType(AppState.ConnectionSettings.GetFirstValue(), MySqlConnection)
+            Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim command As New MySqlCommand(sql, conn)
             If values IsNot Nothing Then
                 command.Parameters.AddRange(values)

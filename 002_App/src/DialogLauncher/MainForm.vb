@@ -24,18 +24,18 @@ Friend Class MainForm
     ''' </summary>
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgressChanged
-        RemoveHandler Application2.AppState.Events.ThemeChanged, AddressOf OnThemeChanged
+        RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf OnThemeChanged
     End Sub
 
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         AddHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgressChanged
         RefreshSettings()
-        AddHandler Application2.AppState.Events.ThemeChanged, AddressOf OnThemeChanged
+        AddHandler Application2.AppState.Events.StatusChanged, AddressOf OnThemeChanged
         ApplyBackground()
 
         ' Each tile is enabled only when HasPermission returns True for its resource key. These
         ' checks are the only place here that set Enabled, so they are applied once per load.
-        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25746), DirectCast(Application2.AppState.Workflow, WorkflowState).Note, DirectCast(Application2.AppState.Workflow, WorkflowState).IsReady) Then
+        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25746), DirectCast(Application2.AppState.dda, WorkflowState).Note, DirectCast(Application2.AppState.dda, WorkflowState).IsReady) Then
             Me.PngButtonLable1.Enabled = True
         Else
             Me.PngButtonLable1.Enabled = False
@@ -43,19 +43,19 @@ Friend Class MainForm
 
         ' Tile 3 opens the second dialog, so its key is checked here. Tile 2, checked next, opens
         ' the third dialog.
-        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25758), DirectCast(Application2.AppState.Workflow, WorkflowState).Note, DirectCast(Application2.AppState.Workflow, WorkflowState).IsReady) Then
+        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25758), DirectCast(Application2.AppState.dda, WorkflowState).Note, DirectCast(Application2.AppState.dda, WorkflowState).IsReady) Then
             Me.PngButtonLable3.Enabled = True
         Else
             Me.PngButtonLable3.Enabled = False
         End If
 
-        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25770), DirectCast(Application2.AppState.Workflow, WorkflowState).Note, DirectCast(Application2.AppState.Workflow, WorkflowState).IsReady) Then
+        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25770), DirectCast(Application2.AppState.dda, WorkflowState).Note, DirectCast(Application2.AppState.dda, WorkflowState).IsReady) Then
             Me.PngButtonLable2.Enabled = True
         Else
             Me.PngButtonLable2.Enabled = False
         End If
 
-        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25782), DirectCast(Application2.AppState.Workflow, WorkflowState).Note, DirectCast(Application2.AppState.Workflow, WorkflowState).IsReady) Then
+        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25782), DirectCast(Application2.AppState.dda, WorkflowState).Note, DirectCast(Application2.AppState.dda, WorkflowState).IsReady) Then
             Me.PngButtonLable4.Enabled = True
         Else
             Me.PngButtonLable4.Enabled = False

@@ -23,8 +23,8 @@ Partial Friend Class OptionsForm
     ''' Callers therefore only ever see OK or No.
     ''' </summary>
     Private Sub OnFormClosing(ByVal e As Object, ByVal o As System.Windows.Forms.FormClosingEventArgs)
-        AddChangedListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf RefreshLayout))
-        AddErrorListener(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf OnLoadFailed))
+        RemoveChangedListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf RefreshLayout))
+        RemoveErrorListener(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf OnLoadFailed))
         If DialogResult <> System.Windows.Forms.DialogResult.OK Then
             DialogResult = System.Windows.Forms.DialogResult.No
         End If
@@ -33,9 +33,9 @@ Partial Friend Class OptionsForm
     Private Sub OnFormLoad(ByVal e As Object, ByVal o As System.EventArgs)
         ' FixedSingle keeps the border from being resized by dragging its edges.
         FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
-        RemoveChangedListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf RefreshLayout))
+        AddChangedListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf RefreshLayout))
         RunPreviewStep(Me)
-        RemoveErrorListener(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf OnLoadFailed))
+        AddErrorListener(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf OnLoadFailed))
         RunCommitStep(Me)
         ApplyEditRequest(Me, _stateTwo)
     End Sub

@@ -30,8 +30,8 @@ Partial Class MainForm
     End Sub
 
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        AddHandler AppState.Events.CountChanged, AddressOf Hub_CountChanged
-        AddHandler AppState.Events.TextChanged, AddressOf Hub_TextChanged
+        RemoveHandler AppState.Events.ProgressChanged, AddressOf Hub_CountChanged
+        RemoveHandler AppState.Events.StatusChanged, AddressOf Hub_TextChanged
         ' Every close except the save path, including the title-bar button and Alt+F4, reports No
         ' to the caller.
         If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
@@ -41,9 +41,9 @@ Partial Class MainForm
 
     Private Sub Form1Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowBorderStyle = FormBorderStyle.FixedSingle
-        RemoveHandler AppState.Events.CountChanged, AddressOf Hub_CountChanged
+        AddHandler AppState.Events.ProgressChanged, AddressOf Hub_CountChanged
         HandleCount()
-        RemoveHandler AppState.Events.TextChanged, AddressOf Hub_TextChanged
+        AddHandler AppState.Events.StatusChanged, AddressOf Hub_TextChanged
         HandleText()
     End Sub
     Private Sub Hub_CountChanged(ByVal i As Integer)

@@ -12,7 +12,7 @@ Friend Partial Class ExistenceChecker
     Public Shared Function RecordExists(ByVal e As Object) As Boolean
         Dim command As MySqlCommand,connection As MySqlConnection,reader As MySqlDataReader,exists As Boolean,sql As String,hasRow As Boolean
 
-        connection=CType(GetConnection(Application2.AppState.ConnectionSettings),MySqlConnection)
+        connection=CType(GetConnection(Application2.AppState.ddt),MySqlConnection)
         Dim prefix As String=CType(LookupText(71684),String),suffix As String=CType(LookupText(4328),String)
         ' When the stored pieces wrap the value in matching quotes, drop one quote from each so
         ' @value stands bare; inside quotes MySQL would read it as literal text, not as a

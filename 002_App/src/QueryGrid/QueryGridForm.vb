@@ -3,9 +3,9 @@ Partial Class QueryGridForm
 
     Private Sub TJ_Load(ByVal e As Object, ByVal e1 As System.EventArgs) Handles MyBase.Load
         Me.MyProgress1.InitProgress(Me)
-        AddHandler Application2.AppState.Events.TongJiWanCheng, AddressOf NewTJ_TongJiWanCheng
+        AddHandler Application2.AppState.Events.ProgressChanged, AddressOf NewTJ_TongJiWanCheng
         Call NewTJ_TongJi()
-        AddHandler Application2.AppState.Events.TongJiMessage, AddressOf NewTJ_TongJiMessage
+        AddHandler Application2.AppState.Events.StatusChanged, AddressOf NewTJ_TongJiMessage
         Call Init()
     End Sub
 
@@ -14,8 +14,8 @@ Partial Class QueryGridForm
 
         ' The app-wide events would otherwise keep this closed form referenced and keep calling
         ' its handlers.
-        RemoveHandler Application2.AppState.Events.TongJiWanCheng, AddressOf NewTJ_TongJiWanCheng
-        RemoveHandler Application2.AppState.Events.TongJiMessage, AddressOf NewTJ_TongJiMessage
+        RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf NewTJ_TongJiWanCheng
+        RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf NewTJ_TongJiMessage
     End Sub
 
 

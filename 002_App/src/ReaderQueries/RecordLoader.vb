@@ -8,7 +8,7 @@ Friend Class RecordLoader
         Dim myReader As MySql.Data.MySqlClient.MySqlDataReader = Nothing
         Dim Testok As New SampleStats
         Try
-            Dim MySqlConn As MySql.Data.MySqlClient.MySqlConnection = AppState.DdtDatabase.GetFirstValue()
+            Dim MySqlConn As MySql.Data.MySqlClient.MySqlConnection = AppState.ddt.GetFirstValue()
             Dim SQL As String = ResourceLookup.GetString(35852) & DirectCast(AddCode, String) & ResourceLookup.GetString(22064) & Format(DirectCast(BeginPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(16446) & Format(DirectCast(EndPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(4328)
             Dim cmd As New MySql.Data.MySqlClient.MySqlCommand(SQL, MySqlConn)
             myReader = cmd.ExecuteReader()

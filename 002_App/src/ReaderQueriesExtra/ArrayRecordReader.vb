@@ -5,7 +5,7 @@ Imports Samples
 Namespace ReaderQueriesExtra
 Friend Class ArrayRecordReader
     Public Shared Function FillRows(ByRef MuArray() As String, BeginPicker As Object, EndPicker As Object) As Boolean
-        Dim MySqlConn As MySql.Data.MySqlClient.MySqlConnection = AppState.DdtDatabase.GetFirstValue()
+        Dim MySqlConn As MySql.Data.MySqlClient.MySqlConnection = AppState.ddt.GetFirstValue()
         Dim SQL As String
         SQL = ResourceLookup.GetString(21634) & Format(DirectCast(BeginPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(16446) & Format(DirectCast(EndPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(16464)
         Dim cmd As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(SQL, MySqlConn)
@@ -30,7 +30,7 @@ Friend Class ArrayRecordReader
         Dim myReader As MySql.Data.MySqlClient.MySqlDataReader = Nothing
         Dim Testok As New SampleStats
         Try
-            Dim MySqlConn As MySql.Data.MySqlClient.MySqlConnection = AppState.DdtDatabase.GetFirstValue()
+            Dim MySqlConn As MySql.Data.MySqlClient.MySqlConnection = AppState.ddt.GetFirstValue()
             Dim SQL As String = ResourceLookup.GetString(36004) & DirectCast(AddCode, String) & ResourceLookup.GetString(22064) & Format(DirectCast(BeginPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(16446) & Format(DirectCast(EndPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(4328)
             Dim cmd As New MySql.Data.MySqlClient.MySqlCommand(SQL, MySqlConn)
             myReader = cmd.ExecuteReader()

@@ -417,7 +417,7 @@ Partial Friend Class ListViewForm
 #Region "2 方法"
 
     Friend Shared Sub InitializeApplication()
-        fx.Bootstrapper.Initialize()
+        Startup2.Bootstrapper.Initialize()
     End Sub
 
     ''' <summary>
@@ -490,13 +490,6 @@ Partial Friend Class ListViewForm
     Friend Shared Sub DisposeForm(ByVal target As Object, ByVal disposing As Boolean)
         DirectCast(target, ListViewForm).Dispose(disposing)
     End Sub
-
-    ''' <summary>
-    ''' The token is resolved by fy.TypeResolver, and ResolveType then turns the handle into a Type.
-    ''' </summary>
-    Friend Shared Function GetTypeHandle(ByVal token As Integer) As RuntimeTypeHandle
-        Return fy.TypeResolver.ResolveHandle(token)
-    End Function
 
     Friend Shared Function ResolveType(ByVal handle As RuntimeTypeHandle) As Type
         Return Type.GetTypeFromHandle(handle)

@@ -52,15 +52,15 @@ Friend Class EntryForm
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' Removed here because Load adds them; otherwise the event source keeps this closed form
         ' alive and still calls into it.
-        RemoveHandler Application2.AppState.Events.Label_Handle_HDK, AddressOf ON_Label_Handle_HDK
-        RemoveHandler Application2.AppState.Events.Label_Handle, AddressOf ON_Label_Handle
+        RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf ON_Label_Handle_HDK
+        RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf ON_Label_Handle
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.WindowBorderStyle = FormBorderStyle.FixedSingle
-        AddHandler Application2.AppState.Events.Label_Handle_HDK, AddressOf ON_Label_Handle_HDK
+        AddHandler Application2.AppState.Events.ProgressChanged, AddressOf ON_Label_Handle_HDK
         oth()
-        AddHandler Application2.AppState.Events.Label_Handle, AddressOf ON_Label_Handle
+        AddHandler Application2.AppState.Events.StatusChanged, AddressOf ON_Label_Handle
         ClearState()
         Me.BackgroundWorker1.WorkerReportsProgress = True
         Me.BackgroundWorker1.WorkerSupportsCancellation = True

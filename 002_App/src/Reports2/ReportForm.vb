@@ -33,14 +33,14 @@ Partial Class ReportForm
     ''' </summary>
     Private Sub ReportForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         CType(App.Ui.MainForm._extraValue, Cashier.MainForm).SettingsLoaded = False
-        RemoveHandler Application2.AppState.Events.Progress, AddressOf OnProgress
-        RemoveHandler Application2.AppState.Events.Message, AddressOf OnMessage
+        RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgress
+        RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf OnMessage
     End Sub
 
     Private Sub ReportForm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        AddHandler Application2.AppState.Events.Progress, AddressOf OnProgress
+        AddHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgress
         RefreshProgress()
-        AddHandler Application2.AppState.Events.Message, AddressOf OnMessage
+        AddHandler Application2.AppState.Events.StatusChanged, AddressOf OnMessage
         RefreshMessage()
         ' Slot 0 is a placeholder with zero values. Real rows start at 1, and every sort compares
         ' down to it.

@@ -51,9 +51,9 @@ Partial Class MainForm
         Me.WindowBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         _sessionToken = GenerateCode(4)
         DrawCode(CStr(_sessionToken))
-        AppState.dcv = IniFile.czn(Application.StartupPath & CStr(ResourceLookup.GetString(3586)), ResourceLookup.GetString(3828), ResourceLookup.GetString(28070), "")
-        AppState.dcw = IniFile.czn(Application.StartupPath & CStr(ResourceLookup.GetString(3586)), ResourceLookup.GetString(3828), ResourceLookup.GetString(28100), "")
-        MyTextBox1.Text = CStr(IniFile.czn(Application.StartupPath & CStr(ResourceLookup.GetString(3586)), ResourceLookup.GetString(3612), ResourceLookup.GetString(28128), ""))
+        AppState.dcv = IniFile.ReadValue(Application.StartupPath & CStr(ResourceLookup.GetString(3586)), ResourceLookup.GetString(3828), ResourceLookup.GetString(28070), "")
+        AppState.dcw = IniFile.ReadValue(Application.StartupPath & CStr(ResourceLookup.GetString(3586)), ResourceLookup.GetString(3828), ResourceLookup.GetString(28100), "")
+        MyTextBox1.Text = CStr(IniFile.ReadValue(Application.StartupPath & CStr(ResourceLookup.GetString(3586)), ResourceLookup.GetString(3612), ResourceLookup.GetString(28128), ""))
         BackgroundWorker1.WorkerReportsProgress = True
         BackgroundWorker1.WorkerSupportsCancellation = True
         If Not BackgroundWorker1.IsBusy Then
@@ -166,7 +166,7 @@ Partial Class MainForm
         If _configReady Then
             _serviceAvailable = dj.ms.usf()
         End If
-        _secondaryReady = AppState.ddu.IsReady()
+        _secondaryReady = AppState.ddt.IsReady()
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

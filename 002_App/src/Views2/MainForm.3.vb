@@ -31,7 +31,7 @@ Partial Friend Class MainForm
         ProcessPendingEvents()
 
         record = New DefaultValues()
-        record = Application2.AppState.CurrentDefaults
+        record = Application2.AppState.data1
         ReDim rows(0)
         DatabaseHelper.ReadStringRows(rows)
 
@@ -390,10 +390,6 @@ Partial Friend Class MainForm
     Friend Shared Sub DisposeForm(ByVal target As Object, ByVal disposing As Boolean)
         DirectCast(target, MainForm).Dispose(disposing)
     End Sub
-
-    Friend Shared Function GetTypeHandleFromToken(ByVal token As Integer) As RuntimeTypeHandle
-        Return Global.Reflection.TypeResolver.ResolveHandle(token)
-    End Function
 
     Friend Shared Function ResolveType(ByVal handle As RuntimeTypeHandle) As Type
         Return Type.GetTypeFromHandle(handle)

@@ -15,19 +15,19 @@ Namespace ar
         Private Declare Function HearID32 Lib "QueryInformation32.dll" () As IntPtr
 
         Shared Sub New()
-            fx.Bootstrapper.Initialize()
+            Startup2.Bootstrapper.Initialize()
         End Sub
 
         Private Shared Function GetResourceString(ByVal id As Integer) As String
-            Return CStr(fw.ResourceLookup.GetString(id))
+            Return CStr(Localization3.ResourceLookup.GetString(id))
         End Function
 
         Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
             Me.CanMove = False
             Me.Label2.Text = GetResourceString(13666)
             Try
-                aa.AppState.dde = t.AudioConfig.cno(44100, 32, t.AudioConfig.AudioChannel.None) <> 0
-                If aa.AppState.dde Then
+                Application2.AppState.dde = t.AudioConfig.cno(44100, 32, t.AudioConfig.AudioChannel.None) <> 0
+                If Application2.AppState.dde Then
                     y.UpdateChecker.dbm()
                 Else
                     Me.Label3.Text = GetResourceString(13704)
@@ -49,7 +49,7 @@ Namespace ar
             Select Case HlID
                 Case 0
                     Me.Label3.Text = GetResourceString(13574)
-                    aa.AppState.dek()
+                    Application2.AppState.dek()
                     HlID += 1
                     Me.Timer1.Enabled = True
                 Case 1
@@ -104,7 +104,7 @@ Namespace ar
                     Else
                         ' hardwareId, userName and serverName are set by the workers and are read
                         ' here only because step 6 waits for all three.
-                        aa.AppState.dco = hardwareId & GetResourceString(13920) & userName & GetResourceString(13920) & serverName
+                        Application2.AppState.dco = hardwareId & GetResourceString(13920) & userName & GetResourceString(13920) & serverName
                     End If
                     Dim keyCount As Integer = 0
                     Try
@@ -112,12 +112,12 @@ Namespace ar
                         ' dcs(1..m). For example, n = 2 and m = 3 give dcq(1..6), and index 0 is
                         ' never written. Any failure, such as an unset array, leaves dcq as far as
                         ' it got.
-                        If UBound(aa.AppState.dcr) > 0 Or UBound(aa.AppState.dcs) > 0 Then
-                            For i As Integer = 1 To UBound(aa.AppState.dcr)
-                                For k As Integer = 1 To UBound(aa.AppState.dcs)
+                        If UBound(Application2.AppState.dcr) > 0 Or UBound(Application2.AppState.dcs) > 0 Then
+                            For i As Integer = 1 To UBound(Application2.AppState.dcr)
+                                For k As Integer = 1 To UBound(Application2.AppState.dcs)
                                     keyCount += 1
-                                    ReDim Preserve aa.AppState.dcq(keyCount)
-                                    aa.AppState.dcq(keyCount) = aa.AppState.dcr(i) & GetResourceString(13920) & userName & GetResourceString(13920) & aa.AppState.dcs(k)
+                                    ReDim Preserve Application2.AppState.dcq(keyCount)
+                                    Application2.AppState.dcq(keyCount) = Application2.AppState.dcr(i) & GetResourceString(13920) & userName & GetResourceString(13920) & Application2.AppState.dcs(k)
                                 Next
                             Next
                         End If
@@ -127,7 +127,7 @@ Namespace ar
                     Me.Timer1.Enabled = True
                 Case 7
                     Me.Label3.Text = GetResourceString(13926)
-                    aa.AppState.dcp = u.ValueConverter.cwe(GetResourceString(13950))
+                    Application2.AppState.dcp = u.ValueConverter.cwe(GetResourceString(13950))
                     HlID += 1
                     Me.Timer1.Enabled = True
                 Case 8
@@ -146,7 +146,7 @@ Namespace ar
             hearIdPtr = HearID32()
             hostname = Net.Dns.GetHostName
             ipadd = Net.Dns.GetHostByName(hostname).AddressList.GetValue(0) 'Dns-->主机名
-            aa.AppState.dct = ipadd.ToString
+            Application2.AppState.dct = ipadd.ToString
         End Sub
 
         ''' <summary>
@@ -164,15 +164,15 @@ Namespace ar
                     ' stays empty and step 6 exits.
                     If Num(i) <> "" And Len(Num(i)) = 17 And hardwareId = "" Then
                         hardwareId = Num(i)
-                        aa.AppState.dcu = hardwareId
+                        Application2.AppState.dcu = hardwareId
                     End If
                     Try
                         If Len(Num(i)) = 17 Then
                             If Num(i) <> GetResourceString(13994) Then
                                 ' Entries are appended after the current upper bound, so earlier
                                 ' contents of dcr are kept.
-                                ReDim Preserve aa.AppState.dcr(UBound(aa.AppState.dcr) + 1)
-                                aa.AppState.dcr(UBound(aa.AppState.dcr)) = Num(i)
+                                ReDim Preserve Application2.AppState.dcr(UBound(Application2.AppState.dcr) + 1)
+                                Application2.AppState.dcr(UBound(Application2.AppState.dcr)) = Num(i)
                             End If
                         End If
                     Catch ex1 As Exception
@@ -191,7 +191,7 @@ Namespace ar
         End Sub
 
         Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-            userName = aa.AppState.det()
+            userName = Application2.AppState.det()
         End Sub
 
         Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
@@ -199,7 +199,7 @@ Namespace ar
         End Sub
 
         Private Sub BackgroundWorker3_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
-            serverName = aa.AppState.deu()
+            serverName = Application2.AppState.deu()
         End Sub
 
         Private Sub BackgroundWorker3_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker3.RunWorkerCompleted

@@ -232,10 +232,6 @@ Namespace App.Billing
             DirectCast(e, MainForm).Dispose(disposing)
         End Sub
 
-        Friend Shared Function GetTypeHandle(token As Integer) As RuntimeTypeHandle
-            Return Global.Reflection.TypeResolver.ResolveHandle(token)
-        End Function
-
         Friend Shared Function GetTypeFromHandle(e As RuntimeTypeHandle) As Type
             Return Type.GetTypeFromHandle(e)
         End Function

@@ -10,7 +10,7 @@ Partial Class MainForm
     Private Sub InitializeComponent()
         _trackedHandle = New System.ComponentModel.Container()
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetTypeFromHandle(GetTypeHandle(33554628)))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
         Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         InitializeWorkerOne(Me, New System.ComponentModel.BackgroundWorker())
         InitializeWorkerTwo(Me, New System.ComponentModel.BackgroundWorker())

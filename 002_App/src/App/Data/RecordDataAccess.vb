@@ -21,7 +21,7 @@ Namespace App.Data
 
             Dim sql As String
 
-            msqlcon = Application2.AppState.Database.GetFirstValue()
+            msqlcon = Application2.AppState.ddt.GetFirstValue()
 
             sql = Localization3.ResourceLookup.GetString(54938)
 
@@ -115,7 +115,7 @@ Namespace App.Data
 
             iii = -1
 
-            msqlcon = Application2.AppState.Database.GetFirstValue()
+            msqlcon = Application2.AppState.ddt.GetFirstValue()
 
             sql = Localization3.ResourceLookup.GetString(54984)
 
@@ -165,7 +165,7 @@ Namespace App.Data
 
             Dim id As String
 
-            msqlcon = Application2.AppState.Database.GetFirstValue()
+            msqlcon = Application2.AppState.ddt.GetFirstValue()
 
             sql = Localization3.ResourceLookup.GetString(55040) & 运单号 & Localization3.ResourceLookup.GetString(4328)
 
@@ -203,7 +203,7 @@ Namespace App.Data
 
             Dim id As String
 
-            msqlcon = Application2.AppState.Database.GetFirstValue()
+            msqlcon = Application2.AppState.ddt.GetFirstValue()
             sql = Localization3.ResourceLookup.GetString(55112) & 出库单号 & Localization3.ResourceLookup.GetString(4328)
             msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
             myreader = msqlcmd.ExecuteReader
@@ -295,7 +295,7 @@ Namespace App.Data
 
             Dim table As DataTable
 
-            msqlcon = Application2.AppState.Database.GetFirstValue()
+            msqlcon = Application2.AppState.ddt.GetFirstValue()
 
             sql = Localization3.ResourceLookup.GetString(55184)
 
@@ -353,7 +353,7 @@ Namespace App.Data
 
             Dim sql As String
 
-            msqlcon = Application2.AppState.Database.GetFirstValue()
+            msqlcon = Application2.AppState.ddt.GetFirstValue()
 
             sql = Localization3.ResourceLookup.GetString(55512) & id & Localization3.ResourceLookup.GetString(4328)
 
@@ -386,7 +386,7 @@ Namespace App.Data
 
             Dim sql As String
 
-            msqlcon = Application2.AppState.Database.GetFirstValue()
+            msqlcon = Application2.AppState.ddt.GetFirstValue()
 
             sql = Localization3.ResourceLookup.GetString(55512) & 字段名 & Localization3.ResourceLookup.GetString(55580) & 查询值 & Localization3.ResourceLookup.GetString(4328)
 
@@ -423,7 +423,7 @@ Namespace App.Data
 
             Try
 
-                msqlcon = Application2.AppState.Database.GetFirstValue()
+                msqlcon = Application2.AppState.ddt.GetFirstValue()
 
                 sql = Localization3.ResourceLookup.GetString(55606) & id & Localization3.ResourceLookup.GetString(4328)
 
@@ -589,7 +589,7 @@ Namespace App.Data
 
             my_para(19).Value = DirectCast(出账单, dp.SessionContext).收入类别
 
-            msqlcon = Application2.AppState.Database.GetFirstValue()
+            msqlcon = Application2.AppState.ddt.GetFirstValue()
 
             msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
@@ -701,7 +701,7 @@ Namespace App.Data
 
             my_para(19).Value = DirectCast(出账单, dp.SessionContext).收入类别
 
-            msqlcon = Application2.AppState.Database.GetFirstValue()
+            msqlcon = Application2.AppState.ddt.GetFirstValue()
 
             msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
@@ -729,7 +729,7 @@ Namespace App.Data
 
             sql = Localization3.ResourceLookup.GetString(57608) & id & Localization3.ResourceLookup.GetString(4328)
 
-            msqlcon = Application2.AppState.Database.GetFirstValue()
+            msqlcon = Application2.AppState.ddt.GetFirstValue()
 
             msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 

@@ -24,12 +24,12 @@ Partial Class ReportForm
 
     Private Sub HandleFormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
         CType(CType(GetBillingItem(GetSharedDataSource()), App.Ui.MainForm)._lastValue, Wizard.WizardForm)._setupCompleted = False
-        AttachChangeListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandleProgressTick))
+        DetachChangeListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandleProgressTick))
         DetachErrorListener(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf HandleStatusMessage))
     End Sub
 
     Private Sub HandleFormLoad(sender As Object, e As EventArgs)
-        DetachChangeListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandleProgressTick))
+        AttachChangeListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandleProgressTick))
         RefreshFormData(Me)
         AttachErrorListener(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf HandleStatusMessage))
         ResetFormState(Me)

@@ -48,7 +48,7 @@ Namespace App.DataImport
                 Dim notes As String = ""
                 ' Read once before the loop, so every entry saved in this run carries the same
                 ' user name.
-                notes = CStr(aa.AppState.UserName)
+                notes = CStr(Application2.AppState.dcy)
 
                 SetTaskProgressValue(GetTaskProgress(Me), 0)
                 SetTaskProgressStatus(GetTaskProgress(Me), LoadResourceById(35194))
@@ -302,7 +302,7 @@ Namespace App.DataImport
 
         Friend Shared Sub RunStartup()
 
-            fx.Bootstrapper.Initialize()
+            Startup2.Bootstrapper.Initialize()
 
         End Sub
 
@@ -380,10 +380,6 @@ Namespace App.DataImport
         Friend Sub DisposeForm(target As Object, disposing As Boolean)
             MyBase.Dispose(disposing)
         End Sub
-
-        Friend Shared Function GetTypeHandleFromToken(token As Integer) As RuntimeTypeHandle
-            Return fy.TypeResolver.ResolveHandle(token)
-        End Function
 
         Friend Shared Function GetTypeFromHandle(handle As RuntimeTypeHandle) As Type
             Return Type.GetTypeFromHandle(handle)

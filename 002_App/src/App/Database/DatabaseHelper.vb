@@ -18,7 +18,7 @@ Class DatabaseHelper
         Dim result As Boolean
         Dim index As Long
         Dim sql As String
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         sql = ResourceLookup.GetString(53952)
         command = New MySqlCommand(sql, connection)
         reader = command.ExecuteReader
@@ -60,7 +60,7 @@ Class DatabaseHelper
         Dim result As Boolean
         Dim index As Long
         Dim sql As String
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         sql = ResourceLookup.GetString(54016)
         command = New MySqlCommand(sql, connection)
         reader = command.ExecuteReader
@@ -91,7 +91,7 @@ Class DatabaseHelper
         Dim table As DataTable
         Dim tableName As String
         Dim sql As String
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         sql = ResourceLookup.GetString(54086)
         tableName = ResourceLookup.GetString(14102)
         table = FillDataSetTable(sql, tableName, connection)
@@ -103,7 +103,7 @@ Class DatabaseHelper
         Dim table As DataTable
         Dim tableName As String
         Dim sql As String
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         ' CStr(Nothing) gives "", so a missing id is sent as an empty value rather than failing.
         sql = ResourceLookup.GetString(54156) & MySqlHelper.EscapeString(CStr(id)) & ResourceLookup.GetString(4328)
         tableName = ResourceLookup.GetString(14102)
@@ -143,7 +143,7 @@ Class DatabaseHelper
         Dim reader As MySqlDataReader
         Dim result As Boolean
         Dim sql As String
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         sql = ResourceLookup.GetString(54246) & MySqlHelper.EscapeString(CStr(first)) & ResourceLookup.GetString(54312) & MySqlHelper.EscapeString(CStr(second)) & ResourceLookup.GetString(54336) & MySqlHelper.EscapeString(CStr(third)) & ResourceLookup.GetString(4328)
         command = New MySqlCommand(sql, connection)
         reader = command.ExecuteReader
@@ -165,7 +165,7 @@ Class DatabaseHelper
         Dim reader As MySqlDataReader
         Dim result As String
         Dim sql As String
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         sql = ResourceLookup.GetString(54360) & MySqlHelper.EscapeString(CStr(id)) & ResourceLookup.GetString(37556)
         command = New MySqlCommand(sql, connection)
         reader = command.ExecuteReader
@@ -191,7 +191,7 @@ Class DatabaseHelper
                       New MySqlParameter(ResourceLookup.GetString(54558), MySqlDbType.VarChar),
                       New MySqlParameter(ResourceLookup.GetString(54566), MySqlDbType.VarChar),
                       New MySqlParameter(ResourceLookup.GetString(54574), MySqlDbType.VarChar)}
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         command = New MySqlCommand(sql, connection)
 
         If parameters IsNot Nothing Then
@@ -226,7 +226,7 @@ Class DatabaseHelper
                       New MySqlParameter(ResourceLookup.GetString(54558), MySqlDbType.VarChar),
                       New MySqlParameter(ResourceLookup.GetString(54566), MySqlDbType.VarChar),
                       New MySqlParameter(ResourceLookup.GetString(54574), MySqlDbType.VarChar)}
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         command = New MySqlCommand(sql, connection)
 
         If parameters IsNot Nothing Then
@@ -255,7 +255,7 @@ Class DatabaseHelper
                       New MySqlParameter(ResourceLookup.GetString(54558), MySqlDbType.VarChar),
                       New MySqlParameter(ResourceLookup.GetString(54566), MySqlDbType.VarChar),
                       New MySqlParameter(ResourceLookup.GetString(54574), MySqlDbType.VarChar)}
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         command = New MySqlCommand(sql, connection)
 
         If parameters IsNot Nothing Then
@@ -279,7 +279,7 @@ Class DatabaseHelper
         Dim connection As MySqlConnection
         Dim sql As String
         sql = ResourceLookup.GetString(54816) & MySqlHelper.EscapeString(CStr(first)) & ResourceLookup.GetString(54312) & MySqlHelper.EscapeString(CStr(second)) & ResourceLookup.GetString(54336) & MySqlHelper.EscapeString(CStr(third)) & ResourceLookup.GetString(4328)
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         command = New MySqlCommand(sql, connection)
 
         If command.ExecuteNonQuery > 0 Then
@@ -294,7 +294,7 @@ Class DatabaseHelper
         Dim connection As MySqlConnection
         Dim sql As String
         sql = ResourceLookup.GetString(54878)
-        connection = CType(AppState.DbConnection.GetFirstValue(), MySqlConnection)
+        connection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
         command = New MySqlCommand(sql, connection)
 
         If command.ExecuteNonQuery > 0 Then

@@ -10,7 +10,7 @@ Partial Class DraggableForm
 
 
     Private Sub DraggableForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        AddHandler Application2.AppState.Events.SettingsChanged, AddressOf DraggableForm_shijian
+        AddHandler Application2.AppState.Events.ProgressChanged, AddressOf DraggableForm_shijian
         DraggableForm_Resize()
         AddHandler Application2.AppState.Events.StatusChanged, AddressOf DraggableForm_qingqiu
         DraggableForm_change()
@@ -69,7 +69,7 @@ Partial Class DraggableForm
 
         ' The application-wide events hold this form until these handlers are removed, so each
         ' AddHandler in Load needs a matching removal here.
-        RemoveHandler Application2.AppState.Events.SettingsChanged, AddressOf DraggableForm_shijian
+        RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf DraggableForm_shijian
         RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf DraggableForm_qingqiu
     End Sub
 End Class

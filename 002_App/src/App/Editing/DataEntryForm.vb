@@ -36,8 +36,8 @@ Partial Friend Class DataEntryForm
     ''' callers only need to test for OK.
     ''' </summary>
     Private Sub ConfirmClose(ByVal o As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        AddHandler Application2.AppState.Events.DocumentChange, AddressOf CloseForm
-        AddHandler Application2.AppState.Events.DocumentAction, AddressOf CloseOnInput
+        RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf CloseForm
+        RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf CloseOnInput
         If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
             Me.DialogResult = Windows.Forms.DialogResult.No
         End If
@@ -45,9 +45,9 @@ Partial Friend Class DataEntryForm
 
     Private Sub ApplyFormLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
-        RemoveHandler Application2.AppState.Events.DocumentChange, AddressOf CloseForm
+        AddHandler Application2.AppState.Events.ProgressChanged, AddressOf CloseForm
         ReservedHandlerOne()
-        RemoveHandler Application2.AppState.Events.DocumentAction, AddressOf CloseOnInput
+        AddHandler Application2.AppState.Events.StatusChanged, AddressOf CloseOnInput
         ReservedHandlerTwo()
         LoadSettings(_cachedObjectA)
         Worker.WorkerReportsProgress = True

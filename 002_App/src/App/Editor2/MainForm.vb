@@ -91,7 +91,7 @@ Namespace App.Editor2
 
         Private Sub RefreshStatus(ByVal sender As System.Object, ByVal e As System.EventArgs)
             Dim statusText As String = ""
-            Global.Application2.AppState.LoadStatus(statusText)
+            Global.Application2.AppState.GetState(statusText)
 
             ' Only under this status must both pickers fall on the same calendar day; the time of
             ' day is ignored.

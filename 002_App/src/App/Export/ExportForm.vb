@@ -26,14 +26,14 @@ Class ExportForm
     Private Sub Export_JiJiaFangAn_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' The events live on the shared AppState. Removing the handlers here stops them from
         ' keeping this closed form alive and calling into it.
-        RemoveHandler Global.Application2.AppState.Events.ShowProgressBar, AddressOf pic_ShowProgressBar
-        RemoveHandler Global.Application2.AppState.Events.CloseProgressBar, AddressOf pic_CloseProgressBar
+        RemoveHandler Global.Application2.AppState.Events.ProgressChanged, AddressOf pic_ShowProgressBar
+        RemoveHandler Global.Application2.AppState.Events.StatusChanged, AddressOf pic_CloseProgressBar
     End Sub
     Private Sub Export_JiJiaFangAn_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.WindowBorderStyle = FormBorderStyle.FixedSingle
-        AddHandler Global.Application2.AppState.Events.ShowProgressBar, AddressOf pic_ShowProgressBar
+        AddHandler Global.Application2.AppState.Events.ProgressChanged, AddressOf pic_ShowProgressBar
         ShowProgressBar()
-        AddHandler Global.Application2.AppState.Events.CloseProgressBar, AddressOf pic_CloseProgressBar
+        AddHandler Global.Application2.AppState.Events.StatusChanged, AddressOf pic_CloseProgressBar
         CloseProgressBar()
         Me.Label2.Text = Fangan
     End Sub

@@ -521,7 +521,7 @@ Partial Friend Class MainForm
             check = index = 50
             If check Then
                 statusText = ""
-                Application2.AppState.LoadStatusText(statusText)
+                Application2.AppState.GetState(statusText)
                 ' Only this status value triggers the stop. Any other status lets the loop run to
                 ' the end.
                 check = statusText = CStr(LookUpResource(4606))

@@ -67,7 +67,7 @@ Namespace App.Forms2
 
         Private Sub HandleSecondCheckBoxChanged(sender As Object, e As EventArgs) Handles ReturnCheck.CheckedChanged
             Dim mode As String = ""
-            Application2.AppState.GetMode(mode)
+            Application2.AppState.GetState(mode)
             ' In this mode the return option is always cleared at once. Setting Checked to False
             ' raises CheckedChanged again, but that pass finds it unchecked and stops.
             If mode = LookUpResource(4606) And ReturnCheck.Checked Then
@@ -85,7 +85,7 @@ Namespace App.Forms2
 
         Private Sub HandlePrimaryButtonClick(sender As Object, e As EventArgs) Handles SearchButton.Click
             Dim mode As String = ""
-            Application2.AppState.GetMode(mode)
+            Application2.AppState.GetState(mode)
             If mode = LookUpResource(4606) Then
                 Dim startDate As Date = StartDatePicker.Value
                 ' Compares year, month and day only, so the time of day is ignored and any span

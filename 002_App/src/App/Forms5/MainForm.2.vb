@@ -6,14 +6,14 @@ Namespace App.Forms5
 
         Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
             CType(CType(GetResourceItemValue(GetResourceStore()), App.Ui.MainForm)._sourceItem, PanelShell.MainForm)._firstViewCreated = False
-            RegisterListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandlePageIndexChanged))
-            RegisterObserver(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf HandleStatusChanged))
+            UnregisterListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandlePageIndexChanged))
+            UnregisterObserver(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf HandleStatusChanged))
         End Sub
 
         Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As EventArgs)
-            UnregisterListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandlePageIndexChanged))
+            RegisterListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandlePageIndexChanged))
             ApplyPendingUpdates(Me)
-            UnregisterObserver(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf HandleStatusChanged))
+            RegisterObserver(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf HandleStatusChanged))
             ApplySecondaryUpdates(Me)
             SetComboBoxText(GetComboBox7(Me), GetResourceObject(16332))
             SetComboBoxText(GetComboBox5(Me), GetResourceObject(12904))

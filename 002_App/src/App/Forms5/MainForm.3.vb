@@ -192,7 +192,7 @@ Partial Class MainForm
         ' Lets the progress bar paint before the blocking database read.
         Application.DoEvents()
         Dim t As New cd.ExportItem
-        t = Application2.AppState.CurrentRecord
+        t = Application2.AppState.CurrentItem
         ' The read fills this array; a row that comes back as Nothing is skipped in the loop
         ' below.
         Dim rows(0) As String

@@ -9,7 +9,7 @@ Partial Friend Class MainForm
     Private Sub InitializeComponent()
         Me._resource = New System.ComponentModel.Container()
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetTypeFromHandleValue(GetResourceHandle(33554606)))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
         SetMainTextBox(Me, New System.Windows.Forms.TextBox())
         ConfigureContextMenu(Me, New System.Windows.Forms.ContextMenuStrip(CType(Me._resource, System.ComponentModel.IContainer)))
         SetCutMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())

@@ -36,7 +36,7 @@ Namespace App.Forms7
 
             ' After OK, the edited record is taken from the shared application state, not from the
             ' editor instance.
-            edited = CType(Global.Application2.AppState.deh, TimingState)
+            edited = CType(Global.Application2.AppState.CurrentState, TimingState)
             If IsValidEntry(edited.Caption) Then
                 ' A changed Suffix is the only case that refreshes Summary before CheckRange.
                 ' Otherwise the dialog's Summary is kept. Both branches then show the same message

@@ -194,10 +194,6 @@ Namespace App.Forms7
             CType(e, MainForm).Dispose(o)
         End Sub
 
-        Friend Shared Function GetTypeHandle(token As Integer) As RuntimeTypeHandle
-            Return Global.Reflection.TypeResolver.ResolveHandle(token)
-        End Function
-
         Friend Shared Function GetTypeFromHandle(e As RuntimeTypeHandle) As Type
             Return Type.GetTypeFromHandle(e)
         End Function

@@ -41,8 +41,8 @@ Partial Class MainForm
     ''' only ever sees OK or No.
     ''' </summary>
     Private Sub SmsSendForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        AppState.Events.AddIndexChanged(AddressOf MessageReceive)
-        AppState.Events.AddTitleChanged(AddressOf MyBasLoad)
+        AppState.Events.emo(AddressOf MessageReceive)
+        AppState.Events.eml(AddressOf MyBasLoad)
         If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
             Me.DialogResult = Windows.Forms.DialogResult.No
         End If
@@ -50,9 +50,9 @@ Partial Class MainForm
 
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.WindowBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
-        AppState.Events.RemoveIndexChanged(AddressOf MessageReceive)
+        AppState.Events.emn(AddressOf MessageReceive)
         RefreshViewA()
-        AppState.Events.RemoveTitleChanged(AddressOf MyBasLoad)
+        AppState.Events.emk(AddressOf MyBasLoad)
         RefreshViewB()
         ' These defaults match list items: the second entry of ComboBox5 and the first of
         ' ComboBox7.

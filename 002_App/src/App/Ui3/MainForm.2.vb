@@ -29,13 +29,13 @@ Partial Class MainForm
         ' Pairs with the AddHandler calls in HandleFormLoad, so each load adds one subscription
         ' and each close removes it, leaving no handler pointing at this closed form.
         RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf HandleProgressPercent
-        RemoveHandler Application2.AppState.Events.StatusTextChanged, AddressOf HandleStatusText
+        RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf HandleStatusText
     End Sub
 
     Private Sub HandleFormLoad(sender As Object, e As System.EventArgs)
         AddHandler Application2.AppState.Events.ProgressChanged, AddressOf HandleProgressPercent
         ApplyResources()
-        AddHandler Application2.AppState.Events.StatusTextChanged, AddressOf HandleStatusText
+        AddHandler Application2.AppState.Events.StatusChanged, AddressOf HandleStatusText
         DoNothing()
         ' The indicator must sit in Panel3 before BringToFront, so it is raised within that panel.
         MyProgress1.Parent = Panel3

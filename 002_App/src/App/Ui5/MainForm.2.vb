@@ -311,9 +311,6 @@ Partial Friend Class MainForm
     Friend Shared Sub DisposeForm(form As Object, disposing As Boolean)
         CType(form, MainForm).Dispose(disposing)
     End Sub
-    Friend Shared Function GetTypeHandleFromToken(token As Integer) As RuntimeTypeHandle
-        Return Global.Reflection.TypeResolver.ResolveHandle(token)
-    End Function
     Friend Shared Function GetTypeFromHandle(handle As RuntimeTypeHandle) As Type
         Return Type.GetTypeFromHandle(handle)
     End Function

@@ -44,11 +44,11 @@ Partial Class BorderlessForm
         If MyTextBox1.Text.Trim <> "" And MyTextBox2.Text.Trim <> "" Then
             ' The new password is saved trimmed, but this entry is compared exactly, so
             ' surrounding spaces typed here make the check fail.
-            If AppState.DecryptText(AppState.GetStoredPassword(), ResourceLookup.GetString(6972)) = MyTextBox3.Text Then
+            If AppState.des(AppState.GetStoredPassword(), ResourceLookup.GetString(6972)) = MyTextBox3.Text Then
                 If Me.MyTextBox1.Text.Trim = Me.MyTextBox2.Text.Trim Then
                     ' This must use the same key string as the decryption above, or the next
                     ' old-password check will never match.
-                    AppState.SaveStoredPassword(AppState.EncryptText(Me.MyTextBox1.Text.Trim, ResourceLookup.GetString(6972)))
+                    AppState.SaveStoredPassword(AppState.der(Me.MyTextBox1.Text.Trim, ResourceLookup.GetString(6972)))
                     Dim msg As New DraggableForm(CStr(ResourceLookup.GetString(71814)), CStr(ResourceLookup.GetString(3332)))
                     msg.ShowDialog()
                     ' The dialog closes only after a successful save; on any error message it

@@ -30,7 +30,7 @@ Partial Class MainForm
             ' Entries are compared and saved trimmed, so edge spaces never count.
             Dim 一致 As Boolean = MyTextBox1.Text.Trim = MyTextBox2.Text.Trim
             If 一致 Then
-                AppState.dff(AppState.der(MyTextBox1.Text.Trim, ResourceLookup.GetString(6972)))
+                AppState.SaveStoredPassword(AppState.der(MyTextBox1.Text.Trim, ResourceLookup.GetString(6972)))
                 Dim 提示 As New DraggableForm(CStr(ResourceLookup.GetString(71912)), CStr(ResourceLookup.GetString(3332)))
                 提示.ShowDialog()
                 ' The dialog closes only on success; otherwise it stays open for another try.

@@ -27,7 +27,7 @@ Partial Friend Class FirstTabPage
         CType(My.Forms.MainForm._pendingItem, App.Designer.Forms.MainForm)._firstTabBound = False
         ' Removing the handlers stops application-wide events from calling into this closed form.
         RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgressChanged
-        RemoveHandler Application2.AppState.Events.MessageReceived, AddressOf OnMessageReceived
+        RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf OnMessageReceived
     End Sub
 
     Private Sub FirstTabPage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -94,7 +94,7 @@ Partial Friend Class FirstTabPage
 
         AddHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgressChanged
         RefreshProgress()
-        AddHandler Application2.AppState.Events.MessageReceived, AddressOf OnMessageReceived
+        AddHandler Application2.AppState.Events.StatusChanged, AddressOf OnMessageReceived
         RefreshMessages()
     End Sub
 
@@ -262,7 +262,7 @@ Partial Friend Class FirstTabPage
     End Sub
 
     Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
-        If ab.PermissionChecker.HasPermission(ResourceLookup.GetString(60184), Application2.AppState.CurrentUser.Note, Application2.AppState.CurrentUser.IsReady) Then
+        If ab.PermissionChecker.HasPermission(ResourceLookup.GetString(60184), Application2.AppState.dda.Note, Application2.AppState.dda.IsReady) Then
             ' Requires an account with name and ID; otherwise nothing is written.
             If _currentRecord.FirstText <> "" And _currentRecord.SecondText <> "" Then
                 Dim prompt As New PromptForm(ResourceLookup.GetString(60196) & _currentRecord.FirstText & ResourceLookup.GetString(60214), ResourceLookup.GetString(16034))

@@ -1,0 +1,66 @@
+Imports Localization3
+
+Namespace Application2
+    ''' <summary>
+    ''' The program's shared state: the connection holder, the signed-in user, the results that a
+    ''' dialog hands to the form that opened it, and the notification hub.
+    ''' </summary>
+    Public NotInheritable Class AppState
+        Private Sub New()
+        End Sub
+
+        ''' <summary>The connection holder (Configuration.SettingsLoader).</summary>
+        Public Shared ddt As Object
+        ''' <summary>The signed-in user.</summary>
+        Public Shared dda As Object
+        Public Shared Events As New Global.Events.EventHub
+
+        ''' <summary>Signed-in user name and password, and the INI values read at login.</summary>
+        Public Shared dcy As String = ""
+        Public Shared dcz As String = ""
+        Public Shared dcv As String = ""
+        Public Shared dcw As String = ""
+        ''' <summary>The working date: the server's date at login.</summary>
+        Public Shared ddb As Date = Now
+
+        ''' <summary>Dialog results, each set by the dialog and read by the form that opened it.</summary>
+        Public Shared CurrentState As Object
+        Public Shared CurrentItem As Object
+        Public Shared CurrentCalibration As Object
+        Public Shared CalibrationChanged As Boolean
+        Public Shared dee As Object
+        Public Shared def As Boolean
+        Public Shared data1 As Object
+        Public Shared DataChanged As Boolean
+        Public Shared deg As String = ""
+        Public Shared dec As Object
+        Public Shared EditedRecord As Object
+        Public Shared PeriodText As String = ""
+
+        ''' <summary>Registration state of this copy: ResourceLookup 3298 once bound.</summary>
+        Private Shared _state As String = ""
+
+        ''' <summary>The program's settings file.</summary>
+        Public Shared ReadOnly Property IniFilePath As String
+            Get
+                Return Application.StartupPath & ResourceLookup.GetString(3586)
+            End Get
+        End Property
+
+        Public Shared Sub GetState(ByRef state As String)
+            state = _state
+        End Sub
+
+        Public Shared Function des(ByVal text As Object, ByVal key As String) As String
+            Return New StringCrypto.StringCipher(key).Decrypt(CStr(text))
+        End Function
+
+        Public Shared Function der(ByVal text As String, ByVal key As String) As String
+            Return New StringCrypto.StringCipher(key).Encrypt(text)
+        End Function
+
+        Public Shared Function dem(ByVal path As String) As Boolean
+            Return IO.File.Exists(path)
+        End Function
+    End Class
+End Namespace
