@@ -6,7 +6,7 @@ Namespace DataAccess11
             RegisterInstance(Me)
         End Sub
 
-        Public Shared Function FillStringRows(ByRef rows() As String, ByVal startPicker, ByVal endPicker) As Boolean '获取所有快递表信息   编号   快递类型   快递单号
+        Public Shared Function FillStringRows(ByRef rows() As String, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean '获取所有快递表信息   编号   快递类型   快递单号
             Dim cmd As MySql.Data.MySqlClient.MySqlCommand
             Dim conn As MySql.Data.MySqlClient.MySqlConnection
             Dim reader As MySql.Data.MySqlClient.MySqlDataReader
@@ -42,7 +42,7 @@ Namespace DataAccess11
             Return result
         End Function
 
-        Public Shared Function FillSevenColumnRows(ByVal keyword, ByRef rows() As String, ByVal startPicker, ByVal endPicker) As Boolean '获取所有快递表信息   编号   快递类型   订单号码
+        Public Shared Function FillSevenColumnRows(ByVal keyword As Object, ByRef rows() As String, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean '获取所有快递表信息   编号   快递类型   订单号码
             Dim cmd As MySql.Data.MySqlClient.MySqlCommand
             Dim conn As MySql.Data.MySqlClient.MySqlConnection
             Dim reader As MySql.Data.MySqlClient.MySqlDataReader
@@ -80,7 +80,7 @@ Namespace DataAccess11
             Return result
         End Function
 
-        Public Shared Function ReadStringRows(ByRef rows() As String, ByVal startPicker, ByVal endPicker) As Boolean '获取所有快递表信息   编号   快递类型   快递单号
+        Public Shared Function ReadStringRows(ByRef rows() As String, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean '获取所有快递表信息   编号   快递类型   快递单号
             Dim cmd As MySql.Data.MySqlClient.MySqlCommand
             Dim conn As MySql.Data.MySqlClient.MySqlConnection
             Dim reader As MySql.Data.MySqlClient.MySqlDataReader
@@ -116,7 +116,7 @@ Namespace DataAccess11
             Return result
         End Function
 
-        Public Shared Function ReadStringRowsWithParams(ByRef rows() As String, ByVal keyword, ByVal startPicker, ByVal endPicker) As Boolean '获取所有快递表信息   编号   快递类型   快递单号
+        Public Shared Function ReadStringRowsWithParams(ByRef rows() As String, ByVal keyword As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean '获取所有快递表信息   编号   快递类型   快递单号
             Dim cmd As MySql.Data.MySqlClient.MySqlCommand
             Dim conn As MySql.Data.MySqlClient.MySqlConnection
             Dim reader As MySql.Data.MySqlClient.MySqlDataReader
@@ -154,7 +154,7 @@ Namespace DataAccess11
             Return result
         End Function
 
-        Public Shared Function FetchStringRows(ByRef rows() As String, ByVal keyword, ByVal startPicker, ByVal endPicker) As Boolean '获取所有快递表信息   编号   快递类型   快递单号
+        Public Shared Function FetchStringRows(ByRef rows() As String, ByVal keyword As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean '获取所有快递表信息   编号   快递类型   快递单号
             Dim cmd As MySql.Data.MySqlClient.MySqlCommand
             Dim conn As MySql.Data.MySqlClient.MySqlConnection
             Dim reader As MySql.Data.MySqlClient.MySqlDataReader

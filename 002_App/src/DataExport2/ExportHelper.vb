@@ -15,7 +15,7 @@ Namespace DataExport2
 
             permission = ""
             Application2.AppState.GetState(permission)
-            ' Export proceeds only when the permission string from dfi equals resource 3298;
+            ' Export proceeds only when the permission string from GetState equals resource 3298;
             ' otherwise the message form is shown and False is returned without setting the error
             ' text.
             If permission <> CStr(ResourceLookup.GetString(3298)) Then

@@ -11,11 +11,11 @@ Namespace App.Data
 
         Public Shared Function FillStringArray(ByRef 出库信息 As String()) As Boolean
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
-            Dim myreader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
 
             Dim iii As Long
 
@@ -25,7 +25,7 @@ Namespace App.Data
 
             sql = Localization3.ResourceLookup.GetString(54938)
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
             myreader = msqlcmd.ExecuteReader
 
@@ -59,9 +59,9 @@ Namespace App.Data
 
         Public Shared Function FillStringArrayFromConnection(ByRef 出账件id As String(), ByVal conn As Object) As Boolean
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim myreader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
 
             Dim iii As Long
 
@@ -71,7 +71,7 @@ Namespace App.Data
 
             sql = Localization3.ResourceLookup.GetString(54938)
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, conn)
 
             myreader = msqlcmd.ExecuteReader
 
@@ -103,11 +103,11 @@ Namespace App.Data
 
         Public Shared Function FillTwoStringArrays(ByRef 出账件运费 As String(), ByRef 出账件 As String()) As Boolean
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
-            Dim myreader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
 
             Dim iii As Long
 
@@ -119,7 +119,7 @@ Namespace App.Data
 
             sql = Localization3.ResourceLookup.GetString(54984)
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
             myreader = msqlcmd.ExecuteReader
 
@@ -155,11 +155,11 @@ Namespace App.Data
 
         Public Shared Function QueryFirstString(ByVal 运单号 As Object) As String
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
-            Dim myreader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
 
             Dim sql As String
 
@@ -169,7 +169,7 @@ Namespace App.Data
 
             sql = Localization3.ResourceLookup.GetString(55040) & 运单号 & Localization3.ResourceLookup.GetString(4328)
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
             myreader = msqlcmd.ExecuteReader
 
@@ -193,11 +193,11 @@ Namespace App.Data
 
         Public Shared Function FindStringByKey(ByVal 出库单号 As Object) As String
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
-            Dim myreader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
 
             Dim sql As String
 
@@ -205,7 +205,7 @@ Namespace App.Data
 
             msqlcon = Application2.AppState.ddt.GetFirstValue()
             sql = Localization3.ResourceLookup.GetString(55112) & 出库单号 & Localization3.ResourceLookup.GetString(4328)
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
             myreader = msqlcmd.ExecuteReader
             If myreader.Read Then
                 id = myreader.GetValue(0)
@@ -219,9 +219,9 @@ Namespace App.Data
 
         Public Shared Function QueryStringWithConnection(ByVal 运单号 As Object, ByVal conn As Object) As String
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim myreader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
 
             Dim sql As String
 
@@ -229,7 +229,7 @@ Namespace App.Data
 
             sql = Localization3.ResourceLookup.GetString(55040) & 运单号 & Localization3.ResourceLookup.GetString(4328)
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, conn)
 
             myreader = msqlcmd.ExecuteReader
 
@@ -253,9 +253,9 @@ Namespace App.Data
 
         Public Shared Function QueryStringValue(ByVal 出库单号 As Object, ByVal conn As Object) As String
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim myreader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
 
             Dim sql As String
 
@@ -263,7 +263,7 @@ Namespace App.Data
 
             sql = Localization3.ResourceLookup.GetString(55112) & 出库单号 & Localization3.ResourceLookup.GetString(4328)
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, conn)
 
             myreader = msqlcmd.ExecuteReader
 
@@ -287,7 +287,7 @@ Namespace App.Data
 
         Public Shared Function GetDataTable() As DataTable
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
             Dim sql As String
 
@@ -309,9 +309,9 @@ Namespace App.Data
 
         Public Shared Function FillDataTable(ByVal 查询语句 As Object, ByVal 表名 As Object, ByVal conn As Object) As DataTable
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim adapter As New MySql.Data.MySqlClient.MySqlDataAdapter
+            Dim adapter As New Global.MySql.Data.MySqlClient.MySqlDataAdapter
 
             Dim ds As New DataSet
 
@@ -321,7 +321,7 @@ Namespace App.Data
 
             sql = 查询语句
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, conn)
 
             Try
 
@@ -345,11 +345,11 @@ Namespace App.Data
 
         Public Shared Function HasMatchingRow(ByVal id As Object) As Boolean
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
-            Dim myreader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
 
             Dim sql As String
 
@@ -357,7 +357,7 @@ Namespace App.Data
 
             sql = Localization3.ResourceLookup.GetString(55512) & id & Localization3.ResourceLookup.GetString(4328)
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
             myreader = msqlcmd.ExecuteReader
 
@@ -378,11 +378,11 @@ Namespace App.Data
 
         Public Shared Function TryRunFieldQuery(ByVal 查询值 As Object, ByVal 字段名 As Object) As Boolean
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
-            Dim myreader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
 
             Dim sql As String
 
@@ -390,7 +390,7 @@ Namespace App.Data
 
             sql = Localization3.ResourceLookup.GetString(55512) & 字段名 & Localization3.ResourceLookup.GetString(55580) & 查询值 & Localization3.ResourceLookup.GetString(4328)
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
             myreader = msqlcmd.ExecuteReader
 
@@ -411,11 +411,11 @@ Namespace App.Data
 
         Public Shared Function LoadRecord(ByVal id As Object) As dp.SessionContext
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
-            Dim myreader As MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
 
             Dim sql As String
 
@@ -427,7 +427,7 @@ Namespace App.Data
 
                 sql = Localization3.ResourceLookup.GetString(55606) & id & Localization3.ResourceLookup.GetString(4328)
 
-                msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
+                msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
                 myreader = msqlcmd.ExecuteReader
 
@@ -497,57 +497,57 @@ Namespace App.Data
 
         Public Shared Function InsertRecord(ByVal 出账单 As Object) As Boolean
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
             Dim sql As String
 
-            Dim my_para As MySql.Data.MySqlClient.MySqlParameter()
+            Dim my_para As Global.MySql.Data.MySqlClient.MySqlParameter()
 
             sql = Localization3.ResourceLookup.GetString(55956)
 
-            my_para = New MySql.Data.MySqlClient.MySqlParameter(19) {}
+            my_para = New Global.MySql.Data.MySqlClient.MySqlParameter(19) {}
 
-            my_para(0) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(52194), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(0) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(52194), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(1) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56614), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(1) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56614), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(2) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(38288), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(2) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(38288), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(3) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56628), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(3) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56628), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(4) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56638), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(4) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56638), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(5) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(53454), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(5) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(53454), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(6) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56650), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(6) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56650), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(7) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56664), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(7) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56664), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(8) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56680), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(8) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56680), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(9) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56690), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(9) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56690), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(10) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56708), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(10) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56708), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(11) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56728), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(11) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56728), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(12) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56746), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(12) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56746), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(13) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56770), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(13) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56770), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(14) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56794), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(14) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56794), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(15) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56818), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(15) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56818), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(16) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56842), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(16) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56842), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(17) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56866), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(17) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56866), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(18) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56890), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(18) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56890), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(19) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56914), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(19) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56914), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
             my_para(0).Value = DirectCast(出账单, dp.SessionContext).出账单号
 
@@ -591,7 +591,7 @@ Namespace App.Data
 
             msqlcon = Application2.AppState.ddt.GetFirstValue()
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
             msqlcmd.Parameters.AddRange(my_para)
 
@@ -609,57 +609,57 @@ Namespace App.Data
 
         Public Shared Function UpdateRecord(ByVal 出账单 As Object) As Boolean
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
             Dim sql As String
 
-            Dim my_para As MySql.Data.MySqlClient.MySqlParameter()
+            Dim my_para As Global.MySql.Data.MySqlClient.MySqlParameter()
 
             sql = Localization3.ResourceLookup.GetString(56938) & DirectCast(出账单, dp.SessionContext).出账单号 & Localization3.ResourceLookup.GetString(4328)
 
-            my_para = New MySql.Data.MySqlClient.MySqlParameter(19) {}
+            my_para = New Global.MySql.Data.MySqlClient.MySqlParameter(19) {}
 
-            my_para(0) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(52194), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(0) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(52194), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(1) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56614), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(1) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56614), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(2) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(38288), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(2) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(38288), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(3) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56628), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(3) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56628), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(4) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56638), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(4) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56638), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(5) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(53454), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(5) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(53454), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(6) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56650), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(6) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56650), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(7) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56664), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(7) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56664), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(8) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56680), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(8) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56680), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(9) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56690), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+            my_para(9) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56690), Global.MySql.Data.MySqlClient.MySqlDbType.VarChar)
 
-            my_para(10) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56708), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(10) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56708), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(11) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56728), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(11) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56728), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(12) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56746), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(12) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56746), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(13) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56770), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(13) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56770), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(14) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56794), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(14) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56794), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(15) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56818), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(15) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56818), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(16) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56842), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(16) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56842), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(17) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56866), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(17) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56866), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(18) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56890), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(18) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56890), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
-            my_para(19) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56914), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+            my_para(19) = New Global.MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(56914), Global.MySql.Data.MySqlClient.MySqlDbType.Decimal)
 
             my_para(0).Value = DirectCast(出账单, dp.SessionContext).出账单号
 
@@ -703,7 +703,7 @@ Namespace App.Data
 
             msqlcon = Application2.AppState.ddt.GetFirstValue()
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
             msqlcmd.Parameters.AddRange(my_para)
 
@@ -721,9 +721,9 @@ Namespace App.Data
 
         Public Shared Function DeleteByKey(ByVal id As Object) As Boolean
 
-            Dim msqlcmd As MySql.Data.MySqlClient.MySqlCommand
+            Dim msqlcmd As Global.MySql.Data.MySqlClient.MySqlCommand
 
-            Dim msqlcon As MySql.Data.MySqlClient.MySqlConnection
+            Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
             Dim sql As String
 
@@ -731,7 +731,7 @@ Namespace App.Data
 
             msqlcon = Application2.AppState.ddt.GetFirstValue()
 
-            msqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
+            msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
             If msqlcmd.ExecuteNonQuery > 0 Then
 
