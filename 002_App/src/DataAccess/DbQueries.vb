@@ -348,10 +348,10 @@ Partial Friend Class DbQueries
             Reader = comm.ExecuteReader
 
             If Reader.Read Then
-                ' If column 1 is DBNull, CDbl throws after value1 is already set. The record
-                ' returned from the handler then carries value1 but a default value2.
-                out.value1 = Reader.GetInt32(0)
-                out.value2 = CDbl(Reader.GetValue(1))
+                ' If column 1 is DBNull, CDbl throws after CurrentValue is already set. The record
+                ' returned from the handler then carries CurrentValue but a default PreviousValue.
+                out.CurrentValue = Reader.GetInt32(0)
+                out.PreviousValue = CDbl(Reader.GetValue(1))
                 Reader.Close()
                 Return out
             End If
@@ -400,9 +400,9 @@ Partial Friend Class DbQueries
             Reader = comm.ExecuteReader
 
             If Reader.Read Then
-                out.value1 = Reader.GetInt32(0)
-                out.value2 = CDbl(Reader.GetValue(1))
-                out.value3 = CDbl(Reader.GetValue(2))
+                out.CurrentValue = Reader.GetInt32(0)
+                out.PreviousValue = CDbl(Reader.GetValue(1))
+                out.AverageValue = CDbl(Reader.GetValue(2))
                 Reader.Close()
                 Return out
             End If

@@ -313,11 +313,11 @@ Friend Class QueryGateway
             dr = cmd.ExecuteReader
             ' Only the first row is read; any further rows are ignored.
             If dr.Read Then
-                rec.Quantity = dr.GetInt32(0)
-                ' If the second column cannot be converted, Quantity has already been set while
-                ' Amount keeps its default, and the partly filled record is returned from the
+                rec.CurrentValue = dr.GetInt32(0)
+                ' If the second column cannot be converted, CurrentValue has already been set while
+                ' PreviousValue keeps its default, and the partly filled record is returned from the
                 ' Catch.
-                rec.Amount = CDbl(dr.GetValue(1))
+                rec.PreviousValue = CDbl(dr.GetValue(1))
                 dr.Close()
                 Return rec
             End If

@@ -329,8 +329,8 @@ Namespace DataAccess11
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader
                 If reader.Read Then
-                    record.Count = reader.GetInt32(0)
-                    record.Total = CDbl(reader.GetValue(1))
+                    record.CurrentValue = reader.GetInt32(0)
+                    record.PreviousValue = CDbl(reader.GetValue(1))
                     reader.Close()
                     Return record
                 End If

@@ -371,10 +371,10 @@ Friend Class MySqlDataHelper
             reader = command.ExecuteReader
             If reader.Read Then
                 ' Column 0 must be an integer and column 1 a value CDbl accepts. If column 1 fails
-                ' to convert, the catch returns a record with dcb already set and dcc still at its
+                ' to convert, the catch returns a record with CurrentValue already set and PreviousValue still at its
                 ' default.
-                record.dcb = reader.GetInt32(0)
-                record.dcc = CDbl(reader.GetValue(1))
+                record.CurrentValue = reader.GetInt32(0)
+                record.PreviousValue = CDbl(reader.GetValue(1))
                 reader.Close()
                 Return record
             Else

@@ -155,8 +155,8 @@ Friend Class DatabaseHelper
             myCommand = New MySqlCommand(loadSQL, myConne)
             myDataReader = myCommand.ExecuteReader()
             If myDataReader.Read() Then
-                loadBankInfor.dcb = myDataReader.GetInt32(0)
-                loadBankInfor.dcc = CDbl(myDataReader.GetValue(1))
+                loadBankInfor.CurrentValue = myDataReader.GetInt32(0)
+                loadBankInfor.PreviousValue = CDbl(myDataReader.GetValue(1))
                 myDataReader.Close()
                 Return loadBankInfor
             End If

@@ -106,8 +106,8 @@ Namespace DataAccess15
             End If
             ' Each CType throws InvalidCastException if record is not a TimestampTracker.
             ss(0).Value = CType(record, Timing.TimestampTracker).EndTime
-            ss(1).Value = CType(record, Timing.TimestampTracker).aapt
-            ss(2).Value = CStr(CType(record, Timing.TimestampTracker).aapr)
+            ss(1).Value = CType(record, Timing.TimestampTracker).StatusText
+            ss(2).Value = CStr(CType(record, Timing.TimestampTracker).FirstText)
             Dim i As Integer = cmd.ExecuteNonQuery
             Return i > 0
         End Function

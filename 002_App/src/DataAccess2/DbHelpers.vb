@@ -40,15 +40,15 @@ Namespace DataAccess2
                     End If
                 End If
             End If
-            If DirectCast(Parameters, cd.ExportItem).nwz <> rec.uti Or DirectCast(Parameters, cd.ExportItem).nxa <> info.Footer Or DirectCast(Parameters, cd.ExportItem).nxb <> info.Tooltip Then
+            If DirectCast(Parameters, cd.ExportItem).Code <> rec.uti Or DirectCast(Parameters, cd.ExportItem).Name <> info.Footer Or DirectCast(Parameters, cd.ExportItem).Spec <> info.Tooltip Then
                 Parameters = ReadParameters(rec.uti, info.Footer, info.Tooltip)
-                If DirectCast(Parameters, cd.ExportItem).nwz = "" Then
+                If DirectCast(Parameters, cd.ExportItem).Code = "" Then
                     Parameters = ReadParameters(rec.uti, info.Header, info.Tooltip)
                 End If
             End If
             Dim prm As cd.ExportItem = DirectCast(Parameters, cd.ExportItem)
-            If prm.nwz <> "" Then
-                If prm.nxe <> "" Then
+            If prm.Code <> "" Then
+                If prm.Address <> "" Then
                     total = 0
                     total = ComputeTotal(e, Parameters)
                     If rec.utk > 0 And rec.utk <= 1 Then
@@ -61,7 +61,7 @@ Namespace DataAccess2
                             End If
                         End If
                     End If
-                    amount = total + cc.InterestCalculator.nwj(prm.nxh, info.ScoreOne, info.Footer, info.Tooltip)
+                    amount = total + cc.InterestCalculator.nwj(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
                 Else
                     fee = 0
                     fee = ComputeFee(e, Parameters)
@@ -75,7 +75,7 @@ Namespace DataAccess2
                             End If
                         End If
                     End If
-                    amount = fee + cc.InterestCalculator.nwj(prm.nxh, info.ScoreOne, info.Footer, info.Tooltip)
+                    amount = fee + cc.InterestCalculator.nwj(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
                 End If
             Else
                 amount = 0
@@ -88,22 +88,22 @@ Namespace DataAccess2
             Dim balance As Double
             Dim total As Double
             Dim fee As Double
-            If DirectCast(Parameters, cd.ExportItem).nwz <> CStr(code) Then
+            If DirectCast(Parameters, cd.ExportItem).Code <> CStr(code) Then
                 Parameters = ReadParameters(code, info.Footer, info.Tooltip)
-                If DirectCast(Parameters, cd.ExportItem).nwz = "" Then
+                If DirectCast(Parameters, cd.ExportItem).Code = "" Then
                     Parameters = ReadParameters(code, info.Header, info.Tooltip)
                 End If
             End If
             Dim prm As cd.ExportItem = DirectCast(Parameters, cd.ExportItem)
-            If prm.nwz <> "" Then
-                If prm.nxe <> "" Then
+            If prm.Code <> "" Then
+                If prm.Address <> "" Then
                     total = 0
                     total = ComputeTotal(e, Parameters)
-                    balance = total + cc.InterestCalculator.nwj(prm.nxh, info.ScoreOne, info.Footer, info.Tooltip)
+                    balance = total + cc.InterestCalculator.nwj(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
                 Else
                     fee = 0
                     fee = ComputeFee(e, Parameters)
-                    balance = fee + cc.InterestCalculator.nwj(prm.nxh, info.ScoreOne, info.Footer, info.Tooltip)
+                    balance = fee + cc.InterestCalculator.nwj(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
                 End If
             Else
                 balance = 0
@@ -115,46 +115,46 @@ Namespace DataAccess2
             Dim info As App.Models.TimingState = DirectCast(e, App.Models.TimingState)
             Dim prm As cd.ExportItem = DirectCast(o, cd.ExportItem)
             Dim fee As Double
-            If prm.nxc = GetLocalizedText(20890) Then
+            If prm.Sender = GetLocalizedText(20890) Then
                 Dim rateRow As New Calibration.Calibrator()
-                rateRow = LoadRateInfo(prm.nxd, info.Footer)
+                rateRow = LoadRateInfo(prm.Receiver, info.Footer)
                 If rateRow.Label = "" Then
-                    rateRow = LoadRateInfo(prm.nxd, info.Header)
+                    rateRow = LoadRateInfo(prm.Receiver, info.Header)
                 End If
                 If rateRow.Label = "" Then
                     fee = 0
                 Else
                     fee = ComputeRateValue(e, rateRow)
                 End If
-            ElseIf prm.nxc = GetLocalizedText(12418) Then
+            ElseIf prm.Sender = GetLocalizedText(12418) Then
                 Dim termRow As New App.Defaults.DefaultValues()
-                termRow = LoadTermInfo(prm.nxd, info.Footer)
+                termRow = LoadTermInfo(prm.Receiver, info.Footer)
                 If termRow.Caption = "" Then
-                    termRow = LoadTermInfo(prm.nxd, info.Header)
+                    termRow = LoadTermInfo(prm.Receiver, info.Header)
                 End If
                 If termRow.Caption = "" Then
                     fee = 0
                 Else
                     fee = GetTermValue(e, termRow)
                 End If
-            ElseIf prm.nxc = GetLocalizedText(20898) Then
+            ElseIf prm.Sender = GetLocalizedText(20898) Then
                 Dim scheduleRow As New Controls.InitState()
-                scheduleRow = LoadScheduleInfo(prm.nxd, info.Footer)
+                scheduleRow = LoadScheduleInfo(prm.Receiver, info.Footer)
                 If scheduleRow.Label = "" Then
-                    scheduleRow = LoadScheduleInfo(prm.nxd, info.Header)
+                    scheduleRow = LoadScheduleInfo(prm.Receiver, info.Header)
                 End If
                 If scheduleRow.Label = "" Then
                     fee = 0
                 Else
                     fee = ComputeScheduledPayment(e, scheduleRow)
                 End If
-            ElseIf prm.nxc = GetLocalizedText(20906) Then
+            ElseIf prm.Sender = GetLocalizedText(20906) Then
                 Dim detailRow As New cq.DetailInfo()
-                detailRow = LoadDetailInfo(prm.nxd, info.Footer, info.ScoreOne)
-                If detailRow.olj = "" Then
-                    detailRow = LoadDetailInfo(prm.nxd, info.Header, info.ScoreOne)
+                detailRow = LoadDetailInfo(prm.Receiver, info.Footer, info.ScoreOne)
+                If detailRow.Name = "" Then
+                    detailRow = LoadDetailInfo(prm.Receiver, info.Header, info.ScoreOne)
                 End If
-                If detailRow.olj = "" Then
+                If detailRow.Name = "" Then
                     fee = 0
                 Else
                     fee = ComputeDetailValue(e, detailRow)
@@ -240,15 +240,15 @@ Namespace DataAccess2
             Dim info As App.Models.TimingState = DirectCast(e, App.Models.TimingState)
             Dim detailRow As cq.DetailInfo = DirectCast(o, cq.DetailInfo)
             Dim value As Double
-            If detailRow.olo = GetLocalizedText(13134) Then
+            If detailRow.Condition = GetLocalizedText(13134) Then
                 Dim steps As Double = 0
-                steps = Fix((info.ScoreOne - detailRow.oll) / detailRow.olp)
-                If Fix((info.ScoreOne - detailRow.oll) / detailRow.olp) <> (info.ScoreOne - detailRow.oll) / detailRow.olp Then
+                steps = Fix((info.ScoreOne - detailRow.MinValue) / detailRow.BaseFee)
+                If Fix((info.ScoreOne - detailRow.MinValue) / detailRow.BaseFee) <> (info.ScoreOne - detailRow.MinValue) / detailRow.BaseFee Then
                     steps += 1
                 End If
-                value = detailRow.oln + steps * detailRow.olq + detailRow.olr * info.ScoreOne
+                value = detailRow.Rate + steps * detailRow.ExtraFee + detailRow.ExtraUnit * info.ScoreOne
             Else
-                value = detailRow.oln + detailRow.olr * info.ScoreOne
+                value = detailRow.Rate + detailRow.ExtraUnit * info.ScoreOne
             End If
             Return value
         End Function
@@ -257,13 +257,13 @@ Namespace DataAccess2
             Dim info As App.Models.TimingState = DirectCast(e, App.Models.TimingState)
             Dim prm As cd.ExportItem = DirectCast(o, cd.ExportItem)
             Dim total As Double
-            If prm.nxf = GetLocalizedText(13134) Then
+            If prm.Remark = GetLocalizedText(13134) Then
                 Dim target As New App.Models.TimingState()
                 Dim items(0) As App.State.SessionState
                 Dim sum As Double = 0
                 Dim portion As Double = 0
                 Dim original As Double = info.ScoreOne
-                LoadItems(prm.nxe, info.ScoreOne, items)
+                LoadItems(prm.Address, info.ScoreOne, items)
                 Try
                     For i As Integer = 0 To items.Length - 1
                         If original > items(i).Scale Then
@@ -285,7 +285,7 @@ Namespace DataAccess2
                 End Try
             Else
                 Dim item As New App.State.SessionState()
-                item = LoadItemInfo(prm.nxe, info.ScoreOne)
+                item = LoadItemInfo(prm.Address, info.ScoreOne)
                 If item.Label = "" Then
                     total = 0
                 Else
@@ -336,13 +336,13 @@ Namespace DataAccess2
                     summary = ComputeScheduledPayment(e, Schedule)
                 End If
             ElseIf item.Title = GetLocalizedText(20906) Then
-                If DirectCast(Detail, cq.DetailInfo).olj <> item.Source Or DirectCast(Detail, cq.DetailInfo).olk <> info.Footer Then
+                If DirectCast(Detail, cq.DetailInfo).Name <> item.Source Or DirectCast(Detail, cq.DetailInfo).Category <> info.Footer Then
                     Detail = LoadDetailInfo(item.Source, info.Footer, info.ScoreOne)
-                    If DirectCast(Detail, cq.DetailInfo).olj = "" Then
+                    If DirectCast(Detail, cq.DetailInfo).Name = "" Then
                         Detail = LoadDetailInfo(item.Source, info.Header, info.ScoreOne)
                     End If
                 End If
-                If DirectCast(Detail, cq.DetailInfo).olj = "" Then
+                If DirectCast(Detail, cq.DetailInfo).Name = "" Then
                     summary = 0
                 Else
                     summary = ComputeDetailValue(e, Detail)
@@ -393,16 +393,16 @@ Namespace DataAccess2
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             If reader.Read() Then
-                item.nwy = CLng(reader.GetValue(0))
-                item.nwz = CStr(reader.GetValue(1))
-                item.nxa = CStr(reader.GetValue(2))
-                item.nxb = CStr(reader.GetValue(3))
-                item.nxc = CStr(reader.GetValue(4))
-                item.nxd = CStr(reader.GetValue(5))
-                item.nxe = CStr(reader.GetValue(6))
-                item.nxf = CStr(reader.GetValue(7))
-                item.nxg = CStr(reader.GetValue(8))
-                item.nxh = CStr(reader.GetValue(9))
+                item.Id = CLng(reader.GetValue(0))
+                item.Code = CStr(reader.GetValue(1))
+                item.Name = CStr(reader.GetValue(2))
+                item.Spec = CStr(reader.GetValue(3))
+                item.Sender = CStr(reader.GetValue(4))
+                item.Receiver = CStr(reader.GetValue(5))
+                item.Address = CStr(reader.GetValue(6))
+                item.Remark = CStr(reader.GetValue(7))
+                item.Weight = CStr(reader.GetValue(8))
+                item.Price = CStr(reader.GetValue(9))
                 reader.Close()
                 Return item
             Else
@@ -482,16 +482,16 @@ Namespace DataAccess2
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             If reader.Read() Then
-                detailRow.oli = CLng(reader.GetValue(0))
-                detailRow.olj = CStr(reader.GetValue(1))
-                detailRow.olk = CStr(reader.GetValue(2))
-                detailRow.oll = CDbl(reader.GetValue(3))
-                detailRow.olm = CDbl(reader.GetValue(4))
-                detailRow.oln = CDbl(reader.GetValue(5))
-                detailRow.olo = CStr(reader.GetValue(6))
-                detailRow.olp = CDbl(reader.GetValue(7))
-                detailRow.olq = CDbl(reader.GetValue(8))
-                detailRow.olr = CDbl(reader.GetValue(9))
+                detailRow.Id = CLng(reader.GetValue(0))
+                detailRow.Name = CStr(reader.GetValue(1))
+                detailRow.Category = CStr(reader.GetValue(2))
+                detailRow.MinValue = CDbl(reader.GetValue(3))
+                detailRow.MaxValue = CDbl(reader.GetValue(4))
+                detailRow.Rate = CDbl(reader.GetValue(5))
+                detailRow.Condition = CStr(reader.GetValue(6))
+                detailRow.BaseFee = CDbl(reader.GetValue(7))
+                detailRow.ExtraFee = CDbl(reader.GetValue(8))
+                detailRow.ExtraUnit = CDbl(reader.GetValue(9))
                 reader.Close()
                 Return detailRow
             Else
@@ -675,8 +675,8 @@ Namespace DataAccess2
                 Dim cmd As New MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader()
                 If reader.Read() Then
-                    result.dcb = reader.GetInt32(0)
-                    result.dcc = CDbl(reader.GetValue(1))
+                    result.CurrentValue = reader.GetInt32(0)
+                    result.PreviousValue = CDbl(reader.GetValue(1))
                     reader.Close()
                     Return result
                 End If
@@ -700,8 +700,8 @@ Namespace DataAccess2
                 Dim cmd As New MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader()
                 If reader.Read() Then
-                    result.dcb = reader.GetInt32(0)
-                    result.dcc = CDbl(reader.GetValue(1))
+                    result.CurrentValue = reader.GetInt32(0)
+                    result.PreviousValue = CDbl(reader.GetValue(1))
                     reader.Close()
                     Return result
                 End If

@@ -150,16 +150,16 @@ Namespace DataAccess7
             Dim reader As MySqlDataReader = command.ExecuteReader()
 
             If reader.Read() Then
-                info.oli = CLng(reader.GetValue(0))
-                info.olj = CStr(reader.GetValue(1))
-                info.olk = CStr(reader.GetValue(2))
-                info.oll = CDbl(reader.GetValue(3))
-                info.olm = CDbl(reader.GetValue(4))
-                info.oln = CDbl(reader.GetValue(5))
-                info.olo = CStr(reader.GetValue(6))
-                info.olp = CDbl(reader.GetValue(7))
-                info.olq = CDbl(reader.GetValue(8))
-                info.olr = CDbl(reader.GetValue(9))
+                info.Id = CLng(reader.GetValue(0))
+                info.Name = CStr(reader.GetValue(1))
+                info.Category = CStr(reader.GetValue(2))
+                info.MinValue = CDbl(reader.GetValue(3))
+                info.MaxValue = CDbl(reader.GetValue(4))
+                info.Rate = CDbl(reader.GetValue(5))
+                info.Condition = CStr(reader.GetValue(6))
+                info.BaseFee = CDbl(reader.GetValue(7))
+                info.ExtraFee = CDbl(reader.GetValue(8))
+                info.ExtraUnit = CDbl(reader.GetValue(9))
                 reader.Close()
                 Return info
             Else
@@ -187,15 +187,15 @@ Namespace DataAccess7
             If parameters IsNot Nothing Then
                 command.Parameters.AddRange(parameters)
             End If
-            parameters(0).Value = info.olj
-            parameters(1).Value = info.olk
-            parameters(2).Value = info.oll
-            parameters(3).Value = info.olm
-            parameters(4).Value = info.oln
-            parameters(5).Value = info.olo
-            parameters(6).Value = info.olp
-            parameters(7).Value = info.olq
-            parameters(8).Value = info.olr
+            parameters(0).Value = info.Name
+            parameters(1).Value = info.Category
+            parameters(2).Value = info.MinValue
+            parameters(3).Value = info.MaxValue
+            parameters(4).Value = info.Rate
+            parameters(5).Value = info.Condition
+            parameters(6).Value = info.BaseFee
+            parameters(7).Value = info.ExtraFee
+            parameters(8).Value = info.ExtraUnit
 
             If command.ExecuteNonQuery() > 0 Then
                 Return True
@@ -205,7 +205,7 @@ Namespace DataAccess7
 
         Public Shared Function UpdateEntityRecord(record As Object) As Boolean
             Dim info As cq.DetailInfo = CType(record, cq.DetailInfo)
-            Dim sql As String = CStr(ResourceLookup.GetString(47136)) & CStr(info.oli)
+            Dim sql As String = CStr(ResourceLookup.GetString(47136)) & CStr(info.Id)
             Dim parameters As MySqlParameter() = New MySqlParameter(8) {}
             parameters(0) = New MySqlParameter(CStr(ResourceLookup.GetString(40068)), MySqlDbType.VarChar)
             parameters(1) = New MySqlParameter(CStr(ResourceLookup.GetString(38288)), MySqlDbType.VarChar)
@@ -222,15 +222,15 @@ Namespace DataAccess7
             If parameters IsNot Nothing Then
                 command.Parameters.AddRange(parameters)
             End If
-            parameters(0).Value = info.olj
-            parameters(1).Value = info.olk
-            parameters(2).Value = info.oll
-            parameters(3).Value = info.olm
-            parameters(4).Value = info.oln
-            parameters(5).Value = info.olo
-            parameters(6).Value = info.olp
-            parameters(7).Value = info.olq
-            parameters(8).Value = info.olr
+            parameters(0).Value = info.Name
+            parameters(1).Value = info.Category
+            parameters(2).Value = info.MinValue
+            parameters(3).Value = info.MaxValue
+            parameters(4).Value = info.Rate
+            parameters(5).Value = info.Condition
+            parameters(6).Value = info.BaseFee
+            parameters(7).Value = info.ExtraFee
+            parameters(8).Value = info.ExtraUnit
 
             If command.ExecuteNonQuery() > 0 Then
                 Return True
@@ -240,7 +240,7 @@ Namespace DataAccess7
 
         Public Shared Function SaveEntityRecord(record As Object) As Boolean
             Dim info As cq.DetailInfo = CType(record, cq.DetailInfo)
-            Dim sql As String = CStr(ResourceLookup.GetString(47382)) & info.olj & CStr(ResourceLookup.GetString(20810)) & info.olk & CStr(ResourceLookup.GetString(4328))
+            Dim sql As String = CStr(ResourceLookup.GetString(47382)) & info.Name & CStr(ResourceLookup.GetString(20810)) & info.Category & CStr(ResourceLookup.GetString(4328))
             Dim parameters As MySqlParameter() = New MySqlParameter(8) {}
             parameters(0) = New MySqlParameter(CStr(ResourceLookup.GetString(40068)), MySqlDbType.VarChar)
             parameters(1) = New MySqlParameter(CStr(ResourceLookup.GetString(38288)), MySqlDbType.VarChar)
@@ -257,15 +257,15 @@ Namespace DataAccess7
             If parameters IsNot Nothing Then
                 command.Parameters.AddRange(parameters)
             End If
-            parameters(0).Value = info.olj
-            parameters(1).Value = info.olk
-            parameters(2).Value = info.oll
-            parameters(3).Value = info.olm
-            parameters(4).Value = info.oln
-            parameters(5).Value = info.olo
-            parameters(6).Value = info.olp
-            parameters(7).Value = info.olq
-            parameters(8).Value = info.olr
+            parameters(0).Value = info.Name
+            parameters(1).Value = info.Category
+            parameters(2).Value = info.MinValue
+            parameters(3).Value = info.MaxValue
+            parameters(4).Value = info.Rate
+            parameters(5).Value = info.Condition
+            parameters(6).Value = info.BaseFee
+            parameters(7).Value = info.ExtraFee
+            parameters(8).Value = info.ExtraUnit
 
             If command.ExecuteNonQuery() > 0 Then
                 Return True

@@ -190,8 +190,8 @@ Namespace Database2
                 command = New MySqlCommand(sql, connection)
                 reader = command.ExecuteReader()
                 If reader.Read() Then
-                    record.dcb = reader.GetInt32(0)
-                    record.dcc = CDbl(reader.GetValue(1))
+                    record.CurrentValue = reader.GetInt32(0)
+                    record.PreviousValue = CDbl(reader.GetValue(1))
                     reader.Close()
                     Return record
                 End If

@@ -75,10 +75,10 @@ Friend Class MainForm
         Application2.AppState.def = True
 
         ' A name that is empty or only spaces shows a message and keeps the dialog open.
-        If Trim(CType(Application2.AppState.dee, cq.DetailInfo).olj) <> "" Then
+        If Trim(CType(Application2.AppState.dee, cq.DetailInfo).Name) <> "" Then
             ' When the record already exists, the user must confirm. Declining leaves the dialog
             ' open with the data still in shared state.
-            If DataAccess7.DatabaseHelper.CheckRecordExists(CType(Application2.AppState.dee, cq.DetailInfo).olj) Then
+            If DataAccess7.DatabaseHelper.CheckRecordExists(CType(Application2.AppState.dee, cq.DetailInfo).Name) Then
                 Dim prompt As New App.Dialogs3.PromptForm(CStr(Localization3.ResourceLookup.GetString(48232)), CStr(Localization3.ResourceLookup.GetString(16034)))
                 If prompt.ShowDialog() = DialogResult.OK Then
                     Me.DialogResult = DialogResult.OK
@@ -106,17 +106,17 @@ Friend Class MainForm
 
     Private Function CollectFormData() As cq.DetailInfo
         Dim data As New cq.DetailInfo
-        data.olj = TextBox1.Text
+        data.Name = TextBox1.Text
         ' Val reads the leading numeric part and always uses "." as the decimal separator: "12.5"
         ' gives 12.5, "3." gives 3, and "" gives 0.
-        data.oll = Val(TextBox3.Text)
-        data.olm = Val(TextBox4.Text)
-        data.oln = Val(TextBox5.Text)
+        data.MinValue = Val(TextBox3.Text)
+        data.MaxValue = Val(TextBox4.Text)
+        data.Rate = Val(TextBox5.Text)
         ' The combo box text is taken as typed, so it may be a value that is not in its item list.
-        data.olo = TextBox6.Text
-        data.olp = Val(TextBox7.Text)
-        data.olq = Val(TextBox8.Text)
-        data.olr = Val(TextBox9.Text)
+        data.Condition = TextBox6.Text
+        data.BaseFee = Val(TextBox7.Text)
+        data.ExtraFee = Val(TextBox8.Text)
+        data.ExtraUnit = Val(TextBox9.Text)
         Return data
     End Function
 

@@ -101,11 +101,11 @@ Partial Friend Class ListViewForm
                 ' else.
                 tmpLi = New ListViewItem(DirectCast(DirectCast(_rowData, Object())(CInt(i)), String))
                 rec = New z.ChartDataRecord()
-                ' This assignment replaces the instance created on the previous line, so Count and
-                ' Amount come only from the lookup result.
+                ' This assignment replaces the instance created on the previous line, so CurrentValue and
+                ' PreviousValue come only from the lookup result.
                 rec = DirectCast(LookupFieldValueIndexed(DirectCast(_rowData, Object())(CInt(i)), GetLookupSourceA(Me), GetLookupSourceB(Me)), z.ChartDataRecord)
-                AddSubItemText(GetSubItems(tmpLi), FormatLong(rec.Count))
-                AddSubItemText(GetSubItems(tmpLi), FormatDouble(rec.Amount))
+                AddSubItemText(GetSubItems(tmpLi), FormatLong(rec.CurrentValue))
+                AddSubItemText(GetSubItems(tmpLi), FormatDouble(rec.PreviousValue))
                 ' The status column holds one of two resource strings, chosen by IsValidEntry on
                 ' the same key.
                 flag = IsValidEntry(DirectCast(_rowData, Object())(CInt(i)))

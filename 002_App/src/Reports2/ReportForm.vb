@@ -76,7 +76,7 @@ Partial Class ReportForm
             ' Layout coordinates are divided by 4.2 to fit the panel, so an origin X of 420 draws
             ' at 100. DrawReport uses the same factor so the shading and titles line up with these
             ' pictures.
-            panelGraphics.DrawImage(iniT(i).Picture, iniT(i).Origin.X / 4.2F, iniT(i).Origin.Y / 4.2F, iniT(i).Dimensions.Width / 4.2F, iniT(i).Dimensions.Height / 4.2F)
+            panelGraphics.DrawImage(iniT(i).FirstValue, iniT(i).Origin.X / 4.2F, iniT(i).Origin.Y / 4.2F, iniT(i).Dimensions.Width / 4.2F, iniT(i).Dimensions.Height / 4.2F)
         Next
     End Sub
 
@@ -114,13 +114,13 @@ Partial Class ReportForm
             If maxima.Index = 0 Then
                 ratio = 0
             Else
-                ratio = iniT(index).Quantity / maxima.Index
+                ratio = iniT(index).Serial / maxima.Index
             End If
         ElseIf RadioButton2.Checked Then
-            If maxima.Average = 0 Then
+            If maxima.Low = 0 Then
                 ratio = 0
             Else
-                ratio = iniT(index).Ratio / maxima.Average
+                ratio = iniT(index).Ratio / maxima.Low
             End If
         ElseIf RadioButton3.Checked Then
             If maxima.High = 0 Then
@@ -166,30 +166,30 @@ Partial Class ReportForm
         ' listed twice.
         totals.High = 0
         totals.Index = 0
-        totals.Average = 0
+        totals.Low = 0
         ReDim rows(0)
         For i As Integer = 1 To 32
             Dim record As New SampleStats
             record = RecordLoader.LoadRecord(iniT(i).ThirdValue, DateTimePicker2, DateTimePicker1)
-            iniT(i).Quantity = record.Index
+            iniT(i).Serial = record.Index
             iniT(i).Scale = record.High
-            iniT(i).Ratio = record.Average
+            iniT(i).Ratio = record.Low
             totals.High = totals.High + record.High
             totals.Index = totals.Index + record.Index
             ' This adds up the 32 averages, so the figure shown in Label5 is their sum, not their
             ' mean.
-            totals.Average = totals.Average + record.Average
-            If iniT(i).Quantity > maxima.Index Then
-                maxima.Index = iniT(i).Quantity
+            totals.Low = totals.Low + record.Low
+            If iniT(i).Serial > maxima.Index Then
+                maxima.Index = iniT(i).Serial
             End If
             If iniT(i).Scale > maxima.High Then
                 maxima.High = iniT(i).Scale
             End If
-            If iniT(i).Ratio > maxima.Average Then
-                maxima.Average = iniT(i).Ratio
+            If iniT(i).Ratio > maxima.Low Then
+                maxima.Low = iniT(i).Ratio
             End If
             ' The row's Total receives record.High, matching Scale and maxima.High.
-            InsertRecord(iniT(i).ThirdValue, record.Index, record.High, record.Average)
+            InsertRecord(iniT(i).ThirdValue, record.Index, record.High, record.Low)
         Next
     End Sub
 
@@ -199,7 +199,7 @@ Partial Class ReportForm
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Label4.Text = totals.Index.ToString()
-        Label5.Text = totals.Average.ToString()
+        Label5.Text = totals.Low.ToString()
         Label7.Text = totals.High.ToString()
         MyProgress1.Visible = False
         DrawItems()

@@ -168,13 +168,13 @@ Partial Class StartupForm
                     If fieldB = "" Or fieldC = "" Or fieldD = "" Then
                         Continue For
                     End If
-                    record.uvj = fieldA
-                    record.uvk = fieldB
-                    record.uvl = fieldC
-                    record.uvm = fieldD
+                    record.Title = fieldA
+                    record.Keyword1 = fieldB
+                    record.Keyword2 = fieldC
+                    record.Keyword3 = fieldD
                     ' A True result on the three key fields leads to an update, and False to an
                     ' insert. This keeps a re-run import from adding duplicates.
-                    If App.Database.DatabaseHelper.SaveRecord(record.uvk, record.uvl, record.uvm) Then
+                    If App.Database.DatabaseHelper.SaveRecord(record.Keyword1, record.Keyword2, record.Keyword3) Then
                         App.Database.DatabaseHelper.UpdateRecord(record)
                     Else
                         App.Database.DatabaseHelper.InsertRecord(record)

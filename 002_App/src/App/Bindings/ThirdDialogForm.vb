@@ -100,8 +100,8 @@ Namespace App.Bindings
                 ApplyFormSetting(Me, record)
                 ResetFormState(Me)
                 Dim tracker As TimestampTracker = New TimestampTracker()
-                tracker.Subject = record.Caption
-                tracker.Operation = LookupResource(13134)
+                tracker.FirstText = record.Caption
+                tracker.StatusText = LookupResource(13134)
                 tracker.EndTime = GetCurrentTime()
                 CheckEntryValid(tracker)
                 FocusControl(GetTextBox1(Me))
@@ -111,11 +111,11 @@ Namespace App.Bindings
         Private Sub LoadDetails(ByVal sender As Object, ByVal e As EventArgs)
             Dim details As DataRecord = New DataRecord()
             details = ResolveValue(GetComboText(GetComboBox2(Me)))
-            ' An empty Code means no match, and TextBox7 and TextBox8 then keep their previous
+            ' An empty usz means no match, and TextBox7 and TextBox8 then keep their previous
             ' contents.
-            If CompareStrings(details.Code, "", False) <> 0 Then
-                SetTextBoxText(GetTextBox7(Me), details.Contact)
-                SetTextBoxText(GetTextBox8(Me), details.Address)
+            If CompareStrings(details.usz, "", False) <> 0 Then
+                SetTextBoxText(GetTextBox7(Me), details.utb)
+                SetTextBoxText(GetTextBox8(Me), details.utc)
             End If
         End Sub
 
@@ -157,12 +157,12 @@ Namespace App.Bindings
             ' only while Header is still empty, so Subtitle wins when both give a code.
             If CompareStrings(record.Subtitle, "", False) <> 0 Then
                 item = ConvertViaHelper(record.Subtitle)
-                record.Header = item.Code
+                record.Header = item.Keyword1
                 record.Footer = item.Title
             End If
             If CompareStrings(record.Header, "", False) = 0 And CompareStrings(record.Heading, "", False) <> 0 Then
                 item = ConvertViaHelper(record.Heading)
-                record.Header = item.Code
+                record.Header = item.Keyword1
                 record.Footer = item.Title
             End If
             ' This takes a second reading of the clock, which may differ slightly from currentTime

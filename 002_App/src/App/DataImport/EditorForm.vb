@@ -86,11 +86,11 @@ Namespace App.DataImport
 
                         Dim record As New TimestampRecord()
                         record.Label = key
-                        record.Weight = chartRecord.TotalWeight
+                        record.Weight = chartRecord.PreviousValue
                         record.Notes = notes
                         record.CreatedAt = createdAt
                         record.Summary = summary
-                        record.Owner = dataRecord.OwnerName
+                        record.Owner = dataRecord.uta
                         record.UpdatedAt = ParseDate(FormatValue(GetPickerDate(_keyColumn), LoadResourceById(16046)))
                         record.LastSeenAt = ParseDate(FormatValue(GetPickerDate(_cachedResults), LoadResourceById(16046)))
 
@@ -258,9 +258,9 @@ Namespace App.DataImport
                     chartRecord = New ChartDataRecord()
                     chartRecord = DirectCast(QueryWithArgs(DirectCast(_importedRows, Object())(CInt(index)), _keyColumn, _cachedResults), ChartDataRecord)
 
-                    AddSubItemText(GetSubItems(item), LongToText(chartRecord.ItemCount))
+                    AddSubItemText(GetSubItems(item), LongToText(chartRecord.CurrentValue))
 
-                    AddSubItemText(GetSubItems(item), DoubleToText(chartRecord.TotalWeight))
+                    AddSubItemText(GetSubItems(item), DoubleToText(chartRecord.PreviousValue))
 
                     ' The status column depends only on whether the key converts; the count and
                     ' weight do not affect it.

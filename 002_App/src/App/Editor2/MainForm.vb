@@ -146,8 +146,8 @@ Namespace App.Editor2
 
                     Dim record As New z.ChartDataRecord()
                     record = DirectCast(ExecuteNjXod(DirectCast(_cachedState, Object())(CInt(index)), _context, _lastState), z.ChartDataRecord)
-                    AddSubItem(GetSubItems(lvi), LongToText(record.Count))
-                    AddSubItem(GetSubItems(lvi), DoubleToText(record.Amount))
+                    AddSubItem(GetSubItems(lvi), LongToText(record.CurrentValue))
+                    AddSubItem(GetSubItems(lvi), DoubleToText(record.PreviousValue))
 
                     ' flag is reused here; _isRunning is read into it again below, so this value
                     ' does not carry over.

@@ -111,20 +111,20 @@ Class ExportForm
         For row = 0 To UBound(canxingcolumns) Step 1
             ' This runs on the UI thread, so DoEvents lets Label3 repaint between rows.
             Application.DoEvents()
-            Export_JI.AddOneJiJiaFangAn(canxingcolumns(row).jijianame, canxingcolumns(row).chongliang, canxingcolumns(row).fangshi, canxingcolumns(row).jisuanleixing, canxingcolumns(row).jisuanshuju, canxingcolumns(row).zhongliangqujian, canxingcolumns(row).shuoming, canxingcolumns(row).youhuifangan, canxingcolumns(row).jiaoben)
+            Export_JI.AddOneJiJiaFangAn(canxingcolumns(row).Code, canxingcolumns(row).Name, canxingcolumns(row).Spec, canxingcolumns(row).Sender, canxingcolumns(row).Receiver, canxingcolumns(row).Address, canxingcolumns(row).Remark, canxingcolumns(row).Weight, canxingcolumns(row).Price)
             ' An empty string means the column has no data of that kind, so that section is
             ' skipped.
-            If canxingcolumns(row).zhongliangqujian <> "" Then
-                ImportZhongLiangQuJian(canxingcolumns(row).zhongliangqujian)
+            If canxingcolumns(row).Address <> "" Then
+                ImportZhongLiangQuJian(canxingcolumns(row).Address)
             End If
-            If canxingcolumns(row).jisuanleixing <> "" And canxingcolumns(row).jisuanshuju <> "" Then
-                ImportJiSuanLie(canxingcolumns(row).jisuanleixing, canxingcolumns(row).jisuanshuju)
+            If canxingcolumns(row).Sender <> "" And canxingcolumns(row).Receiver <> "" Then
+                ImportJiSuanLie(canxingcolumns(row).Sender, canxingcolumns(row).Receiver)
             End If
-            If canxingcolumns(row).youhuifangan <> "" Then
-                ImportYouHuiFangAn(canxingcolumns(row).youhuifangan)
+            If canxingcolumns(row).Weight <> "" Then
+                ImportYouHuiFangAn(canxingcolumns(row).Weight)
             End If
-            If canxingcolumns(row).jiaoben <> "" Then
-                ImportJiaoBen(canxingcolumns(row).jiaoben)
+            If canxingcolumns(row).Price <> "" Then
+                ImportJiaoBen(canxingcolumns(row).Price)
             End If
         Next row
         Export_JI.OutData(openpath)
@@ -197,8 +197,8 @@ Class ExportForm
                 End If
                 For row = 0 To UBound(canxingcolumns) Step 1
                     Application.DoEvents()
-                    Me.Label3.Text = "正在写入自定义列数据，请耐心等待" & canxingcolumns(row).xiangmuming & "" & canxingcolumns(row).bankaizi '提示区域的文字
-                    Export_JI.AddOneZiDingYi(canxingcolumns(row).xiangmuming, canxingcolumns(row).bankaizi, canxingcolumns(row).price, canxingcolumns(row).biaozhunzengjia, canxingcolumns(row).zengjiabili, canxingcolumns(row).jisuanfangshi1, canxingcolumns(row).baoliuxiaoshuint, canxingcolumns(row).baoliuxiaoshufloat, canxingcolumns(row).baoliuxiaoshuzidingyi)
+                    Me.Label3.Text = "正在写入自定义列数据，请耐心等待" & canxingcolumns(row).Name & "" & canxingcolumns(row).Category '提示区域的文字
+                    Export_JI.AddOneZiDingYi(canxingcolumns(row).Name, canxingcolumns(row).Category, canxingcolumns(row).MinValue, canxingcolumns(row).MaxValue, canxingcolumns(row).Rate, canxingcolumns(row).Condition, canxingcolumns(row).BaseFee, canxingcolumns(row).ExtraFee, canxingcolumns(row).ExtraUnit)
                 Next row
         End Select
 

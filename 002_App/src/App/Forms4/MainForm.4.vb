@@ -44,7 +44,7 @@ Namespace App.Forms4
             ForwardSessionReset(ReadProgress(Me))
             SetControlVisible(ReadProgress(Me), True)
             ProcessPendingEvents()
-            ' The same info instance is reused for every row, and only Name changes per row. Every
+            ' The same info instance is reused for every row, and only Category changes per row. Every
             ' IsValidEntry or IsEmptyValue call therefore receives that one object.
             Dim info As New cq.DetailInfo()
             info = CType(AppState.CurrentDetail, cq.DetailInfo)
@@ -53,10 +53,10 @@ Namespace App.Forms4
             Try
                 For j As Integer = 0 To rows.Length - 1
                     ProcessPendingEvents()
-                    info.Name = rows(j)
+                    info.Category = rows(j)
                     ' Rows read as Nothing are skipped.
-                    If info.Name IsNot Nothing Then
-                        If IsEqualValue(info.Code, info.Name) Then
+                    If info.Category IsNot Nothing Then
+                        If IsEqualValue(info.Name, info.Category) Then
                             IsValidEntry(info)
                         Else
                             IsEmptyValue(info)
@@ -65,7 +65,7 @@ Namespace App.Forms4
                 Next
                 ' Keeps the code from the loaded detail for later use, after all rows have been
                 ' passed on.
-                _cachedValue = info.Code
+                _cachedValue = info.Name
                 SetWorkerReportsProgress(LoadAuxData(Me), True)
                 SetWorkerSupportsCancellation(LoadAuxData(Me), True)
                 If Not IsWorkerBusy(LoadAuxData(Me)) Then
@@ -195,14 +195,14 @@ Namespace App.Forms4
                 ProcessPendingEvents()
                 info = New cq.DetailInfo()
                 Try
-                    info.Code = ConvertToText(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 1)))
-                Catch ex As Exception
-                    info.Code = ""
-                End Try
-                Try
-                    info.Name = ConvertToText(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 2)))
+                    info.Name = ConvertToText(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 1)))
                 Catch ex As Exception
                     info.Name = ""
+                End Try
+                Try
+                    info.Category = ConvertToText(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 2)))
+                Catch ex As Exception
+                    info.Category = ""
                 End Try
                 Try
                     info.MinValue = ConvertToDouble(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 3)))
@@ -215,39 +215,39 @@ Namespace App.Forms4
                     info.MaxValue = 0.0
                 End Try
                 Try
-                    info.Weight = ConvertToDouble(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 5)))
+                    info.Rate = ConvertToDouble(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 5)))
                 Catch ex As Exception
-                    info.Weight = 0.0
+                    info.Rate = 0.0
                 End Try
                 Try
-                    info.Unit = ConvertToText(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 6)))
+                    info.Condition = ConvertToText(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 6)))
                 Catch ex As Exception
-                    info.Unit = LookupObject(12904)
+                    info.Condition = LookupObject(12904)
                 End Try
                 Try
-                    info.Price = ConvertToDouble(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 7)))
+                    info.BaseFee = ConvertToDouble(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 7)))
                 Catch ex As Exception
-                    info.Price = 0.0
+                    info.BaseFee = 0.0
                 End Try
                 Try
-                    info.Fee = ConvertToDouble(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 8)))
+                    info.ExtraFee = ConvertToDouble(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 8)))
                 Catch ex As Exception
-                    info.Fee = 0.0
+                    info.ExtraFee = 0.0
                 End Try
                 Try
-                    info.Amount = ConvertToDouble(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 9)))
+                    info.ExtraUnit = ConvertToDouble(GetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), j)), 9)))
                 Catch ex As Exception
-                    info.Amount = 0.0
+                    info.ExtraUnit = 0.0
                 End Try
-                SetSessionPath(ReadProgress(Me), ConcatFourStrings(LookupObject(48116), info.Code, LookupObject(4334), info.Name))
+                SetSessionPath(ReadProgress(Me), ConcatFourStrings(LookupObject(48116), info.Name, LookupObject(4334), info.Category))
                 ' Rows with an empty code are skipped entirely and go to neither IsValidEntry nor
                 ' IsEmptyValue.
-                If CompareStrings(info.Code, "", False) <> 0 Then
+                If CompareStrings(info.Name, "", False) <> 0 Then
                     ' The confirmation is asked at most once, on the first row with a non-empty
                     ' code, and its answer applies to every later row. If that first code is not a
                     ' placeholder, no prompt is shown and accepted stays False.
                     If Not asked Then
-                        If IsPlaceholder(info.Code) Then
+                        If IsPlaceholder(info.Name) Then
                             Dim confirmPrompt As New PromptForm(CStr(LookupObject(48136)), CStr(LookupObject(16034)))
                             If ShowFormDialog(confirmPrompt) = DialogResult.OK Then
                                 accepted = True
@@ -259,7 +259,7 @@ Namespace App.Forms4
                     End If
                     ' Rows outside the range always go to IsEmptyValue, whatever the user
                     ' answered. Rows inside it reach IsValidEntry only when accepted is True.
-                    If IsWithinRange(info.Code, info.Name, info.MinValue, info.MaxValue) Then
+                    If IsWithinRange(info.Name, info.Category, info.MinValue, info.MaxValue) Then
                         If accepted Then
                             IsValidEntry(info)
                         End If

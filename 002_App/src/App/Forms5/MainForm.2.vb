@@ -165,35 +165,35 @@ Namespace App.Forms5
         ''' </summary>
         Private Function CaptureState() As cd.ExportItem
             Dim item As New cd.ExportItem()
-            item.Keyword = GetTextBoxText(GetTextBox1(Me))
-            item.Filter1 = GetComboBoxText(GetComboBox1(Me))
-            item.Filter3 = GetComboBoxText(GetComboBox2(Me))
-            item.Filter4 = GetComboBoxText(GetComboBox3(Me))
-            item.Filter2 = GetComboBoxText(GetComboBox7(Me))
-            item.Filter5 = GetComboBoxText(GetComboBox4(Me))
-            item.Filter6 = GetComboBoxText(GetComboBox5(Me))
-            item.Filter7 = GetComboBoxText(GetComboBox6(Me))
-            item.Filter8 = GetComboBoxText(GetComboBox8(Me))
-            item.Offset = _currentOffset
+            item.Code = GetTextBoxText(GetTextBox1(Me))
+            item.Name = GetComboBoxText(GetComboBox1(Me))
+            item.Sender = GetComboBoxText(GetComboBox2(Me))
+            item.Receiver = GetComboBoxText(GetComboBox3(Me))
+            item.Spec = GetComboBoxText(GetComboBox7(Me))
+            item.Address = GetComboBoxText(GetComboBox4(Me))
+            item.Remark = GetComboBoxText(GetComboBox5(Me))
+            item.Weight = GetComboBoxText(GetComboBox6(Me))
+            item.Price = GetComboBoxText(GetComboBox8(Me))
+            item.Id = _currentOffset
             Return item
         End Function
 
         ''' <summary>
-        ''' Each combo box must map to the same Filter property as in CaptureState, or a saved state
+        ''' Each combo box must map to the same field as in CaptureState, or a saved state
         ''' comes back in the wrong boxes. The mapping is not in numeric order: ComboBox2 holds
-        ''' Filter3, ComboBox3 holds Filter4 and ComboBox7 holds Filter2.
+        ''' Sender, ComboBox3 holds Receiver and ComboBox7 holds Spec.
         ''' </summary>
         Private Sub RestoreState(ByVal item As cd.ExportItem)
-            SetTextBoxText(GetTextBox1(Me), item.Keyword)
-            SetComboBoxText(GetComboBox1(Me), item.Filter1)
-            SetComboBoxText(GetComboBox2(Me), item.Filter3)
-            SetComboBoxText(GetComboBox3(Me), item.Filter4)
-            SetComboBoxText(GetComboBox7(Me), item.Filter2)
-            SetComboBoxText(GetComboBox4(Me), item.Filter5)
-            SetComboBoxText(GetComboBox5(Me), item.Filter6)
-            SetComboBoxText(GetComboBox6(Me), item.Filter7)
-            SetComboBoxText(GetComboBox8(Me), item.Filter8)
-            _currentOffset = item.Offset
+            SetTextBoxText(GetTextBox1(Me), item.Code)
+            SetComboBoxText(GetComboBox1(Me), item.Name)
+            SetComboBoxText(GetComboBox2(Me), item.Sender)
+            SetComboBoxText(GetComboBox3(Me), item.Receiver)
+            SetComboBoxText(GetComboBox7(Me), item.Spec)
+            SetComboBoxText(GetComboBox4(Me), item.Address)
+            SetComboBoxText(GetComboBox5(Me), item.Remark)
+            SetComboBoxText(GetComboBox6(Me), item.Weight)
+            SetComboBoxText(GetComboBox8(Me), item.Price)
+            _currentOffset = item.Id
         End Sub
 
     End Class

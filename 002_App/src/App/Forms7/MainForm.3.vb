@@ -20,20 +20,20 @@ Namespace App.Forms7
                 For ntrack As Long = 0 To upper
                     ' This is called once per row, before that row is created.
                     ProcessPendingEvents()
-                    ' Each row has five cells: a blank first cell, the item, dcb, dcc and the
+                    ' Each row has five cells: a blank first cell, the item, CurrentValue, PreviousValue and the
                     ' status text. That is the same count as the five column headers set up by
                     ' InitializeColumnA to InitializeColumnE.
                     Dim item As New ListViewItem("")
                     ' _itemList must be a one-dimensional array of a reference type for this cast
                     ' to succeed.
                     AddSubItem(GetSubItems(item), CType(_itemList, Object())(CInt(ntrack)))
-                    Dim record As New ChartDataRecord()
+                    Dim record As New z.ChartDataRecord()
                     ' If CombineValues returns an object that is not a ChartDataRecord, this cast
-                    ' throws InvalidCastException. If it returns Nothing, the record.dcb read
+                    ' throws InvalidCastException. If it returns Nothing, the record.CurrentValue read
                     ' below throws NullReferenceException.
-                    record = CType(CombineValues(CType(_itemList, Object())(CInt(ntrack)), _contextKey, _contextValue), ChartDataRecord)
-                    AddSubItem(GetSubItems(item), LongToText(record.dcb))
-                    AddSubItem(GetSubItems(item), DoubleToText(record.dcc))
+                    record = CType(CombineValues(CType(_itemList, Object())(CInt(ntrack)), _contextKey, _contextValue), z.ChartDataRecord)
+                    AddSubItem(GetSubItems(item), LongToText(record.CurrentValue))
+                    AddSubItem(GetSubItems(item), DoubleToText(record.PreviousValue))
                     ' flag now holds the per-row check. It is overwritten from _canContinue before
                     ' its next use outside the loop.
                     flag = CheckFlag(CType(_itemList, Object())(CInt(ntrack)))

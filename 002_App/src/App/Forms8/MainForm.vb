@@ -27,7 +27,7 @@ Namespace App.Forms8
                             ApplyExportName(GetMyProgress1(Me), GetResourceObject(70096))
                             FinishExport(GetMyProgress1(Me))
                             SetControlVisible(GetMyProgress1(Me), True)
-                            Dim tracker As New Timing.TimestampTracker()
+                            Dim tracker As New Global.Timing.TimestampTracker()
                             Dim firstNumberText As String = CStr(TrimText(GetTextBoxText(GetTextBox1(Me))))
                             Dim lastNumberText As String = CStr(TrimText(GetTextBoxText(GetTextBox2(Me))))
                             Dim prefix As String = ""
@@ -73,12 +73,12 @@ Namespace App.Forms8
                                     Dim segment As String = CStr(ConcatStrings(prefix, BuildFormValue(Me, FormatLong(number), prefixLength, GetStringLength(firstNumberText))))
                                     ' The same tracker instance is reused and overwritten on every
                                     ' pass.
-                                    tracker.Segment = segment
+                                    tracker.FirstText = segment
                                     ' The picker date is formatted with the pattern held in
                                     ' resource 16046 and parsed back. Only what that pattern keeps
-                                    ' reaches RecordedAt.
-                                    tracker.RecordedAt = ParseDate(FormatValue(GetPickerDate(GetDateTimePicker1(Me)), GetResourceObject(16046)))
-                                    tracker.Source = GetComboText(GetComboBox1(Me))
+                                    ' reaches StartTime.
+                                    tracker.StartTime = ParseDate(FormatValue(GetPickerDate(GetDateTimePicker1(Me)), GetResourceObject(16046)))
+                                    tracker.SecondText = GetComboText(GetComboBox1(Me))
                                     ApplyExportTitle(GetMyProgress1(Me), JoinStrings(New String() {CStr(GetResourceObject(70180)), segment, CStr(GetResourceObject(26670)), CStr(FormatLong(number - firstNumber)), CStr(GetResourceObject(26686)), CStr(FormatLong(lastNumber - firstNumber + 1))}))
                                     If IsEmptyValue(segment) Then
                                         IsNullValue(tracker)
@@ -184,7 +184,7 @@ Namespace App.Forms8
                             ApplyExportName(GetMyProgress1(Me), GetResourceObject(70096))
                             FinishExport(GetMyProgress1(Me))
                             SetControlVisible(GetMyProgress1(Me), True)
-                            Dim tracker As New Timing.TimestampTracker()
+                            Dim tracker As New Global.Timing.TimestampTracker()
                             Dim firstNumberText As String = CStr(TrimText(GetTextBoxText(GetTextBox1(Me))))
                             Dim lastNumberText As String = CStr(TrimText(GetTextBoxText(GetTextBox2(Me))))
                             Dim prefix As String = ""
@@ -210,9 +210,9 @@ Namespace App.Forms8
                                     ProcessPendingEvents()
                                     ExportRange(GetMyProgress1(Me), number - firstNumber, lastNumber - firstNumber + 1)
                                     Dim segment As String = CStr(ConcatStrings(prefix, BuildFormValue(Me, FormatLong(number), prefixLength, GetStringLength(firstNumberText))))
-                                    tracker.Segment = segment
-                                    tracker.RecordedAt = ParseDate(FormatValue(GetPickerDate(GetDateTimePicker1(Me)), GetResourceObject(16046)))
-                                    tracker.Source = GetComboText(GetComboBox1(Me))
+                                    tracker.FirstText = segment
+                                    tracker.StartTime = ParseDate(FormatValue(GetPickerDate(GetDateTimePicker1(Me)), GetResourceObject(16046)))
+                                    tracker.SecondText = GetComboText(GetComboBox1(Me))
                                     ApplyExportTitle(GetMyProgress1(Me), JoinStrings(New String() {CStr(GetResourceObject(69878)), segment, CStr(GetResourceObject(26670)), CStr(FormatLong(number - firstNumber)), CStr(GetResourceObject(26686)), CStr(FormatLong(lastNumber - firstNumber + 1))}))
                                     If IsEmptyValue(segment) Then
                                         IsDefaultValue(tracker)

@@ -119,11 +119,11 @@ Friend Class DatabaseQueries
             ' after AddRange still reach the command.
             ErrCmd.Parameters.AddRange(cmdParams)
         End If
-        cmdParams(0).Value = DirectCast(record, Timing.TimestampTracker).aapp
-        cmdParams(1).Value = DirectCast(record, Timing.TimestampTracker).EndTime
-        cmdParams(2).Value = DirectCast(record, Timing.TimestampTracker).aapr
-        cmdParams(3).Value = DirectCast(record, Timing.TimestampTracker).aaps
-        cmdParams(4).Value = DirectCast(record, Timing.TimestampTracker).aapt
+        cmdParams(0).Value = DirectCast(record, Global.Timing.TimestampTracker).StartTime
+        cmdParams(1).Value = DirectCast(record, Global.Timing.TimestampTracker).EndTime
+        cmdParams(2).Value = DirectCast(record, Global.Timing.TimestampTracker).FirstText
+        cmdParams(3).Value = DirectCast(record, Global.Timing.TimestampTracker).SecondText
+        cmdParams(4).Value = DirectCast(record, Global.Timing.TimestampTracker).StatusText
         ' Returns True when at least one row was written. A failing statement throws instead of
         ' returning False.
         If ErrCmd.ExecuteNonQuery() > 0 Then
@@ -139,7 +139,7 @@ Friend Class DatabaseQueries
         Dim strR As String
         ' The key aapr is escaped into the statement text, while aapp and aaps are bound through
         ' the same parameter names that InsertRecord uses.
-        strR = CStr(GetLocalizedText(67562)) & EscapeText(DirectCast(record, Timing.TimestampTracker).aapr) & CStr(GetLocalizedText(4328))
+        strR = CStr(GetLocalizedText(67562)) & EscapeText(DirectCast(record, Global.Timing.TimestampTracker).FirstText) & CStr(GetLocalizedText(4328))
         Dim infoParams() As MySqlParameter = New MySqlParameter(1) {}
         infoParams(0) = New MySqlParameter(CStr(GetLocalizedText(67520)), MySqlDbType.DateTime)
         infoParams(1) = New MySqlParameter(CStr(GetLocalizedText(19518)), MySqlDbType.VarChar)
@@ -149,8 +149,8 @@ Friend Class DatabaseQueries
         If cmdParams IsNot Nothing Then
             ErrCmd.Parameters.AddRange(cmdParams)
         End If
-        cmdParams(0).Value = DirectCast(record, Timing.TimestampTracker).aapp
-        cmdParams(1).Value = DirectCast(record, Timing.TimestampTracker).aaps
+        cmdParams(0).Value = DirectCast(record, Global.Timing.TimestampTracker).StartTime
+        cmdParams(1).Value = DirectCast(record, Global.Timing.TimestampTracker).SecondText
         If ErrCmd.ExecuteNonQuery() > 0 Then
             Return True
         End If
@@ -162,7 +162,7 @@ Friend Class DatabaseQueries
         Dim strR As String
         ' Builds the same text as HasRecordRows for the same key. Returns True only when the
         ' statement reports at least one affected row.
-        strR = CStr(GetLocalizedText(67670)) & EscapeText(DirectCast(record, Timing.TimestampTracker).aapr) & CStr(GetLocalizedText(4328))
+        strR = CStr(GetLocalizedText(67670)) & EscapeText(DirectCast(record, Global.Timing.TimestampTracker).FirstText) & CStr(GetLocalizedText(4328))
         strconn = CType(Application2.AppState.ddt.GetFirstValue(), MySqlConnection)
         ErrCmd = New MySqlCommand(strR, strconn)
         If ErrCmd.ExecuteNonQuery() > 0 Then

@@ -80,9 +80,9 @@ Partial Class MainForm
         AppState.CurrentItem = Me.GetValues()
 
         ' Trim makes a whitespace-only recipient count as empty.
-        If Trim(DirectCast(AppState.CurrentItem, ExportItem).Recipient) <> "" Then
+        If Trim(DirectCast(AppState.CurrentItem, ExportItem).Code) <> "" Then
             '名称不为空
-            If Localizer.Exists(DirectCast(AppState.CurrentItem, ExportItem).Recipient) Then
+            If Localizer.Exists(DirectCast(AppState.CurrentItem, ExportItem).Code) Then
                 Dim prompt As New PromptForm(CStr(ResourceLookup.GetString(48232)), CStr(ResourceLookup.GetString(16034)))
                 ' If the prompt is declined, the dialog stays open for editing.
                 If prompt.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -106,14 +106,14 @@ Partial Class MainForm
         ' is hidden but still copied.
         Dim elems As New ExportItem
 
-        elems.Recipient = Me.TextBox1.Text
-        elems.Category = Me.ComboBox2.Text
-        elems.PeriodText = Me.ComboBox3.Text
-        elems.Note = Me.ComboBox7.Text
-        elems.TimeText = Me.ComboBox4.Text
-        elems.Mode = Me.ComboBox5.Text
-        elems.Receiver = Me.ComboBox6.Text
-        elems.Sender = Me.ComboBox8.Text
+        elems.Code = Me.TextBox1.Text
+        elems.Sender = Me.ComboBox2.Text
+        elems.Receiver = Me.ComboBox3.Text
+        elems.Spec = Me.ComboBox7.Text
+        elems.Address = Me.ComboBox4.Text
+        elems.Remark = Me.ComboBox5.Text
+        elems.Weight = Me.ComboBox6.Text
+        elems.Price = Me.ComboBox8.Text
         Return elems
     End Function
 

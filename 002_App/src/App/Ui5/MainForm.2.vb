@@ -227,9 +227,9 @@ Partial Friend Class MainForm
                                 code = CStr(ConcatStrings(prefix, GetRecordValue(Me, LongToText(number), prefixLength, GetLength(startText))))
                                 ' One tracker instance is reused, and its fields are overwritten
                                 ' for every code.
-                                tracker.Number = code
-                                tracker.AddDate = addDate
-                                tracker.Sender = senderName
+                                tracker.FirstText = code
+                                tracker.StartTime = addDate
+                                tracker.SecondText = senderName
                                 SetProgressDetail(GetMyProgress1(Me), ConcatStrings(New String() {CStr(LookupResource(70526)), code, CStr(LookupResource(26670)), CStr(LongToText(number - startNumber)), CStr(LookupResource(26686)), CStr(LongToText(endNumber - startNumber + 1L))}))
                                 ' Only codes accepted by IsHelperValid are passed on.
                                 If IsHelperValid(code) Then

@@ -182,9 +182,9 @@ Partial Class MainForm
                 record.Title = titleText
                 record.Description = descriptionText
                 record.Owner = ownerText
-                record.Kind = LookupResource(10506)
+                record.Category = LookupResource(10506)
                 ' ValidateRecord is reached only when TryProcessRecord returns False.
-                If Not TryProcessRecord(record.Title, record.Description, record.Owner, record.Kind) Then
+                If Not TryProcessRecord(record.Title, record.Description, record.Owner, record.Category) Then
                     ValidateRecord(record)
                 End If
                 CollectGarbage()
@@ -255,9 +255,9 @@ Partial Class MainForm
                                 Dim waybill As String = CStr(ConcatStrings(prefix, GetRecordValue(Me, LongToText(current), prefixLength, GetLength(firstText))))
                                 ' The same tracker instance is refilled on every pass, not created
                                 ' per waybill.
-                                tracker.Number = waybill
-                                tracker.ShipDate = shipDate
-                                tracker.Carrier = carrier
+                                tracker.FirstText = waybill
+                                tracker.StartTime = shipDate
+                                tracker.SecondText = carrier
                                 SetProgressDetail(GetMyProgress1(Me), ConcatStrings(New String() {CStr(LookupResource(70180)), waybill, CStr(LookupResource(26670)), CStr(LongToText(current - firstValue)), CStr(LookupResource(26686)), CStr(LongToText(lastValue - firstValue + 1L))}))
                                 If IsHelperValid(waybill) Then
                                     IsHelperReady(tracker)

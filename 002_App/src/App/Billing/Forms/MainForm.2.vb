@@ -156,8 +156,8 @@ Partial Friend Class MainForm
                 record = New z.ChartDataRecord()
                 record = CType(InvokeHelperXpy(_rowItems(i), DateTimePicker2, DateTimePicker3), z.ChartDataRecord)
                 item.SubItems.Add(_rowItems(i))
-                item.SubItems.Add(record.dcb)
-                item.SubItems.Add(record.dcc)
+                item.SubItems.Add(record.CurrentValue)
+                item.SubItems.Add(record.PreviousValue)
                 isValid = IsValidValue(_rowItems(i))
                 If isValid Then
                     item.SubItems.Add(LookupResource(13134))

@@ -93,8 +93,8 @@ Partial Class MainForm
                 listview1Item.SubItems.Add(DirectCast(_rowItems, Object())(CInt(i)))
                 Dim pc_shopping As New z.ChartDataRecord
                 pc_shopping = InvokeHelperXpy(DirectCast(_rowItems, Object())(CInt(i)), _contextValue, _pendingTag)
-                listview1Item.SubItems.Add(CStr(pc_shopping.dcb))
-                listview1Item.SubItems.Add(CStr(pc_shopping.dcc))
+                listview1Item.SubItems.Add(CStr(pc_shopping.CurrentValue))
+                listview1Item.SubItems.Add(CStr(pc_shopping.PreviousValue))
                 If IsValidValue(DirectCast(_rowItems, Object())(CInt(i))) Then
                     listview1Item.SubItems.Add(LookupResource(13134))
                 Else

@@ -1,0 +1,5 @@
+Namespace App.Ui
+Enum FormState
+    None
+End Enum
+End Namespace

@@ -1,0 +1,5 @@
+Namespace Controls2
+Enum BevelStyle
+    DropDown
+End Enum
+End Namespace

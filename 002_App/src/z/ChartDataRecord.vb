@@ -1,0 +1,7 @@
+Namespace z
+Class ChartDataRecord
+    Public CurrentValue As Integer
+    Public PreviousValue As Double
+    Public AverageValue As Double
+End Class
+End Namespace
