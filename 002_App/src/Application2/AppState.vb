@@ -5,14 +5,14 @@ Namespace Application2
     ''' The program's shared state: the connection holder, the signed-in user, the results that a
     ''' dialog hands to the form that opened it, and the notification hub.
     ''' </summary>
-    Public NotInheritable Class AppState
+    Friend NotInheritable Class AppState
         Private Sub New()
         End Sub
 
-        ''' <summary>The connection holder (Configuration.SettingsLoader).</summary>
-        Public Shared ddt As Object
+        ''' <summary>The connection holder, loaded from the settings file when first used.</summary>
+        Public Shared ddt As Configuration.SettingsLoader = LoadSettings()
         ''' <summary>The signed-in user.</summary>
-        Public Shared dda As Object
+        Public Shared dda As New App.Workflow.WorkflowState
         Public Shared Events As New Global.Events.EventHub
 
         ''' <summary>Signed-in user name and password, and the INI values read at login.</summary>
@@ -46,6 +46,12 @@ Namespace Application2
                 Return Application.StartupPath & ResourceLookup.GetString(3586)
             End Get
         End Property
+
+        Private Shared Function LoadSettings() As Configuration.SettingsLoader
+            Dim loader As New Configuration.SettingsLoader()
+            loader.TryLoad()
+            Return loader
+        End Function
 
         Public Shared Sub GetState(ByRef state As String)
             state = _state

@@ -36,4 +36,6 @@ Public Module InstanceHooks
     End Sub
     Public Sub Prepare(ByVal instance As Object)
     End Sub
+    Public Sub InitializeState(ByVal instance As Object)
+    End Sub
 End Module

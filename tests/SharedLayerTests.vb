@@ -1,0 +1,39 @@
+Imports IniFileNative
+Imports Localization3
+
+Public Class SharedLayerTests
+
+    <Fact>
+    Public Sub HiddenStringsKeepDistinctKeys()
+        Assert.Equal("3298", ResourceLookup.GetString(3298))
+        Assert.NotEqual(ResourceLookup.GetString(3586), ResourceLookup.GetString(3612))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreWrittenAndReadBackPerSection()
+        Dim path As String = IO.Path.GetTempFileName()
+        Assert.Equal("none", IniFile.ReadValue(path, "3828", "3852", "none"))
+        IniFile.WriteValue(path, "3828", "3852", "first")
+        IniFile.WriteValue(path, "3612", "3852", "other section")
+        IniFile.WriteValue(path, "3828", "3860", "second")
+        IniFile.WriteValue(path, "3828", "3852", "replaced")
+        Assert.Equal("replaced", IniFile.ReadValue(path, "3828", "3852", ""))
+        Assert.Equal("second", IniFile.ReadValue(path, "3828", "3860", ""))
+        Assert.Equal("other section", IniFile.ReadValue(path, "3612", "3852", ""))
+        Assert.Equal(5, IO.File.ReadAllLines(path).Length)
+        Assert.Equal("none", IniFile.ReadValue(path & ".missing", "3828", "3852", "none"))
+    End Sub
+
+    <Fact>
+    Public Sub EventHubDeliversUntilTheHandlerIsRemoved()
+        Dim hub As New Global.Events.EventHub()
+        Dim seen As New List(Of String)
+        Dim handler As New Global.Events.EventHub.StringEventHandler(AddressOf seen.Add)
+        hub.emk(handler)
+        hub.NotifyThemeChanged("a")
+        hub.eml(handler)
+        hub.NotifyThemeChanged("b")
+        Assert.Equal({"a"}, seen.ToArray())
+    End Sub
+
+End Class
