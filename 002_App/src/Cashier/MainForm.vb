@@ -76,7 +76,7 @@ Partial Class MainForm
             ' Set only after AddPage returns, so if AddPage throws, the next click tries again.
             SettingsLoaded = True
         Else
-            d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.ShowPage(CType(SettingsData, i.DialogData))
+            d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(SettingsData, i.DialogData))
         End If
     End Sub
 
@@ -94,7 +94,7 @@ Partial Class MainForm
             PageData = d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.AddPage(salesForm)
             PageLoaded = True
         Else
-            d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.ShowPage(CType(PageData, i.DialogData))
+            d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(PageData, i.DialogData))
         End If
     End Sub
 

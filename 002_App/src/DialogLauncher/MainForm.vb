@@ -71,11 +71,11 @@ Friend Class MainForm
         If Not Me.FirstDialogCreated Then
             '如果窗体不存在
             form = New ExportForm()
-            Me.FirstDialog = My.Forms.快递出账易综合版.TabControl2.Binder.AddPage(form)
+            Me.FirstDialog = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(form)
             Me.FirstDialogCreated = True
         Else
             ' The stored page must be a DialogData, or this cast throws.
-            My.Forms.快递出账易综合版.TabControl2.Binder.ShowPage(DirectCast(Me.FirstDialog, Global.i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me.FirstDialog, Global.i.DialogData))
         End If
     End Sub
 
@@ -88,10 +88,10 @@ Friend Class MainForm
         If Not Me.SecondDialogCreated Then
             '如果窗体不存在
             form = New ListViewForm()
-            Me.SecondDialog = My.Forms.快递出账易综合版.TabControl2.Binder.AddPage(form)
+            Me.SecondDialog = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(form)
             Me.SecondDialogCreated = True
         Else
-            My.Forms.快递出账易综合版.TabControl2.Binder.ShowPage(DirectCast(Me.SecondDialog, Global.i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me.SecondDialog, Global.i.DialogData))
         End If
     End Sub
 
@@ -108,10 +108,10 @@ Friend Class MainForm
         If Not Me.ThirdDialogCreated Then
             '如果窗体不存在
             form = New Global.bg.ThirdDialogForm()
-            Me.ThirdDialog = My.Forms.快递出账易综合版.TabControl2.Binder.AddPage(form)
+            Me.ThirdDialog = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(form)
             Me.ThirdDialogCreated = True
         Else
-            My.Forms.快递出账易综合版.TabControl2.Binder.ShowPage(DirectCast(Me.ThirdDialog, Global.i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me.ThirdDialog, Global.i.DialogData))
         End If
     End Sub
 
@@ -124,10 +124,10 @@ Friend Class MainForm
         If Not Me.FourthDialogCreated Then
             '如果窗体不存在
             form = New Global.App.Forms2.MainForm()
-            Me.FourthDialog = My.Forms.快递出账易综合版.TabControl2.Binder.AddPage(form)
+            Me.FourthDialog = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(form)
             Me.FourthDialogCreated = True
         Else
-            My.Forms.快递出账易综合版.TabControl2.Binder.ShowPage(DirectCast(Me.FourthDialog, Global.i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me.FourthDialog, Global.i.DialogData))
         End If
     End Sub
 
@@ -159,10 +159,10 @@ Friend Class MainForm
         Dim form As ExportForm
         If Not Me.FirstDialogCreated Then
             form = New ExportForm()
-            Me.FirstDialog = My.Forms.快递出账易综合版.TabControl2.Binder.AddPage(form)
+            Me.FirstDialog = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(form)
             Me.FirstDialogCreated = True
         Else
-            My.Forms.快递出账易综合版.TabControl2.Binder.ShowPage(DirectCast(Me.FirstDialog, Global.i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me.FirstDialog, Global.i.DialogData))
         End If
     End Sub
 
@@ -170,10 +170,10 @@ Friend Class MainForm
         Dim form As Global.App.Forms2.MainForm
         If Not Me.FourthDialogCreated Then
             form = New Global.App.Forms2.MainForm()
-            Me.FourthDialog = My.Forms.快递出账易综合版.TabControl2.Binder.AddPage(form)
+            Me.FourthDialog = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(form)
             Me.FourthDialogCreated = True
         Else
-            My.Forms.快递出账易综合版.TabControl2.Binder.ShowPage(DirectCast(Me.FourthDialog, Global.i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me.FourthDialog, Global.i.DialogData))
         End If
     End Sub
 
@@ -181,10 +181,10 @@ Friend Class MainForm
         Dim form As ListViewForm
         If Not Me.SecondDialogCreated Then
             form = New ListViewForm()
-            Me.SecondDialog = My.Forms.快递出账易综合版.TabControl2.Binder.AddPage(form)
+            Me.SecondDialog = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(form)
             Me.SecondDialogCreated = True
         Else
-            My.Forms.快递出账易综合版.TabControl2.Binder.ShowPage(DirectCast(Me.SecondDialog, Global.i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me.SecondDialog, Global.i.DialogData))
         End If
     End Sub
 

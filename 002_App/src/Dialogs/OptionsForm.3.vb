@@ -503,11 +503,11 @@ Partial Friend Class OptionsForm
     End Function
 
     Friend Shared Sub SetPngImage(ByVal e As Object, ByVal o As Object)
-        CType(e, Buttons.PngButton).PngImage = CType(o, Image)
+        CType(e, Buttons.PngButton).buttonDownImage = CType(o, Image)
     End Sub
 
     Friend Shared Sub SetPngText(ByVal e As Object, ByVal o As Object)
-        CType(e, Buttons.PngButton).Text = CStr(o)
+        CType(e, Buttons.PngButton).buttonText = CStr(o)
     End Sub
 
     Friend Shared Function GetTertiaryImage() As Object
@@ -515,17 +515,17 @@ Partial Friend Class OptionsForm
     End Function
 
     ''' <summary>
-    ''' The image goes to PngDownEffect.
+    ''' The image goes to buttonEnterImage.
     ''' </summary>
     Friend Shared Sub SetPngHoverImage(ByVal e As Object, ByVal o As Object)
-        CType(e, Buttons.PngButton).PngDownEffect = CType(o, Image)
+        CType(e, Buttons.PngButton).buttonEnterImage = CType(o, Image)
     End Sub
 
     ''' <summary>
-    ''' The value goes to FontDistance; no opacity property is set here.
+    ''' The value goes to buttonTransparent.
     ''' </summary>
     Friend Shared Sub SetPngOpacity(ByVal e As Object, ByVal o As Integer)
-        CType(e, Buttons.PngButton).FontDistance = o
+        CType(e, Buttons.PngButton).buttonTransparent = o
     End Sub
 
     Friend Shared Function GetWhiteColor() As Color
@@ -533,11 +533,11 @@ Partial Friend Class OptionsForm
     End Function
 
     Friend Shared Sub SetPngTint(ByVal e As Object, ByVal o As Color)
-        CType(e, Buttons.PngButton).SolidBackColor = o
+        CType(e, Buttons.PngButton).buttonBackColor = o
     End Sub
 
     Friend Shared Sub SetPngNormalImage(ByVal e As Object, ByVal o As Object)
-        CType(e, Buttons.PngButton).PngBackgroundImage = CType(o, Image)
+        CType(e, Buttons.PngButton).buttonNormalImage = CType(o, Image)
     End Sub
 
     ''' <summary>

@@ -146,7 +146,7 @@ Partial Friend Class OptionsForm
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = GetPrimaryImage()
         SetPngImage(Me.PngButton1, GetSecondaryImage())
-        Me.PngButton1.Text = ""
+        Me.PngButton1.buttonText = ""
         SetPngHoverImage(Me.PngButton1, GetTertiaryImage())
         SetPngOpacity(Me.PngButton1, 255)
         SetPngTint(Me.PngButton1, System.Drawing.Color.White)

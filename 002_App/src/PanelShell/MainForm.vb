@@ -35,7 +35,7 @@ Namespace PanelShell
 
             ' AppState.dda is cast again for every check. The form fails to load with
             ' InvalidCastException if it is not a WorkflowState.
-            allowed = PermissionChecker.diu(ResourceLookup.GetString(50266), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50266), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable1.Enabled = True
             Else
@@ -45,7 +45,7 @@ Namespace PanelShell
                 Me.MyPanel1.Visible = False
             End If
 
-            allowed = PermissionChecker.diu(ResourceLookup.GetString(50278), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50278), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable2.Enabled = True
             Else
@@ -53,7 +53,7 @@ Namespace PanelShell
                 Me.MyPanel2.Visible = False
             End If
 
-            allowed = PermissionChecker.diu(ResourceLookup.GetString(50290), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50290), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable3.Enabled = True
             Else
@@ -61,7 +61,7 @@ Namespace PanelShell
                 Me.MyPanel3.Visible = False
             End If
 
-            allowed = PermissionChecker.diu(ResourceLookup.GetString(50302), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50302), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable4.Enabled = True
             Else
@@ -69,7 +69,7 @@ Namespace PanelShell
                 Me.MyPanel4.Visible = False
             End If
 
-            allowed = PermissionChecker.diu(ResourceLookup.GetString(50314), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50314), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable5.Enabled = True
             Else
@@ -77,7 +77,7 @@ Namespace PanelShell
                 Me.MyPanel5.Visible = False
             End If
 
-            allowed = PermissionChecker.diu(ResourceLookup.GetString(50326), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50326), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable6.Enabled = True
             Else
@@ -85,7 +85,7 @@ Namespace PanelShell
                 Me.MyPanel6.Visible = False
             End If
 
-            allowed = PermissionChecker.diu(ResourceLookup.GetString(50338), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50338), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable7.Enabled = True
             Else
@@ -104,16 +104,16 @@ Namespace PanelShell
             Dim view As App.Forms5.MainForm
             If Not Me._firstViewCreated Then
                 view = New App.Forms5.MainForm()
-                ' What bcg returns, not the new form itself, is kept. That stored value is what
-                ' bci receives later.
-                Me._firstView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
-                ' The flag is set only after bcg returns. If that call throws, the flag stays
+                ' What AddPage returns, not the new form itself, is kept. That stored value is what
+                ' SelectPage receives later.
+                Me._firstView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                ' The flag is set only after AddPage returns. If that call throws, the flag stays
                 ' False and the next press tries to create the page again.
                 Me._firstViewCreated = True
             Else
                 ' A later press never builds a new page. It passes back the stored object, and the
                 ' DirectCast throws InvalidCastException if that object is not an i.DialogData.
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._firstView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._firstView, i.DialogData))
             End If
         End Sub
 
@@ -133,10 +133,10 @@ Namespace PanelShell
             Dim view As App.Forms6.MainForm
             If Not Me._secondViewCreated Then
                 view = New App.Forms6.MainForm()
-                Me._secondView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._secondView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._secondViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._secondView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._secondView, i.DialogData))
             End If
         End Sub
 
@@ -148,10 +148,10 @@ Namespace PanelShell
             Dim view As Views2.MainForm
             If Not Me._thirdViewCreated Then
                 view = New Views2.MainForm()
-                Me._thirdView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._thirdView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._thirdViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._thirdView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._thirdView, i.DialogData))
             End If
         End Sub
 
@@ -163,10 +163,10 @@ Namespace PanelShell
             Dim view As App2.MainForm
             If Not Me._fourthViewCreated Then
                 view = New App2.MainForm()
-                Me._fourthView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._fourthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._fourthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._fourthView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fourthView, i.DialogData))
             End If
         End Sub
 
@@ -178,10 +178,10 @@ Namespace PanelShell
             Dim view As App.Forms3.MainForm
             If Not Me._fifthViewCreated Then
                 view = New App.Forms3.MainForm()
-                Me._fifthView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._fifthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._fifthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._fifthView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fifthView, i.DialogData))
             End If
         End Sub
 
@@ -193,10 +193,10 @@ Namespace PanelShell
             Dim view As App.Forms4.MainForm
             If Not Me._sixthViewCreated Then
                 view = New App.Forms4.MainForm()
-                Me._sixthView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._sixthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._sixthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._sixthView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._sixthView, i.DialogData))
             End If
         End Sub
 
@@ -221,10 +221,10 @@ Namespace PanelShell
             Dim view As App.Forms5.MainForm
             If Not Me._firstViewCreated Then
                 view = New App.Forms5.MainForm()
-                Me._firstView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._firstView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._firstViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._firstView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._firstView, i.DialogData))
             End If
         End Sub
 
@@ -232,10 +232,10 @@ Namespace PanelShell
             Dim view As App.Forms6.MainForm
             If Not Me._secondViewCreated Then
                 view = New App.Forms6.MainForm()
-                Me._secondView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._secondView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._secondViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._secondView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._secondView, i.DialogData))
             End If
         End Sub
 
@@ -243,10 +243,10 @@ Namespace PanelShell
             Dim view As Views2.MainForm
             If Not Me._thirdViewCreated Then
                 view = New Views2.MainForm()
-                Me._thirdView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._thirdView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._thirdViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._thirdView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._thirdView, i.DialogData))
             End If
         End Sub
 
@@ -254,10 +254,10 @@ Namespace PanelShell
             Dim view As App2.MainForm
             If Not Me._fourthViewCreated Then
                 view = New App2.MainForm()
-                Me._fourthView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._fourthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._fourthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._fourthView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fourthView, i.DialogData))
             End If
         End Sub
 
@@ -265,10 +265,10 @@ Namespace PanelShell
             Dim view As App.Forms3.MainForm
             If Not Me._fifthViewCreated Then
                 view = New App.Forms3.MainForm()
-                Me._fifthView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._fifthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._fifthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._fifthView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fifthView, i.DialogData))
             End If
         End Sub
 
@@ -276,10 +276,10 @@ Namespace PanelShell
             Dim view As App.Forms4.MainForm
             If Not Me._sixthViewCreated Then
                 view = New App.Forms4.MainForm()
-                Me._sixthView = d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(view)
+                Me._sixthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._sixthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(DirectCast(Me._sixthView, i.DialogData))
+                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._sixthView, i.DialogData))
             End If
         End Sub
 

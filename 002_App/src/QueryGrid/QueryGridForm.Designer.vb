@@ -176,8 +176,8 @@ ByVal e As Boolean)
         Me.MyProgress1.Location = New System.Drawing.Point(288, 162)
         Me.MyProgress1.Name = "MyProgress1"
         Me.MyProgress1.Value = CType(0, Long)
-        Me.MyProgress1.Title = ""
-        Me.MyProgress1.Status = Nothing
+        Me.MyProgress1.ProgressText = ""
+        Me.MyProgress1.Text = Nothing
         Me.MyProgress1.Size = New System.Drawing.Size(380, 120)
         Me.MyProgress1.TabIndex = 88
         Me.MyProgress1.Visible = False

@@ -44,8 +44,8 @@ Partial Class QueryGridForm
             Exit Sub
         Else
             Me.MyProgress1.Value = 0
-            Me.MyProgress1.Status = ""
-            Me.MyProgress1.ResetProgress()
+            Me.MyProgress1.Text = ""
+            Me.MyProgress1.Refresh()
             Me.MyProgress1.Visible = True
             Me.BackgroundWorker1.RunWorkerAsync()
         End If

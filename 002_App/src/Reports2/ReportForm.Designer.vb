@@ -118,9 +118,9 @@ Partial Class ReportForm
         Me.MyProgress1.BackgroundImage = CType(resources.GetObject(ResourceLookup.GetString(26010)), System.Drawing.Image)
         Me.MyProgress1.Location = New System.Drawing.Point(188, 174)
         Me.MyProgress1.Name = ResourceLookup.GetString(26068)
-        Me.MyProgress1.Total = 0
+        Me.MyProgress1.Value = 0
         Me.MyProgress1.ProgressText = ResourceLookup.GetString(26094)
-        Me.MyProgress1.LabelText = Nothing
+        Me.MyProgress1.Text = Nothing
         Me.MyProgress1.Size = New System.Drawing.Size(380, 120)
         Me.MyProgress1.TabIndex = 0
         Me.MyProgress1.Visible = False

@@ -153,9 +153,9 @@ Partial Class ReportForm
         BackgroundWorker1.WorkerSupportsCancellation = True
         ' RunWorkerAsync throws while a run is still active, so a click during loading is ignored.
         If Not BackgroundWorker1.IsBusy Then
-            MyProgress1.Total = 0
-            MyProgress1.LabelText = ResourceLookup.GetString(26188)
-            MyProgress1.Reset()
+            MyProgress1.Value = 0
+            MyProgress1.Text = ResourceLookup.GetString(26188)
+            MyProgress1.Refresh()
             MyProgress1.Visible = True
             BackgroundWorker1.RunWorkerAsync()
         End If

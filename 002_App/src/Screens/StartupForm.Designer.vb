@@ -50,12 +50,12 @@ Partial Class StartupForm
         Me.PngButton3.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton3.BackColor = System.Drawing.Color.Transparent
         Me.PngButton3.BackgroundImage = Localization2.LocalizedResources.ResourceBitmap17()
-        Me.PngButton3.aexr(Localization2.LocalizedResources.ResourceBitmap19())
-        Me.PngButton3.aext("")
-        Me.PngButton3.aexp(Localization2.LocalizedResources.ResourceBitmap18())
-        Me.PngButton3.aexx(255)
-        Me.PngButton3.aexv(System.Drawing.Color.White)
-        Me.PngButton3.aexn(Localization2.LocalizedResources.ResourceBitmap17())
+        Me.PngButton3.buttonDownImage = Localization2.LocalizedResources.ResourceBitmap19()
+        Me.PngButton3.buttonText = ""
+        Me.PngButton3.buttonEnterImage = Localization2.LocalizedResources.ResourceBitmap18()
+        Me.PngButton3.buttonTransparent = 255
+        Me.PngButton3.buttonBackColor = System.Drawing.Color.White
+        Me.PngButton3.buttonNormalImage = Localization2.LocalizedResources.ResourceBitmap17()
         Me.PngButton3.Enabled = False
         Me.PngButton3.Location = New System.Drawing.Point(389, 0)
         Me.PngButton3.Name = Localization3.ResourceLookup.GetString(12624)

@@ -70,12 +70,12 @@ Partial Class MainForm
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = Localization2.LocalizedResources.ResourceBitmap17()
-        Me.PngButton1.SetImage(Localization2.LocalizedResources.ResourceBitmap19())
-        Me.PngButton1.SetText("")
-        Me.PngButton1.SetBackground(Localization2.LocalizedResources.ResourceBitmap18())
-        Me.PngButton1.SetOpacity(255)
-        Me.PngButton1.SetTint(System.Drawing.Color.White)
-        Me.PngButton1.SetHoverImage(Localization2.LocalizedResources.ResourceBitmap17())
+        Me.PngButton1.buttonDownImage = Localization2.LocalizedResources.ResourceBitmap19()
+        Me.PngButton1.buttonText = ""
+        Me.PngButton1.buttonEnterImage = Localization2.LocalizedResources.ResourceBitmap18()
+        Me.PngButton1.buttonTransparent = 255
+        Me.PngButton1.buttonBackColor = System.Drawing.Color.White
+        Me.PngButton1.buttonNormalImage = Localization2.LocalizedResources.ResourceBitmap17()
         Me.PngButton1.Location = New System.Drawing.Point(363, 0)
         Me.PngButton1.Name = "PngButton1"
         Me.PngButton1.Size = New System.Drawing.Size(45, 30)

@@ -261,12 +261,12 @@ Partial Class MainForm
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = LocalizedResources.ResourceBitmap17()
-        Me.PngButton1.SetHoverImage(LocalizedResources.ResourceBitmap19())
-        Me.PngButton1.SetCaption("")
-        Me.PngButton1.SetPressedImage(LocalizedResources.ResourceBitmap18())
-        Me.PngButton1.SetBorderWidth(255)
-        Me.PngButton1.SetColor(System.Drawing.Color.White)
-        Me.PngButton1.SetNormalImage(LocalizedResources.ResourceBitmap17())
+        Me.PngButton1.buttonDownImage = LocalizedResources.ResourceBitmap19()
+        Me.PngButton1.buttonText = ""
+        Me.PngButton1.buttonEnterImage = LocalizedResources.ResourceBitmap18()
+        Me.PngButton1.buttonTransparent = 255
+        Me.PngButton1.buttonBackColor = System.Drawing.Color.White
+        Me.PngButton1.buttonNormalImage = LocalizedResources.ResourceBitmap17()
         Me.PngButton1.Location = New System.Drawing.Point(552, 0)
         Me.PngButton1.Name = CStr(ResourceLookup.GetString(5296))
         Me.PngButton1.Size = New System.Drawing.Size(45, 30)

@@ -54,12 +54,12 @@ Partial Class MainForm
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = Localization2.LocalizedResources.ResourceBitmap44
-        Me.PngButton1.aexr(Localization2.LocalizedResources.ResourceBitmap46)
-        Me.PngButton1.aext("")
-        Me.PngButton1.aexp(Localization2.LocalizedResources.ResourceBitmap45)
-        Me.PngButton1.aexx(255)
-        Me.PngButton1.aexv(System.Drawing.Color.White)
-        Me.PngButton1.aexn(Localization2.LocalizedResources.ResourceBitmap44)
+        Me.PngButton1.buttonDownImage = Localization2.LocalizedResources.ResourceBitmap46
+        Me.PngButton1.buttonText = ""
+        Me.PngButton1.buttonEnterImage = Localization2.LocalizedResources.ResourceBitmap45
+        Me.PngButton1.buttonTransparent = 255
+        Me.PngButton1.buttonBackColor = System.Drawing.Color.White
+        Me.PngButton1.buttonNormalImage = Localization2.LocalizedResources.ResourceBitmap44
         Me.PngButton1.Location = New System.Drawing.Point(342, 0)
         Me.PngButton1.Name = CStr(Localization3.ResourceLookup.GetString(5296))
         Me.PngButton1.Size = New System.Drawing.Size(45, 30)
@@ -68,12 +68,12 @@ Partial Class MainForm
         Me.PngButton4.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton4.BackColor = System.Drawing.Color.Transparent
         Me.PngButton4.BackgroundImage = Localization2.LocalizedResources.ResourceBitmap54
-        Me.PngButton4.aexr(Localization2.LocalizedResources.ResourceBitmap56)
-        Me.PngButton4.aext("")
-        Me.PngButton4.aexp(Localization2.LocalizedResources.ResourceBitmap55)
-        Me.PngButton4.aexx(255)
-        Me.PngButton4.aexv(System.Drawing.Color.White)
-        Me.PngButton4.aexn(Localization2.LocalizedResources.ResourceBitmap54)
+        Me.PngButton4.buttonDownImage = Localization2.LocalizedResources.ResourceBitmap56
+        Me.PngButton4.buttonText = ""
+        Me.PngButton4.buttonEnterImage = Localization2.LocalizedResources.ResourceBitmap55
+        Me.PngButton4.buttonTransparent = 255
+        Me.PngButton4.buttonBackColor = System.Drawing.Color.White
+        Me.PngButton4.buttonNormalImage = Localization2.LocalizedResources.ResourceBitmap54
         Me.PngButton4.Location = New System.Drawing.Point(298, 0)
         Me.PngButton4.Name = CStr(Localization3.ResourceLookup.GetString(27900))
         Me.PngButton4.Size = New System.Drawing.Size(45, 30)
@@ -82,12 +82,12 @@ Partial Class MainForm
         Me.PngButton3.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton3.BackColor = System.Drawing.Color.Transparent
         Me.PngButton3.BackgroundImage = Localization2.LocalizedResources.ResourceBitmap17
-        Me.PngButton3.aexr(Localization2.LocalizedResources.ResourceBitmap19)
-        Me.PngButton3.aext("")
-        Me.PngButton3.aexp(Localization2.LocalizedResources.ResourceBitmap18)
-        Me.PngButton3.aexx(255)
-        Me.PngButton3.aexv(System.Drawing.Color.White)
-        Me.PngButton3.aexn(Localization2.LocalizedResources.ResourceBitmap17)
+        Me.PngButton3.buttonDownImage = Localization2.LocalizedResources.ResourceBitmap19
+        Me.PngButton3.buttonText = ""
+        Me.PngButton3.buttonEnterImage = Localization2.LocalizedResources.ResourceBitmap18
+        Me.PngButton3.buttonTransparent = 255
+        Me.PngButton3.buttonBackColor = System.Drawing.Color.White
+        Me.PngButton3.buttonNormalImage = Localization2.LocalizedResources.ResourceBitmap17
         Me.PngButton3.Location = New System.Drawing.Point(388, 0)
         Me.PngButton3.Name = CStr(Localization3.ResourceLookup.GetString(12624))
         Me.PngButton3.Size = New System.Drawing.Size(45, 30)
@@ -115,12 +115,12 @@ Partial Class MainForm
         Me.MyPanel3.TabIndex = 2
         Me.PngButton2.BackColor = System.Drawing.Color.Transparent
         Me.PngButton2.BackgroundImage = Localization2.LocalizedResources.ResourceBitmap32
-        Me.PngButton2.aexr(Localization2.LocalizedResources.ResourceBitmap34)
-        Me.PngButton2.aext("")
-        Me.PngButton2.aexp(Localization2.LocalizedResources.ResourceBitmap33)
-        Me.PngButton2.aexx(255)
-        Me.PngButton2.aexv(System.Drawing.Color.White)
-        Me.PngButton2.aexn(Localization2.LocalizedResources.ResourceBitmap32)
+        Me.PngButton2.buttonDownImage = Localization2.LocalizedResources.ResourceBitmap34
+        Me.PngButton2.buttonText = ""
+        Me.PngButton2.buttonEnterImage = Localization2.LocalizedResources.ResourceBitmap33
+        Me.PngButton2.buttonTransparent = 255
+        Me.PngButton2.buttonBackColor = System.Drawing.Color.White
+        Me.PngButton2.buttonNormalImage = Localization2.LocalizedResources.ResourceBitmap32
         Me.PngButton2.Enabled = False
         Me.PngButton2.Location = New System.Drawing.Point(291, 29)
         Me.PngButton2.Name = CStr(Localization3.ResourceLookup.GetString(15676))

@@ -51,12 +51,12 @@ Partial Class MainForm
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = Localization2.LocalizedResources.ResourceBitmap17()
-        Me.PngButton1.SetPngImage(Localization2.LocalizedResources.ResourceBitmap19())
-        Me.PngButton1.SetPngText("")
-        Me.PngButton1.SetPngNormalImage(Localization2.LocalizedResources.ResourceBitmap18())
-        Me.PngButton1.SetPngOpacity(255)
-        Me.PngButton1.SetPngTint(System.Drawing.Color.White)
-        Me.PngButton1.SetPngBackImage(Localization2.LocalizedResources.ResourceBitmap17())
+        Me.PngButton1.buttonDownImage = Localization2.LocalizedResources.ResourceBitmap19()
+        Me.PngButton1.buttonText = ""
+        Me.PngButton1.buttonEnterImage = Localization2.LocalizedResources.ResourceBitmap18()
+        Me.PngButton1.buttonTransparent = 255
+        Me.PngButton1.buttonBackColor = System.Drawing.Color.White
+        Me.PngButton1.buttonNormalImage = Localization2.LocalizedResources.ResourceBitmap17()
         Me.PngButton1.Location = New System.Drawing.Point(323, 0)
         Me.PngButton1.Name = CStr(Localization3.ResourceLookup.GetString(5296))
         Me.PngButton1.Size = New System.Drawing.Size(45, 30)

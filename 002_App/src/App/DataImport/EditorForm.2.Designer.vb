@@ -373,9 +373,9 @@ Partial Friend Class EditorForm
         Me.TaskProgress.BackgroundImage = CType(resources.GetObject("TaskProgress.BackgroundImage"), System.Drawing.Image)
         Me.TaskProgress.Location = New System.Drawing.Point(156, 105)
         Me.TaskProgress.Name = "TaskProgress"
-        Me.TaskProgress.Progress = 0L
-        Me.TaskProgress.ProgressCaption = "TaskProgress"
-        Me.TaskProgress.ProgressStatus = Nothing
+        Me.TaskProgress.Value = 0L
+        Me.TaskProgress.ProgressText = "TaskProgress"
+        Me.TaskProgress.Text = Nothing
         Me.TaskProgress.Size = New System.Drawing.Size(380, 120)
         Me.TaskProgress.TabIndex = 7
         Me.TaskProgress.Visible = False

@@ -8,6 +8,13 @@ Partial Class DraggableForm
         Startup2.Bootstrapper.Initialize()
     End Sub
 
+    Public Sub New(ByVal message As String, ByVal caption As String)
+        InitializeComponent()
+        Label1.Text = message
+        Label6.Text = caption
+        Me.Text = caption
+    End Sub
+
 
     Private Sub DraggableForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         AddHandler Application2.AppState.Events.ProgressChanged, AddressOf DraggableForm_shijian

@@ -564,11 +564,11 @@ Partial Friend Class DataEntryForm
     ''' InvalidCastException.
     ''' </summary>
     Friend Shared Sub SetPngImage(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, Buttons.PngButton).aexr(DirectCast(value, Image))
+        DirectCast(target, Buttons.PngButton).buttonDownImage = DirectCast(value, Image)
     End Sub
 
     Friend Shared Sub SetPngText(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, Buttons.PngButton).aext(DirectCast(value, String))
+        DirectCast(target, Buttons.PngButton).buttonText = DirectCast(value, String)
     End Sub
 
     Friend Shared Function GetResourceImage3() As Object
@@ -576,11 +576,11 @@ Partial Friend Class DataEntryForm
     End Function
 
     Friend Shared Sub SetPngPreviewImage(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, Buttons.PngButton).aexp(DirectCast(value, Image))
+        DirectCast(target, Buttons.PngButton).buttonEnterImage = DirectCast(value, Image)
     End Sub
 
     Friend Shared Sub SetPngBorderWidth(ByVal target As Object, ByVal value As Integer)
-        DirectCast(target, Buttons.PngButton).aexx(value)
+        DirectCast(target, Buttons.PngButton).buttonTransparent = value
     End Sub
 
     Friend Shared Function GetWhiteColor() As Color
@@ -588,11 +588,11 @@ Partial Friend Class DataEntryForm
     End Function
 
     Friend Shared Sub SetPngColor(ByVal target As Object, ByVal value As Color)
-        DirectCast(target, Buttons.PngButton).aexv(value)
+        DirectCast(target, Buttons.PngButton).buttonBackColor = value
     End Sub
 
     Friend Shared Sub SetPngFallbackImage(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, Buttons.PngButton).aexn(DirectCast(value, Image))
+        DirectCast(target, Buttons.PngButton).buttonNormalImage = DirectCast(value, Image)
     End Sub
 
     ''' <summary>

@@ -416,7 +416,7 @@ Partial Class MainForm
         ' Value is a Long, hence the 0L literal.
         Me.ProgressIndicator1.Value = 0L
         Me.ProgressIndicator1.ProgressText = ""
-        Me.ProgressIndicator1.LabelText = Nothing
+        Me.ProgressIndicator1.Text = Nothing
         Me.ProgressIndicator1.Size = New System.Drawing.Size(380, 120)
         Me.ProgressIndicator1.TabIndex = 15
         ' The indicator starts hidden and appears only when code sets Visible.

@@ -2,8 +2,8 @@ Namespace App.Designer.Forms
 Friend Class MainForm
 
     ''' <summary>
-    ''' Each binding holds what bcg returned for its page and is meaningful only while its flag is
-    ''' True. The flag is set only after bcg returns, so a call that throws leaves it False and the
+    ''' Each binding holds what AddPage returned for its page and is meaningful only while its flag is
+    ''' True. The flag is set only after AddPage returns, so a call that throws leaves it False and the
     ''' next press tries again.
     ''' </summary>
     Public _firstTabBinding As Object
@@ -19,7 +19,7 @@ Friend Class MainForm
     ''' </summary>
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim allowed As Boolean
-        allowed = Global.ab.PermissionChecker.diu("FirstTabPermission", CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).IsReady)
+        allowed = Global.ab.PermissionChecker.HasPermission("FirstTabPermission", CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).IsReady)
         If allowed Then
             PngButtonLable1.Enabled = True
         Else
@@ -28,14 +28,14 @@ Friend Class MainForm
             ' buttons stay side by side.
             MyPanel1.Visible = False
         End If
-        allowed = Global.ab.PermissionChecker.diu("SecondTabPermission", CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).IsReady)
+        allowed = Global.ab.PermissionChecker.HasPermission("SecondTabPermission", CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).IsReady)
         If allowed Then
             PngButtonLable2.Enabled = True
         Else
             PngButtonLable2.Enabled = False
             MyPanel2.Visible = False
         End If
-        allowed = Global.ab.PermissionChecker.diu("ThirdTabPermission", CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).IsReady)
+        allowed = Global.ab.PermissionChecker.HasPermission("ThirdTabPermission", CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).IsReady)
         If allowed Then
             PngButtonLable3.Enabled = True
         Else
@@ -46,14 +46,14 @@ Friend Class MainForm
 
     Public Sub CreateFirstTab()
         Dim page As Global.dw.FirstTabPage
-        ' Only the first press builds a page. Later presses hand the kept binding to bci rather
+        ' Only the first press builds a page. Later presses hand the kept binding to SelectPage rather
         ' than adding a second tab.
         If Not _firstTabBound Then
             page = New Global.dw.FirstTabPage
-            _firstTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(page)
+            _firstTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(page)
             _firstTabBound = True
         Else
-            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(_firstTabBinding)
+            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(_firstTabBinding)
         End If
     End Sub
 
@@ -65,10 +65,10 @@ Friend Class MainForm
         Dim page As Global.Courier.Billing.Ui.BillingMainForm
         If Not _thirdTabBound Then
             page = New Global.Courier.Billing.Ui.BillingMainForm
-            _thirdTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(page)
+            _thirdTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(page)
             _thirdTabBound = True
         Else
-            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(_thirdTabBinding)
+            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(_thirdTabBinding)
         End If
     End Sub
 
@@ -80,10 +80,10 @@ Friend Class MainForm
         Dim page As Global.App.Ui3.MainForm
         If Not _secondTabBound Then
             page = New Global.App.Ui3.MainForm
-            _secondTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(page)
+            _secondTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(page)
             _secondTabBound = True
         Else
-            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(_secondTabBinding)
+            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(_secondTabBinding)
         End If
     End Sub
 
@@ -96,10 +96,10 @@ Friend Class MainForm
         Dim page As Global.Courier.Billing.Ui.BillingMainForm
         If Not _thirdTabBound Then
             page = New Global.Courier.Billing.Ui.BillingMainForm
-            _thirdTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bcg(page)
+            _thirdTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(page)
             _thirdTabBound = True
         Else
-            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.agpq.bci(_thirdTabBinding)
+            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(_thirdTabBinding)
         End If
     End Sub
 
