@@ -1,5 +1,6 @@
 Imports IniFileNative
 Imports Localization3
+Imports System.Windows.Forms
 
 Public Class SharedLayerTests
 
@@ -34,6 +35,30 @@ Public Class SharedLayerTests
         hub.eml(handler)
         hub.NotifyThemeChanged("b")
         Assert.Equal({"a"}, seen.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub PermissionNeedsTheExactCodeUnlessTheAccountIsReady()
+        Dim separator As String = ResourceLookup.GetString(7364)
+        Dim note As String = "10" & separator & "1011" & separator
+        Assert.True(ab.PermissionChecker.HasPermission("1011", note, False))
+        Assert.False(ab.PermissionChecker.HasPermission("11", note, False))
+        Assert.False(ab.PermissionChecker.HasPermission("1012", note, False))
+        Assert.True(ab.PermissionChecker.HasPermission("1012", note, True))
+        Assert.False(ab.PermissionChecker.HasPermission("10", Nothing, False))
+    End Sub
+
+    <Theory>
+    <InlineData(True, DialogResult.OK)>
+    <InlineData(False, DialogResult.Cancel)>
+    Public Sub PromptAnswersOkOrCancel(ByVal confirm As Boolean, ByVal expected As DialogResult)
+        Using prompt As New App.Dialogs3.PromptForm("message", "caption")
+            AddHandler prompt.Shown, Sub()
+                                         Dim button As IButtonControl = If(confirm, prompt.AcceptButton, prompt.CancelButton)
+                                         button.PerformClick()
+                                     End Sub
+            Assert.Equal(expected, prompt.ShowDialog())
+        End Using
     End Sub
 
 End Class
