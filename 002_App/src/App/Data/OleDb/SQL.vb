@@ -100,7 +100,7 @@ Class MySqlConnector
     ''' Call this before the first TryOpenConnection. Later calls change only the stored string, not
     ''' a connection that already exists.
     ''' </summary>
-    Public Sub SetConnectionParameters(ByVal host As String, ByVal user As String, ByVal password As String, ByVal database As String, ByVal port As String)
+    Public Sub SetConnectionParameters(ByVal host As String, ByVal database As String, ByVal user As String, ByVal password As String, ByVal port As String)
         SQLhost = host
         SQLuser = user
         SQLpassword = password
@@ -163,7 +163,7 @@ Class SqlServerConnector
     Dim SQLmdb = ""
     Sub New()
     End Sub
-    Public Sub SetConnectionParameters(ByVal host As String, ByVal user As String, ByVal password As String, ByVal database As String, ByVal port As String)
+    Public Sub SetConnectionParameters(ByVal host As String, ByVal database As String, ByVal user As String, ByVal password As String, ByVal port As String)
         SQLhost = host
         SQLuser = user
         SQLpassword = password
