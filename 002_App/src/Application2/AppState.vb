@@ -68,5 +68,40 @@ Namespace Application2
         Public Shared Function dem(ByVal path As String) As Boolean
             Return IO.File.Exists(path)
         End Function
+
+        ''' <summary>The theme and the two-language text table.</summary>
+        Public Shared Theme As New App.ThemeLoader
+        Public Shared LanguageStrings As New Localization.ResourceTable
+
+        ''' <summary>The stored password: the settings file's password entry, kept encrypted.</summary>
+        Public Shared Function GetStoredPassword() As String
+            Return IniFileNative.IniFile.ReadValue(IniFilePath, ResourceLookup.GetString(3828), ResourceLookup.GetString(3912), "")
+        End Function
+
+        Public Shared Sub SaveStoredPassword(ByVal encrypted As String)
+            IniFileNative.IniFile.WriteValue(IniFilePath, ResourceLookup.GetString(3828), ResourceLookup.GetString(3912), encrypted)
+        End Sub
+
+        ''' <summary>Machine binding: codes of this copy and the binding service, which is not to be had.</summary>
+        Public Shared BindCode As String = ""
+        Public Shared MachineCode As String = ""
+        Public Shared ServiceKey As String = ""
+        Private Shared _savedCode As String = ""
+
+        Public Shared Function BuildRequest(ByVal text As String, ByVal key As String) As String
+            Return der(text, key)
+        End Function
+
+        Public Shared Function QueryBindCode(ByVal code As String, ByVal key As String) As String
+            Return Stubs.BindingService.Query(code, key)
+        End Function
+
+        Public Shared Function GetSavedCode() As String
+            Return _savedCode
+        End Function
+
+        Public Shared Sub SaveBindCode(ByVal code As String)
+            _savedCode = code
+        End Sub
     End Class
 End Namespace

@@ -257,5 +257,27 @@ Friend Class DataAccessHelper
         End If
         Return False
     End Function
+
+    ''' <summary>
+    ''' One account by name, its columns in the order SaveRecordParameters binds them; an empty
+    ''' record when there is no such account.
+    ''' </summary>
+    Public Shared Function LoadRecord(ByVal 参数1 As Object) As WorkflowState
+        Dim 记录 As New WorkflowState
+        Dim 查询 As New MySqlCommand("SELECT * FROM operators WHERE name = @name", CType(AppState.ddt.GetFirstValue(), MySqlConnection))
+        查询.Parameters.AddWithValue("@name", CStr(参数1))
+        Using 数据表读取器 As MySqlDataReader = 查询.ExecuteReader()
+            If 数据表读取器.Read() Then
+                记录.SecondText = Convert.ToString(数据表读取器.GetValue(0))
+                记录.FirstText = Convert.ToString(数据表读取器.GetValue(1))
+                记录.ThirdText = Convert.ToString(数据表读取器.GetValue(2))
+                记录.Caption = Convert.ToString(数据表读取器.GetValue(3))
+                记录.IsReady = Not IsDBNull(数据表读取器.GetValue(4)) AndAlso Convert.ToBoolean(数据表读取器.GetValue(4))
+                记录.Note = Convert.ToString(数据表读取器.GetValue(5))
+                记录.Prefix = Convert.ToString(数据表读取器.GetValue(6))
+            End If
+        End Using
+        Return 记录
+    End Function
 End Class
 End Namespace

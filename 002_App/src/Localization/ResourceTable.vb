@@ -312,5 +312,11 @@ Friend Class ResourceTable
         End If
     End Function
 
+    Default Public ReadOnly Property Item(ByVal index As Integer) As String
+        Get
+            Return GetString(index)
+        End Get
+    End Property
+
 End Class
 End Namespace

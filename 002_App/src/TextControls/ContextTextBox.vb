@@ -190,7 +190,7 @@ Partial Friend Class ContextTextBox
     End Sub
 
     Public Sub New()
-        SetupControl(Me)
+        PrepareInstance(Me)
 
         _showHint = False
         _hintText = ""

@@ -3,6 +3,11 @@ Friend Class MainForm
 
     Private detailText As Object
 
+    Public Sub New(ByVal text As String)
+        InitializeComponent()
+        detailText = text
+    End Sub
+
     <System.Runtime.InteropServices.DllImport("user32.dll", EntryPoint:="ReleaseCapture")> Public Shared Function ReleaseCapture() As Boolean
     End Function
     <System.Runtime.InteropServices.DllImport("user32.dll", EntryPoint:="SendMessage")> Public Shared Function SendMessage(hwnd As IntPtr, wMsg As Integer, wParam As Integer, lParam As Integer) As Integer

@@ -1,6 +1,6 @@
 Namespace UI
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Partial Class MainForm
+Partial Class PeriodForm
     Inherits App.Forms9.SkinForm
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -233,5 +233,13 @@ Partial Class MainForm
     Friend WithEvents 删除ToolStripMenuItem1 As ToolStripMenuItem
     Friend WithEvents ComboBox1 As ComboBox
     Friend WithEvents TextBox1 As TextBox
+    Friend WithEvents MyPanel1 As App.Controls.TrackingPanel
+    Friend WithEvents Label6 As Label
+    Friend WithEvents PngButton1 As Buttons.PngButton
+    Friend WithEvents MyPanel2 As App.Controls.TrackingPanel
+    Friend WithEvents Button1 As Button
+    Friend WithEvents Button2 As Button
+    Friend WithEvents Label1 As Label
+    Private components As System.ComponentModel.IContainer
 End Class
 End Namespace

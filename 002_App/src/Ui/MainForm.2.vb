@@ -1,5 +1,5 @@
 Namespace UI
-Friend Class MainForm
+Friend Class PeriodForm
 
     Public Declare Function ReleaseCapture Lib "user32.dll" Alias "ReleaseCapture" () As Boolean
     Public Declare Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hwnd As IntPtr, ByVal ifo As Integer, ByVal lParam As Integer, ByVal lpParamlData As Integer) As Integer
@@ -50,7 +50,7 @@ Friend Class MainForm
     End Sub
 
     Private Sub UpdateLabelText()
-        Label6.Text = CStr(Application2.AppState.StringTable.GetString(123))
+        Label6.Text = CStr(Application2.AppState.LanguageStrings.GetString(123))
     End Sub
 
     Private Sub HandleStatusText()

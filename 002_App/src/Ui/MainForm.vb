@@ -7,6 +7,11 @@ Partial Class MainForm
     Public Declare Function ReleaseCapture Lib "user32.dll" () As Boolean
     Public Declare Function SendMessage Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 
+    Public Sub New(ByVal title As String)
+        InitializeComponent()
+        formTitle = title
+    End Sub
+
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Process.Start(CStr(ResourceLookup.GetString(8316)))
     End Sub
@@ -90,7 +95,7 @@ Partial Class MainForm
     End Function
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim about As New al.AboutForm()
+        Dim about As New Global.AppUI.MainForm()
         about.ShowDialog()
     End Sub
 

@@ -39,7 +39,7 @@ Namespace App.DataImport
                     Exit Sub
                 End If
 
-                Dim ownerForm As New MainForm()
+                Dim ownerForm As New PeriodForm()
 
                 If ShowModalForm(ownerForm) <> DialogResult.OK Then
                     Exit Sub

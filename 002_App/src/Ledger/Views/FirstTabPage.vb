@@ -24,7 +24,8 @@ Partial Friend Class FirstTabPage
     End Sub
 
     Private Sub FirstTabPage_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        CType(My.Forms.MainForm._pendingItem, App.Designer.Forms.MainForm)._firstTabBound = False
+        Dim mainWindow As App.Ui.MainForm = Application.OpenForms.OfType(Of App.Ui.MainForm)().FirstOrDefault()
+        If mainWindow IsNot Nothing Then mainWindow._pendingItem._firstTabBound = False
         ' Removing the handlers stops application-wide events from calling into this closed form.
         RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgressChanged
         RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf OnMessageReceived
@@ -96,6 +97,11 @@ Partial Friend Class FirstTabPage
         RefreshProgress()
         AddHandler Application2.AppState.Events.StatusChanged, AddressOf OnMessageReceived
         RefreshMessages()
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        _hasRecords = False
+        _hasRecords = DataAccessHelper.FillStringArrayFromQuery(_recordKeys)
     End Sub
 
     ''' <summary>
@@ -173,6 +179,37 @@ Partial Friend Class FirstTabPage
         Else
             Dim emptyTip As New DraggableForm(ResourceLookup.GetString(60096), ResourceLookup.GetString(3332))
             emptyTip.ShowDialog()
+        End If
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim record As WorkflowState = ReadRecord()
+        If record.SecondText = "" Or record.FirstText = "" Then
+            Dim emptyTip As New DraggableForm(ResourceLookup.GetString(60096), ResourceLookup.GetString(3332))
+            emptyTip.ShowDialog()
+        ElseIf TextBox3.Text.Length < 3 Then
+            Dim shortTip As New DraggableForm(ResourceLookup.GetString(60044), ResourceLookup.GetString(3332))
+            shortTip.ShowDialog()
+        Else
+            ShowSaveResult(DataAccessHelper.SaveRecordSimple(record))
+        End If
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim record As WorkflowState = ReadRecord()
+        If record.SecondText = "" Or record.FirstText = "" Then
+            Dim emptyTip As New DraggableForm(ResourceLookup.GetString(60096), ResourceLookup.GetString(3332))
+            emptyTip.ShowDialog()
+        Else
+            ShowSaveResult(DataAccessHelper.ExecuteAffectedCheck(record.SecondText, record.FirstText))
+        End If
+    End Sub
+
+    Private Sub ShowSaveResult(ByVal saved As Boolean)
+        Dim tip As New DraggableForm(ResourceLookup.GetString(If(saved, 34840, 34854)), ResourceLookup.GetString(3332))
+        tip.ShowDialog()
+        If Not BackgroundWorker1.IsBusy Then
+            BackgroundWorker1.RunWorkerAsync()
         End If
     End Sub
 

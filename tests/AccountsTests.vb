@@ -1,0 +1,112 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Localization3
+
+Public Class AccountsTests
+
+    ''' <summary>Runs the action and closes the message box it opens, returning that box's message.</summary>
+    Private Shared Function MessageOf(ByVal action As Action) As String
+        Dim message As String = Nothing
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim box = Application.OpenForms.OfType(Of App.Dialogs.DraggableForm)().FirstOrDefault()
+                                   If box IsNot Nothing Then message = box.Label1.Text : box.Close()
+                               End Sub
+        timer.Start()
+        action()
+        timer.Dispose()
+        Return message
+    End Function
+
+    <Fact>
+    Public Sub AccountIsReadByNameWithItsPermissionCodes()
+        Using connection = TestDatabase.Open()
+            TestDatabase.Execute(connection, "CREATE TABLE IF NOT EXISTS operators (id VARCHAR(8), name VARCHAR(20), password VARCHAR(20), caption VARCHAR(20), ready BIT, note VARCHAR(500), prefix VARCHAR(6))")
+            TestDatabase.Execute(connection, "DELETE FROM operators")
+            TestDatabase.Execute(connection, "INSERT INTO operators VALUES ('7', 'clerk', 'abc', '', 0, '10,1112', '')")
+            Dim record = DataAccess8.DataAccessHelper.LoadRecord("clerk")
+            Assert.Equal("7", record.SecondText)
+            Assert.Equal("10,1112", record.Note)
+            Assert.False(record.IsReady)
+            Assert.Null(DataAccess8.DataAccessHelper.LoadRecord("nobody").FirstText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewAccountNeedsAPasswordOfThreeAndADigitsOnlyId()
+        Using page As New Ledger.Views.FirstTabPage()
+            page.Show()
+            page.TextBox1.Text = "clerk"
+            page.TextBox2.Text = "7"
+            page.TextBox3.Text = "ab"
+            Assert.Equal(ResourceLookup.GetString(60044), MessageOf(AddressOf page.Button1.PerformClick))
+            Assert.Equal(ResourceLookup.GetString(60044), MessageOf(AddressOf page.Button2.PerformClick))
+            Dim filter = GetType(Ledger.Views.FirstTabPage).GetMethod("TextBox2_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Dim letter As New KeyPressEventArgs("a"c), digit As New KeyPressEventArgs("5"c)
+            filter.Invoke(page, {page.TextBox2, letter})
+            filter.Invoke(page, {page.TextBox2, digit})
+            Assert.True(letter.Handled)
+            Assert.False(digit.Handled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BindingIsRefusedAndTheCopyStaysUnregistered()
+        Using dialog As New Ui.MainForm("title")
+            dialog.Show()
+            Assert.Equal("title", dialog.Label6.Text)
+            dialog.Button3.PerformClick()
+            Assert.False(dialog.Button3.Enabled)
+            Assert.True(dialog.Timer1.Enabled)
+            dialog.Close()
+            Assert.Equal(DialogResult.No, dialog.DialogResult)
+        End Using
+        Dim state As String = Nothing
+        Application2.AppState.GetState(state)
+        Assert.NotEqual(ResourceLookup.GetString(3298), state)
+    End Sub
+
+    <Fact>
+    Public Sub DetailsTextIsShown()
+        Using details As New TextTrimmer.MainForm("request text")
+            details.Show()
+            Assert.Equal("request text", details.TextBox1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PasswordChangeChecksTheOldOneAndTheRepeat()
+        Dim key As String = ResourceLookup.GetString(6972)
+        Try
+            Application2.AppState.SaveStoredPassword(Application2.AppState.der("old", key))
+            Using dialog As New App.Ui6.BorderlessForm()
+                dialog.Show()
+                dialog.MyTextBox3.Text = "wrong"
+                dialog.MyTextBox1.Text = "new1"
+                dialog.MyTextBox2.Text = "new1"
+                Assert.Equal(ResourceLookup.GetString(71852), MessageOf(AddressOf dialog.Button1.PerformClick))
+                dialog.MyTextBox3.Text = "old"
+                dialog.MyTextBox2.Text = "new2"
+                Assert.Equal(ResourceLookup.GetString(71832), MessageOf(AddressOf dialog.Button1.PerformClick))
+                dialog.MyTextBox2.Text = "new1"
+                Assert.Equal(ResourceLookup.GetString(71814), MessageOf(AddressOf dialog.Button1.PerformClick))
+            End Using
+            Assert.Equal("new1", Application2.AppState.des(Application2.AppState.GetStoredPassword(), key))
+        Finally
+            IO.File.Delete(Application2.AppState.IniFilePath)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LanguageLevelIsKeptInTheSettings()
+        Try
+            Dim table As New Localization.ResourceTable()
+            table.Level = 2
+            Assert.Equal(ResourceLookup.GetString(8628), table(1))
+            Assert.Equal(2, New Localization.ResourceTable().Level)
+        Finally
+            IO.File.Delete(Application2.AppState.IniFilePath)
+        End Try
+    End Sub
+
+End Class
