@@ -4,18 +4,22 @@ Imports Localization3
 
 Public Class AccountsTests
 
-    ''' <summary>Runs the action and closes the message box it opens, returning that box's message.</summary>
-    Private Shared Function MessageOf(ByVal action As Action) As String
-        Dim message As String = Nothing
+    ''' <summary>Runs the action and closes the dialog of type T that it opens, returning what read gives of it.</summary>
+    Private Shared Function TextOfNext(Of T As Form)(ByVal action As Action, ByVal read As Func(Of T, String)) As String
+        Dim text As String = Nothing
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
-                                   Dim box = Application.OpenForms.OfType(Of App.Dialogs.DraggableForm)().FirstOrDefault()
-                                   If box IsNot Nothing Then message = box.Label1.Text : box.Close()
+                                   Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                   If dialog IsNot Nothing AndAlso dialog.Visible Then text = read(dialog) : dialog.Close()
                                End Sub
         timer.Start()
         action()
         timer.Dispose()
-        Return message
+        Return text
+    End Function
+
+    Private Shared Function MessageOf(ByVal action As Action) As String
+        Return TextOfNext(Of App.Dialogs.DraggableForm)(action, Function(box) box.Label1.Text)
     End Function
 
     <Fact>
@@ -67,6 +71,16 @@ Public Class AccountsTests
     End Sub
 
     <Fact>
+    Public Sub HelpLinkOpensTheRegistrationDialogAndStaysOffered()
+        Using help As New App.Forms11.HelpDialog()
+            help.Show()
+            Dim link = GetType(App.Forms11.HelpDialog).GetMethod("LinkLabel1_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Assert.Equal("邮箱找回密码", TextOfNext(Of Ui.MainForm)(Sub() link.Invoke(help, {help.LinkLabel1, Nothing}), Function(dialog) dialog.Text))
+            Assert.True(help.LinkLabel1.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DetailsTextIsShown()
         Using details As New TextTrimmer.MainForm("request text")
             details.Show()
@@ -92,6 +106,19 @@ Public Class AccountsTests
                 Assert.Equal(ResourceLookup.GetString(71814), MessageOf(AddressOf dialog.Button1.PerformClick))
             End Using
             Assert.Equal("new1", Application2.AppState.des(Application2.AppState.GetStoredPassword(), key))
+        Finally
+            IO.File.Delete(Application2.AppState.IniFilePath)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ThemeFolderIsKeptInTheSettingsAndMissingColoursFallBack()
+        Try
+            Dim theme As New App.ThemeLoader()
+            theme.SetFilePath("blue")
+            Assert.Equal("blue", New App.ThemeLoader().GetFilePath())
+            Assert.Equal(Color.FromArgb(249, 252, 252), theme.GetColor(1))
+            Assert.Null(theme.GetImage(2))
         Finally
             IO.File.Delete(Application2.AppState.IniFilePath)
         End Try
