@@ -80,6 +80,26 @@ Partial Class ReportForm
         Next
     End Sub
 
+    Private Sub LoadHelper()
+        For i As Integer = 1 To 32
+            iniT(i) = New LayoutState
+            iniT(i).ThirdValue = CStr(i)
+            iniT(i).Origin = New Point(42 + ((i - 1) Mod 8) * 357, 42 + ((i - 1) \ 8) * 462)
+            iniT(i).Dimensions = New Size(336, 420)
+            iniT(i).FirstValue = TileImage(Color.Gainsboro)
+            iniT(i).SecondValue = TileImage(Color.FromArgb(0, 144, 111))
+        Next
+    End Sub
+
+    Private Shared Function TileImage(ByVal fill As Color) As Bitmap
+        Dim image As New Bitmap(80, 100, PixelFormat.Format32bppArgb)
+        Using g As Graphics = Graphics.FromImage(image)
+            g.Clear(fill)
+            g.DrawRectangle(Pens.White, 0, 0, 79, 99)
+        End Using
+        Return image
+    End Function
+
     Private Sub DrawReport()
         Dim font As New Font(ResourceLookup.GetString(5214), 10.0F)
         Dim brush As Brush = New SolidBrush(Color.Black)
