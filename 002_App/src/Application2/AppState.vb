@@ -68,5 +68,17 @@ Namespace Application2
         Public Shared Function dem(ByVal path As String) As Boolean
             Return IO.File.Exists(path)
         End Function
+
+        Public Structure Script
+            Public Name As String
+            Public Content As String
+        End Structure
+
+        Public Structure DataItem
+            Public Name As String
+        End Structure
+
+        Public Shared Scripts As Script() = New Script() {}
+        Public Shared DataItems As DataItem() = New DataItem() {}
     End Class
 End Namespace

@@ -180,6 +180,29 @@ Partial Friend Class MainForm
         End Try
     End Function
 
+    Private Sub SaveDocument(ByVal sender As Object, ByVal e As EventArgs)
+        If content = "" Then
+            SaveDocumentAs(sender, e)
+        Else
+            WriteFile(content, 2, RichTextBox1.Text)
+        End If
+    End Sub
+
+    Private Sub SaveDocumentAs(ByVal sender As Object, ByVal e As EventArgs)
+        Dim sv As New SaveFileDialog()
+        sv.Filter = "文本文件|*.txt"
+        sv.RestoreDirectory = True
+        If sv.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            content = sv.FileName
+            ToolStripStatusLabel1.Text = content
+            WriteFile(content, 2, RichTextBox1.Text)
+        End If
+    End Sub
+
+    Private Sub CloseEditor(ByVal sender As Object, ByVal e As EventArgs)
+        Me.Close()
+    End Sub
+
     Private Sub PngButton1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PngButton1.MouseClick
         Me.Close()
     End Sub

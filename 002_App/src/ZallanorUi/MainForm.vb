@@ -23,6 +23,26 @@ Partial Class MainForm
         ' mouse capture taken by the press is released first.
         SendMessage(Me.Handle, &HA1, 2, 0)
     End Sub
+    Public Sub New(ByVal path As String)
+        Me.New()
+        lhstrSavePath = path
+        objFangAnName = New AlreTor.Import_JiFeiFangAn()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim item As New cd.ExportItem()
+        For i As Long = 1 To objFangAnName.GetZongTiaoShu_jifeifangan()
+            objFangAnName.GetOneData_JiFeiFangAn(item.Code, item.Name, item.Spec, item.Sender, item.Receiver, item.Address, item.Remark, item.Weight, item.Price, i)
+            If Global.App.Database.DatabaseHelper.SchemeRowExists(item.Code, item.Name, item.Spec) Then
+                Global.App.Database.DatabaseHelper.UpdateSchemeRowByKeys(item)
+            Else
+                Global.App.Database.DatabaseHelper.InsertSchemeRow(item)
+            End If
+        Next
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         RefreshTimer.Enabled = True

@@ -429,5 +429,87 @@ Class DatabaseHelper
         Return result
     End Function
 
+
+#Region "计费方案"
+    Private Const SchemeColumns As String = "FangAnMingCheng, ShengFen, ShiXiao, JiFeiMoShi, JiFeiMingCheng, ZhongLiangQuJian, QuJianLianDai, YouHuiFangAn, FuJiaJiaoBen"
+
+    Private Shared Function SchemeCommand(ByVal sql As String, ByVal ParamArray values() As Object) As MySqlCommand
+        Dim cmd As New MySqlCommand(sql, DirectCast(AppState.ddt.GetFirstValue(), MySqlConnection))
+        For i As Integer = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+        Return cmd
+    End Function
+
+    Private Shared Function SchemeValues(ByVal item As cd.ExportItem) As Object()
+        Return New Object() {item.Code, item.Name, item.Spec, item.Sender, item.Receiver, item.Address, item.Remark, item.Weight, item.Price}
+    End Function
+
+    Public Shared Function ReadSchemeCodes(ByRef codes() As String, ByVal filter As String) As Boolean
+        Dim list As New List(Of String)
+        Using reader As MySqlDataReader = SchemeCommand("SELECT DISTINCT FangAnMingCheng FROM jifeifangan WHERE FangAnMingCheng LIKE @p0 ORDER BY FangAnMingCheng", "%" & filter & "%").ExecuteReader()
+            While reader.Read()
+                list.Add(CStr(reader.GetValue(0)))
+            End While
+        End Using
+        If list.Count = 0 Then Return False
+        codes = list.ToArray()
+        Return True
+    End Function
+
+    Public Shared Function LoadSchemeTable(ByVal pattern As String) As DataTable
+        Dim table As New DataTable()
+        Using adapter As New MySqlDataAdapter(SchemeCommand("SELECT id, " & SchemeColumns & " FROM jifeifangan WHERE FangAnMingCheng LIKE @p0 ORDER BY id", pattern))
+            adapter.Fill(table)
+        End Using
+        Return table
+    End Function
+
+    Public Shared Function ReadSchemeRows(ByRef rows() As cd.ExportItem, ByVal code As String) As Boolean
+        Dim table As DataTable = LoadSchemeTable(code)
+        If table.Rows.Count = 0 Then Return False
+        ReDim rows(table.Rows.Count - 1)
+        For i As Integer = 0 To table.Rows.Count - 1
+            Dim r As DataRow = table.Rows(i)
+            rows(i) = New cd.ExportItem() With {.Id = CLng(r(0)), .Code = CStr(r(1)), .Name = CStr(r(2)), .Spec = CStr(r(3)), .Sender = CStr(r(4)), .Receiver = CStr(r(5)), .Address = CStr(r(6)), .Remark = CStr(r(7)), .Weight = CStr(r(8)), .Price = CStr(r(9))}
+        Next
+        Return True
+    End Function
+
+    Public Shared Function SchemeRowExists(ByVal code As Object, ByVal name As Object, ByVal spec As Object) As Boolean
+        Return CLng(SchemeCommand("SELECT COUNT(*) FROM jifeifangan WHERE FangAnMingCheng = @p0 AND ShengFen = @p1 AND ShiXiao = @p2", code, name, spec).ExecuteScalar()) > 0
+    End Function
+
+    Public Shared Function SchemeRowExistsById(ByVal id As Long) As Boolean
+        Return CLng(SchemeCommand("SELECT COUNT(*) FROM jifeifangan WHERE id = @p0", id).ExecuteScalar()) > 0
+    End Function
+
+    Public Shared Function SchemeExists(ByVal code As Object) As Boolean
+        Return CLng(SchemeCommand("SELECT COUNT(*) FROM jifeifangan WHERE FangAnMingCheng = @p0", code).ExecuteScalar()) > 0
+    End Function
+
+    Public Shared Function InsertSchemeRow(ByVal item As cd.ExportItem) As Boolean
+        Return SchemeCommand("INSERT INTO jifeifangan (" & SchemeColumns & ") VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)", SchemeValues(item)).ExecuteNonQuery() > 0
+    End Function
+
+    Public Shared Function UpdateSchemeRow(ByVal item As cd.ExportItem) As Boolean
+        Dim values As New List(Of Object)(SchemeValues(item))
+        values.Add(item.Id)
+        Return SchemeCommand("UPDATE jifeifangan SET FangAnMingCheng = @p0, ShengFen = @p1, ShiXiao = @p2, JiFeiMoShi = @p3, JiFeiMingCheng = @p4, ZhongLiangQuJian = @p5, QuJianLianDai = @p6, YouHuiFangAn = @p7, FuJiaJiaoBen = @p8 WHERE id = @p9", values.ToArray()).ExecuteNonQuery() > 0
+    End Function
+
+    Public Shared Function UpdateSchemeRowByKeys(ByVal item As cd.ExportItem) As Boolean
+        Return SchemeCommand("UPDATE jifeifangan SET JiFeiMoShi = @p3, JiFeiMingCheng = @p4, ZhongLiangQuJian = @p5, QuJianLianDai = @p6, YouHuiFangAn = @p7, FuJiaJiaoBen = @p8 WHERE FangAnMingCheng = @p0 AND ShengFen = @p1 AND ShiXiao = @p2", SchemeValues(item)).ExecuteNonQuery() > 0
+    End Function
+
+    Public Shared Function DeleteSchemeRow(ByVal code As Object, ByVal name As Object, ByVal spec As Object) As Boolean
+        Return SchemeCommand("DELETE FROM jifeifangan WHERE FangAnMingCheng = @p0 AND ShengFen = @p1 AND ShiXiao = @p2", code, name, spec).ExecuteNonQuery() > 0
+    End Function
+
+    Public Shared Function DeleteScheme(ByVal code As Object) As Boolean
+        Return SchemeCommand("DELETE FROM jifeifangan WHERE FangAnMingCheng = @p0", code).ExecuteNonQuery() > 0
+    End Function
+#End Region
+
 End Class
 End Namespace

@@ -23,6 +23,19 @@ Class ExportForm
 
     Dim Fangan As String
     Dim Result As Boolean
+
+    Public Sub New(ByVal code As String)
+        InitializeComponent()
+        Fangan = code
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        Try
+            Result = Global.App.Database.DatabaseHelper.ReadSchemeRows(canxingcolumns, Fangan)
+        Catch ex As Exception
+            Result = False
+        End Try
+    End Sub
     Private Sub Export_JiJiaFangAn_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' The events live on the shared AppState. Removing the handlers here stops them from
         ' keeping this closed form alive and calling into it.

@@ -280,7 +280,7 @@ Partial Class MainForm
         ' empty or partly filled.
         Try
             For i As Long = 0 To UBound(Application2.AppState.DataItems)
-                ComboBox8.Items.Add(Application2.AppState.DataItems(i).Title)
+                ComboBox8.Items.Add(Application2.AppState.DataItems(i).Name)
             Next
         Catch ex As Exception
         End Try

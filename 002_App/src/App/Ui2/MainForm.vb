@@ -2,7 +2,6 @@ Imports Application2
 Imports App.Dialogs
 Imports App.Dialogs3
 Imports cd
-Imports cf
 Imports Localization3
 Imports Startup2
 
@@ -82,7 +81,7 @@ Partial Class MainForm
         ' Trim makes a whitespace-only recipient count as empty.
         If Trim(DirectCast(AppState.CurrentItem, ExportItem).Code) <> "" Then
             '名称不为空
-            If Localizer.Exists(DirectCast(AppState.CurrentItem, ExportItem).Code) Then
+            If Global.App.Database.DatabaseHelper.SchemeExists(DirectCast(AppState.CurrentItem, ExportItem).Code) Then
                 Dim prompt As New PromptForm(CStr(ResourceLookup.GetString(48232)), CStr(ResourceLookup.GetString(16034)))
                 ' If the prompt is declined, the dialog stays open for editing.
                 If prompt.ShowDialog() = Windows.Forms.DialogResult.OK Then
