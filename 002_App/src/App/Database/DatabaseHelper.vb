@@ -429,7 +429,6 @@ Class DatabaseHelper
         Return result
     End Function
 
-
 #Region "计费方案"
     Private Const SchemeColumns As String = "FangAnMingCheng, ShengFen, ShiXiao, JiFeiMoShi, JiFeiMingCheng, ZhongLiangQuJian, QuJianLianDai, YouHuiFangAn, FuJiaJiaoBen"
 

@@ -5,7 +5,7 @@ Namespace App.Forms5
         Inherits Form
 
         Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
-            CType(CType(GetResourceItemValue(GetResourceStore()), App.Ui.MainForm)._sourceItem, PanelShell.MainForm)._firstViewCreated = False
+            CType(GetResourceItemValue(GetResourceStore()), App.Ui.MainForm)._sourceItem._firstViewCreated = False
             UnregisterListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandlePageIndexChanged))
             UnregisterObserver(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf HandleStatusChanged))
         End Sub
@@ -194,6 +194,239 @@ Namespace App.Forms5
             SetComboBoxText(GetComboBox6(Me), item.Weight)
             SetComboBoxText(GetComboBox8(Me), item.Price)
             _currentOffset = item.Id
+        End Sub
+
+        Private Sub LoadSchemeList(ByVal sender As Object, ByVal e As DoWorkEventArgs)
+            Dim codes() As String = Nothing
+            _isLoaded = Global.App.Database.DatabaseHelper.ReadSchemeCodes(codes, "")
+            _pageData = codes
+        End Sub
+
+        Private Sub SearchSchemeList(ByVal sender As Object, ByVal e As DoWorkEventArgs)
+            Dim codes() As String = Nothing
+            _isLoaded = Global.App.Database.DatabaseHelper.ReadSchemeCodes(codes, GetTextBoxText(GetTextBox2(Me)))
+            _pageData = codes
+        End Sub
+
+        Private Sub OnTableChanged(ByVal sender As Object, ByVal e As EventArgs)
+            LoadTableData(CType(sender, DataTable), e)
+        End Sub
+
+        Private Sub OnTableRowChanged(ByVal sender As Object, ByVal e As EventArgs)
+            LoadTableData(CType(sender, DataTable), e)
+        End Sub
+
+        Friend Shared Function GetResourceStore() As Object
+            Return Application.OpenForms
+        End Function
+        Friend Shared Function GetResourceItemValue(ByVal forms As Object) As Object
+            Return CType(forms, FormCollection).OfType(Of App.Ui.MainForm)().FirstOrDefault()
+        End Function
+        Friend Shared Sub RegisterListener(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
+            hub.emn(handler)
+        End Sub
+        Friend Shared Sub UnregisterListener(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
+            hub.emo(handler)
+        End Sub
+        Friend Shared Sub RegisterObserver(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
+            hub.emk(handler)
+        End Sub
+        Friend Shared Sub UnregisterObserver(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
+            hub.eml(handler)
+        End Sub
+        Friend Shared Sub ApplyPendingUpdates(ByVal form As MainForm) : End Sub
+        Friend Shared Sub ApplySecondaryUpdates(ByVal form As MainForm) : End Sub
+        Friend Shared Function GetResourceObject(ByVal id As Integer) As Object
+            Return Localization3.ResourceLookup.GetString(id)
+        End Function
+        Friend Shared Function GetComboBox1(ByVal form As MainForm) As ComboBox
+            Return form.ComboBox1
+        End Function
+        Friend Shared Function GetComboBox2(ByVal form As MainForm) As ComboBox
+            Return form.ComboBox2
+        End Function
+        Friend Shared Function GetComboBox3(ByVal form As MainForm) As ComboBox
+            Return form.ComboBox3
+        End Function
+        Friend Shared Function GetComboBox4(ByVal form As MainForm) As ComboBox
+            Return form.ComboBox4
+        End Function
+        Friend Shared Function GetComboBox5(ByVal form As MainForm) As ComboBox
+            Return form.ComboBox5
+        End Function
+        Friend Shared Function GetComboBox6(ByVal form As MainForm) As ComboBox
+            Return form.ComboBox6
+        End Function
+        Friend Shared Function GetComboBox7(ByVal form As MainForm) As ComboBox
+            Return form.ComboBox7
+        End Function
+        Friend Shared Function GetComboBox8(ByVal form As MainForm) As ComboBox
+            Return form.ComboBox8
+        End Function
+        Friend Shared Function GetTextBox1(ByVal form As MainForm) As TextBox
+            Return form.TextBox1
+        End Function
+        Friend Shared Function GetTextBox2(ByVal form As MainForm) As TextBox
+            Return form.TextBox2
+        End Function
+        Friend Shared Function GetLabel4(ByVal form As MainForm) As Label
+            Return form.Label4
+        End Function
+        Friend Shared Function GetPanel5(ByVal form As MainForm) As Panel
+            Return form.Panel5
+        End Function
+        Friend Shared Function GetListView1(ByVal form As MainForm) As ListView
+            Return form.ListView1
+        End Function
+        Friend Shared Function GetDataGridView1(ByVal form As MainForm) As DataGridView
+            Return form.DataGridView1
+        End Function
+        Friend Shared Function GetMyProgress1(ByVal form As MainForm) As Utilities2.ProgressIndicator
+            Return form.MyProgress1
+        End Function
+        Friend Shared Function GetHiddenValue(ByVal form As MainForm) As BackgroundWorker
+            Return form.BackgroundWorker1
+        End Function
+        Friend Shared Function GetGeneratedName(ByVal form As MainForm) As BackgroundWorker
+            Return form.BackgroundWorker2
+        End Function
+        Friend Shared Function GetGeneratedKey(ByVal form As MainForm) As BackgroundWorker
+            Return form.BackgroundWorker3
+        End Function
+        Friend Shared Function GetGeneratedCaption(ByVal form As MainForm) As BackgroundWorker
+            Return form.BackgroundWorker4
+        End Function
+        Friend Shared Sub SetComboBoxText(ByVal box As ComboBox, ByVal text As Object)
+            box.Text = CStr(text)
+        End Sub
+        Friend Shared Function GetComboBoxText(ByVal box As ComboBox) As String
+            Return box.Text
+        End Function
+        Friend Shared Function GetTextBoxText(ByVal box As TextBox) As String
+            Return box.Text
+        End Function
+        Friend Shared Sub SetTextBoxText(ByVal box As TextBox, ByVal text As String)
+            box.Text = text
+        End Sub
+        Friend Shared Sub SetLabelText(ByVal label As Label, ByVal text As String)
+            label.Text = text
+        End Sub
+        Friend Shared Sub SetTaskOption(ByVal progress As Utilities2.ProgressIndicator, ByVal host As Control)
+            progress.InitProgress(host.FindForm())
+        End Sub
+        Friend Shared Sub SetTaskValue(ByVal progress As Utilities2.ProgressIndicator, ByVal value As Long)
+            progress.Value = value
+        End Sub
+        Friend Shared Sub SetTaskDescription(ByVal progress As Utilities2.ProgressIndicator, ByVal text As Object)
+            progress.ProgressText = CStr(text)
+        End Sub
+        Friend Shared Sub ResetTaskOption(ByVal progress As Utilities2.ProgressIndicator)
+            progress.Refresh()
+        End Sub
+        Friend Shared Sub SetVisible(ByVal control As Control, ByVal visible As Boolean)
+            control.Visible = visible
+        End Sub
+        Friend Shared Sub SetWorkerReportsProgress(ByVal worker As BackgroundWorker, ByVal value As Boolean)
+            worker.WorkerReportsProgress = value
+        End Sub
+        Friend Shared Sub SetWorkerSupportsCancellation(ByVal worker As BackgroundWorker, ByVal value As Boolean)
+            worker.WorkerSupportsCancellation = value
+        End Sub
+        Friend Shared Function GetWorkerIsBusy(ByVal worker As BackgroundWorker) As Boolean
+            Return worker.IsBusy
+        End Function
+        Friend Shared Sub StartBackgroundWork(ByVal worker As BackgroundWorker)
+            worker.RunWorkerAsync()
+        End Sub
+        Friend Shared Sub SetGridDataSource(ByVal grid As DataGridView, ByVal data As Object)
+            grid.DataSource = data
+        End Sub
+        Friend Shared Function GetGridRowCount(ByVal grid As DataGridView) As Integer
+            Return grid.Rows.Count
+        End Function
+        Friend Shared Function ConvertIntToString(ByVal value As Integer) As String
+            Return CStr(value)
+        End Function
+        Friend Shared Function GetListViewItems(ByVal list As ListView) As ListView.ListViewItemCollection
+            Return list.Items
+        End Function
+        Friend Shared Sub ClearListViewItems(ByVal items As ListView.ListViewItemCollection)
+            items.Clear()
+        End Sub
+        Friend Shared Sub AddListViewItem(ByVal items As ListView.ListViewItemCollection, ByVal item As ListViewItem)
+            items.Add(item)
+        End Sub
+        Friend Shared Function GetArrayUpperBound(ByVal values As Object, ByVal rank As Integer) As Integer
+            Return UBound(CType(values, Array), rank)
+        End Function
+        Friend Shared Function GetListViewSelectedItems(ByVal list As ListView) As ListView.SelectedListViewItemCollection
+            Return list.SelectedItems
+        End Function
+        Friend Shared Function GetSelectedItemCount(ByVal items As ListView.SelectedListViewItemCollection) As Integer
+            Return items.Count
+        End Function
+        Friend Shared Function GetSelectedItemAt(ByVal items As ListView.SelectedListViewItemCollection, ByVal index As Integer) As ListViewItem
+            Return items(index)
+        End Function
+        Friend Shared Function GetListViewItemSubItems(ByVal item As ListViewItem) As ListViewItem.ListViewSubItemCollection
+            Return item.SubItems
+        End Function
+        Friend Shared Function GetSubItemAt(ByVal subItems As ListViewItem.ListViewSubItemCollection, ByVal index As Integer) As ListViewItem.ListViewSubItem
+            Return subItems(index)
+        End Function
+        Friend Shared Function GetSubItemText(ByVal subItem As ListViewItem.ListViewSubItem) As String
+            Return subItem.Text
+        End Function
+        Friend Shared Function GetKeyPressChar(ByVal e As KeyPressEventArgs) As Char
+            Return e.KeyChar
+        End Function
+        Friend Shared Sub SetKeyPressHandled(ByVal e As KeyPressEventArgs, ByVal value As Boolean)
+            e.Handled = value
+        End Sub
+        Friend Shared Function CompareStrings(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Integer
+            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(left), CStr(right), textCompare)
+        End Function
+        Friend Shared Function TrimString(ByVal value As Object) As String
+            Return Trim(CStr(value))
+        End Function
+        Friend Shared Sub InvokeOnControl(ByVal control As Control, ByVal method As EventHandler, ByVal args As Object())
+            control.Invoke(method, args(0), EventArgs.Empty)
+        End Sub
+        Friend Shared Function LocalizeText(ByVal code As Object) As DataTable
+            Return Global.App.Database.DatabaseHelper.LoadSchemeTable(CStr(code))
+        End Function
+        Friend Shared Function LocalizeLabel(ByVal text As String) As DataTable
+            Return Global.App.Database.DatabaseHelper.LoadSchemeTable("%" & text & "%")
+        End Function
+        Friend Shared Function LoadViewSettings(ByVal form As MainForm) As cd.ExportItem
+            Return form.CaptureState()
+        End Function
+        Friend Shared Sub ApplyRecordUpdate(ByVal form As MainForm, ByVal item As cd.ExportItem)
+            form.RestoreState(item)
+        End Sub
+        Friend Shared Function EvaluateLong(ByVal id As Long) As Boolean
+            Return Global.App.Database.DatabaseHelper.SchemeRowExistsById(id)
+        End Function
+        Friend Shared Function EvaluateObject(ByVal item As cd.ExportItem) As Boolean
+            Return Global.App.Database.DatabaseHelper.UpdateSchemeRow(item)
+        End Function
+        Friend Shared Function EvaluateThreeWay(ByVal code As String, ByVal name As String, ByVal spec As String) As Boolean
+            Return Global.App.Database.DatabaseHelper.SchemeRowExists(code, name, spec)
+        End Function
+        Friend Shared Function EvaluateObjectFlag(ByVal item As cd.ExportItem) As Boolean
+            Return Global.App.Database.DatabaseHelper.InsertSchemeRow(item)
+        End Function
+        Friend Shared Function EvaluateTriple(ByVal code As String, ByVal name As String, ByVal spec As String) As Boolean
+            Return Global.App.Database.DatabaseHelper.DeleteSchemeRow(code, name, spec)
+        End Function
+        Friend Shared Function EvaluateFlagValue(ByVal code As String) As Boolean
+            Return Global.App.Database.DatabaseHelper.DeleteScheme(code)
+        End Function
+        Friend Shared Function EvaluateTextValue(ByVal item As cd.ExportItem) As Boolean
+            Return Global.App.Database.DatabaseHelper.UpdateSchemeRowByKeys(item)
+        End Function
+        Friend Shared Sub FocusControl(ByVal control As Control)
+            control.Focus()
         End Sub
 
     End Class
