@@ -103,5 +103,17 @@ Namespace Application2
         Public Shared Sub SaveBindCode(ByVal code As String)
             _savedCode = code
         End Sub
+
+        Public Structure Script
+            Public Name As String
+            Public Content As String
+        End Structure
+
+        Public Structure DataItem
+            Public Name As String
+        End Structure
+
+        Public Shared Scripts As Script() = New Script() {}
+        Public Shared DataItems As DataItem() = New DataItem() {}
     End Class
 End Namespace
