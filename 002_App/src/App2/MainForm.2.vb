@@ -20,7 +20,7 @@ Namespace App2
             Dim hasText, ok As Boolean
 
             record = New Calibrator
-            record = CType(LoadFormState(Me), Calibrator)
+            record = BuildRecordSnapshot()
             ' A label that is empty after TrimValue is rejected before any other check.
             hasText = Not (CompareStrings(TrimValue(record.Label), "", False) = 0)
             If Not hasText Then
@@ -64,7 +64,7 @@ Namespace App2
             Dim confirmed, ok As Boolean
 
             record = New Calibrator
-            record = CType(LoadFormState(Me), Calibrator)
+            record = BuildRecordSnapshot()
             confirmed = IsMatchingValue(record.Label, record.Title)
             If Not confirmed Then
                 deniedMsg = New DraggableForm(CStr(GetText(25614)), CStr(GetText(3332)))
@@ -136,7 +136,7 @@ Namespace App2
                     Catch ex As Exception
                         record.Weight = 0
                     End Try
-                    ApplyReportSettings(Me, record)
+                    ApplyRecordSnapshot(record)
                 End If
             Catch ex As Exception
             End Try
@@ -270,7 +270,7 @@ Namespace App2
             ' The row count is shown before the pending-changes branch, so it appears on both
             ' paths.
             SetLabelText(GetLabel4(Me), IntToString(GetGridRowCount(GetRecordGrid(Me))))
-            allowed = Not HasPendingChanges(Me)
+            allowed = Not ValidateInputs()
             If allowed Then
                 pendingMsg = New DraggableForm(CStr(GetText(26634)), CStr(GetText(3332)))
                 ShowModalDialog(pendingMsg)
@@ -355,7 +355,7 @@ Namespace App2
                 Exit Sub
             End If
             SetLabelText(GetLabel4(Me), IntToString(GetGridRowCount(GetRecordGrid(Me))))
-            ok = Not HasPendingChanges(Me)
+            ok = Not ValidateInputs()
             If ok Then
                 pendingMsg = New DraggableForm(CStr(GetText(26634)), CStr(GetText(3332)))
                 ShowModalDialog(pendingMsg)

@@ -216,7 +216,7 @@ Namespace App2
             If Not (CompareStrings(TrimText(_lastText), "", False) = 0) Then
                 ' ApplyLookupRule runs here in the worker. Only its result is handed to
                 ' ApplyLookupResult through InvokeOnControl.
-                InvokeOnControl(Me, New EventHandler(AddressOf ApplyLookupResult), New Object() {ApplyLookupRule(_lastText)})
+                InvokeOnControl(Me, New EventHandler(AddressOf BindGridData), New Object() {ApplyLookupRule(_lastText)})
             End If
         End Sub
 
@@ -241,7 +241,7 @@ Namespace App2
         Private Sub QueueDataRequest(sender As Object, e As DoWorkEventArgs)
             ' There is no empty check here. RefreshSelection starts this worker only when TextBox1
             ' has text.
-            InvokeOnControl(Me, New EventHandler(AddressOf ApplyCustomResult), New Object() {ApplyCustomRule(GetTextBoxText(GetTextBox1(Me)))})
+            InvokeOnControl(Me, New EventHandler(AddressOf BindGridData), New Object() {ApplyCustomRule(GetTextBoxText(GetTextBox1(Me)))})
         End Sub
 
         Private Sub OnRefreshCompleted(sender As Object, e As RunWorkerCompletedEventArgs)
@@ -274,7 +274,7 @@ Namespace App2
 
         Private Sub ProcessPendingEdits(sender As Object, e As EventArgs)
             Dim record As New Calibration.Calibrator()
-            record = CType(LoadFormState(Me), Calibration.Calibrator)
+            record = BuildRecordSnapshot()
             ' An invalid Offset and a False IsEmptyValue both show the same message,
             ' LookupString(27688). Only the branch that starts the load shows LookupString(27674).
             If IsValidId(record.Offset) Then

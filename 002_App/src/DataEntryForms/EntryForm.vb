@@ -74,7 +74,7 @@ Friend Class EntryForm
 
             ' Only labels that pass this check need confirmation, and the others close straight
             ' away.
-            If BusinessLogic.BusinessRules.IsValid(CType(Application2.AppState.CurrentCalibration, Calibration.Calibrator).Label) Then
+            If App2.MainForm.HasLabel(CType(Application2.AppState.CurrentCalibration, Calibration.Calibrator).Label) Then
                 Dim prompt As New App.Dialogs3.PromptForm(Localization3.ResourceLookup.GetString(48232), Localization3.ResourceLookup.GetString(16034))
                 If prompt.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' DialogResult is set before Close so FormClosing leaves it as OK.

@@ -337,6 +337,32 @@ Partial Friend Class MainForm
         ResumeControlLayout(GetFifthPanel(Me), False)
         EndSupportInit(GetRecordGrid(Me))
         ResumeControlLayout(Me, False)
+        AddHandler Me.Load, AddressOf HandleFormLoad
+        AddHandler Me.FormClosing, AddressOf HandleFormClosing
+        AddHandler TextBox3.KeyPress, AddressOf HandleFilterKeyPress
+        AddHandler TextBox4.KeyPress, AddressOf HandleEditKeyPress
+        AddHandler TextBox2.KeyPress, AddressOf HandleSearchKeyPress
+        AddHandler ListView1.MouseClick, AddressOf HandleMouseClick
+        AddHandler DataGridView1.MouseClick, AddressOf GridCellMouseDown
+        AddHandler Button5.Click, AddressOf HandleDeleteClick
+        AddHandler Button3.Click, AddressOf HandleSaveClick
+        AddHandler Button2.Click, AddressOf HandleFormLoad2
+        AddHandler Button4.Click, AddressOf HandleExportClick
+        AddHandler 删除ToolStripMenuItem.Click, AddressOf ImportFileButtonClick
+        AddHandler ComboBox2.Enter, AddressOf ConfigureAutoComplete
+        AddHandler 剪切ToolStripMenuItem1.Click, AddressOf CutClick
+        AddHandler 复制ToolStripMenuItem1.Click, AddressOf CopyClick
+        AddHandler 粘贴ToolStripMenuItem1.Click, AddressOf PasteClick
+        AddHandler 全选ToolStripMenuItem1.Click, AddressOf SelectAllClick
+        AddHandler 删除ToolStripMenuItem1.Click, AddressOf DeleteClick
+        AddHandler BackgroundWorker1.DoWork, AddressOf LoadItemList
+        AddHandler BackgroundWorker1.RunWorkerCompleted, AddressOf RebuildListItems
+        AddHandler BackgroundWorker2.DoWork, AddressOf SearchItemList
+        AddHandler BackgroundWorker2.RunWorkerCompleted, AddressOf AppendListItems
+        AddHandler BackgroundWorker3.DoWork, AddressOf StartBackgroundWork
+        AddHandler BackgroundWorker3.RunWorkerCompleted, AddressOf OnWorkCompleted
+        AddHandler BackgroundWorker4.DoWork, AddressOf RunQueryWork
+        AddHandler BackgroundWorker4.RunWorkerCompleted, AddressOf OnQueryCompleted
 
     End Sub
 

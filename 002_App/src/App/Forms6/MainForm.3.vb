@@ -5,15 +5,15 @@ Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
     Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs)
-        CType(CType(GetExpressAccountSuite(GetDefaultAgentName()), App.Ui.MainForm)._sourceItem, PanelShell.MainForm)._secondViewCreated = False
-        AddJvRecord(Application2.AppState.Events, New EventHub.ProgressHandler(AddressOf RefreshView))
-        AddJuRecord(Application2.AppState.Events, New EventHub.StringEventHandler(AddressOf HandleStatusTextChanged))
+        CType(GetExpressAccountSuite(GetDefaultAgentName()), App.Ui.MainForm)._sourceItem._secondViewCreated = False
+        RemoveJvRecord(Application2.AppState.Events, New EventHub.ProgressHandler(AddressOf RefreshView))
+        RemoveJuRecord(Application2.AppState.Events, New EventHub.StringEventHandler(AddressOf HandleStatusTextChanged))
     End Sub
 
     Private Sub HandleFormLoad(sender As Object, e As EventArgs)
-        RemoveJvRecord(Application2.AppState.Events, New EventHub.ProgressHandler(AddressOf RefreshView))
+        AddJvRecord(Application2.AppState.Events, New EventHub.ProgressHandler(AddressOf RefreshView))
         ExecutePendingUpdate(Me)
-        RemoveJuRecord(Application2.AppState.Events, New EventHub.StringEventHandler(AddressOf HandleStatusTextChanged))
+        AddJuRecord(Application2.AppState.Events, New EventHub.StringEventHandler(AddressOf HandleStatusTextChanged))
         ExecutePendingRefresh(Me)
         SendObjectToTarget(GetLoadProgress(Me), GetFifthPanel(Me))
         ' Progress reporting and cancellation are switched on before the worker is started.

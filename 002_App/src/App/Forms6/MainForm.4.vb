@@ -143,7 +143,7 @@ Namespace App.Forms6
             If Not hasText Then Exit Sub
             ' DoWork runs off the UI thread, so the update is passed to the form thread through
             ' InvokeControlDelegate.
-            InvokeControlDelegate(Me, New EventHandler(AddressOf OnTableRowChanged), New Object() {ConvertToLyValue(_pendingText)})
+            InvokeControlDelegate(Me, New EventHandler(AddressOf LoadDataTable), New Object() {ConvertToLyValue(_pendingText)})
         End Sub
 
         Private Sub OnWorkCompleted(sender As Object, e As RunWorkerCompletedEventArgs)
@@ -168,7 +168,7 @@ Namespace App.Forms6
         End Sub
 
         Private Sub RunQueryWork(sender As Object, e As DoWorkEventArgs)
-            InvokeControlDelegate(Me, New EventHandler(AddressOf OnTableRowDeleted), New Object() {ConvertToLyPlainValue(GetTextBoxText(GetMainTextBox(Me)))})
+            InvokeControlDelegate(Me, New EventHandler(AddressOf LoadDataTable), New Object() {ConvertToLyPlainValue(GetTextBoxText(GetMainTextBox(Me)))})
         End Sub
 
         Private Sub OnQueryCompleted(sender As Object, e As RunWorkerCompletedEventArgs)
@@ -207,7 +207,7 @@ Namespace App.Forms6
             Dim bs As New SessionState
             Dim doneBox, validBox, keyBox As DraggableForm
             Dim hasKey, isReady As Boolean
-            bs = DirectCast(GetUfmResult(Me), SessionState)
+            bs = ReadItemData()
             ' An invalid Position and a failed IsValueValid show the same message.
             hasKey = IsLongValid(bs.Position)
             If Not hasKey Then
@@ -237,7 +237,7 @@ Namespace App.Forms6
             Dim bs As New SessionState
             Dim existBox, doneBox, failBox, emptyBox As DraggableForm
             Dim hasLabel, isOk As Boolean
-            bs = DirectCast(GetUfmResult(Me), SessionState)
+            bs = ReadItemData()
             ' A blank label stops here, before any range or cell check runs.
             hasLabel = Not (CompareStringsWithMode(TrimText(bs.Label), "", False) = 0)
             If Not hasLabel Then
@@ -276,7 +276,7 @@ Namespace App.Forms6
             Dim ifJl As PromptForm
             Dim doneBox, failBox, missBox As DraggableForm
             Dim isFound, isOut As Boolean
-            bs = DirectCast(GetUfmResult(Me), SessionState)
+            bs = ReadItemData()
             ' Export needs IsWithinRange to be True, the opposite of the delete handler.
             isFound = IsWithinRange(bs.Label, bs.Ratio, bs.Scale)
             If Not isFound Then

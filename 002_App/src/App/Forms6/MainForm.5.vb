@@ -48,7 +48,7 @@ Partial Friend Class MainForm
                 End Try
 
                 ' This call runs even when every field fell back to its default.
-                Call ProcessItem(Me, objDetail)
+                Call ApplyItemData(objDetail)
 
             End If
         Catch ex As Exception
