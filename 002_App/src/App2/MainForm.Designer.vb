@@ -123,25 +123,25 @@ Partial Class MainForm
         Me.Label1.Text = LookupString(47790)
         Me.Label3.Text = LookupString(47778)
         Me.Label6.Text = LookupString(47824)
-        Me.Label2.Location = New System.Drawing.Point(14, 25)
-        Me.Label2.Size = New System.Drawing.Size(65, 12)
+        Me.Label2.Location = New System.Drawing.Point(14, 23)
+        Me.Label2.Size = New System.Drawing.Size(65, 15)
         Me.TextBox1.Location = New System.Drawing.Point(85, 21)
         Me.TextBox1.Size = New System.Drawing.Size(148, 21)
         Me.TextBox1.ContextMenuStrip = Me.ListContextMenu
-        Me.Label5.Location = New System.Drawing.Point(239, 25)
-        Me.Label5.Size = New System.Drawing.Size(58, 12)
+        Me.Label5.Location = New System.Drawing.Point(239, 23)
+        Me.Label5.Size = New System.Drawing.Size(58, 15)
         Me.ComboBox1.Location = New System.Drawing.Point(303, 21)
         Me.ComboBox1.Size = New System.Drawing.Size(148, 20)
-        Me.Label1.Location = New System.Drawing.Point(14, 57)
-        Me.Label1.Size = New System.Drawing.Size(65, 12)
+        Me.Label1.Location = New System.Drawing.Point(14, 55)
+        Me.Label1.Size = New System.Drawing.Size(65, 15)
         Me.TextBox3.Location = New System.Drawing.Point(85, 53)
         Me.TextBox3.Size = New System.Drawing.Size(80, 21)
-        Me.Label3.Location = New System.Drawing.Point(171, 57)
-        Me.Label3.Size = New System.Drawing.Size(58, 12)
+        Me.Label3.Location = New System.Drawing.Point(171, 55)
+        Me.Label3.Size = New System.Drawing.Size(58, 15)
         Me.TextBox4.Location = New System.Drawing.Point(235, 53)
         Me.TextBox4.Size = New System.Drawing.Size(80, 21)
-        Me.Label6.Location = New System.Drawing.Point(321, 57)
-        Me.Label6.Size = New System.Drawing.Size(58, 12)
+        Me.Label6.Location = New System.Drawing.Point(321, 55)
+        Me.Label6.Size = New System.Drawing.Size(58, 15)
         Me.TextBox5.Location = New System.Drawing.Point(385, 53)
         Me.TextBox5.Size = New System.Drawing.Size(66, 21)
         Me.Button1.Location = New System.Drawing.Point(470, 21)
@@ -187,6 +187,21 @@ Partial Class MainForm
         Me.Panel5.Controls.Add(Me.ProgressBar1)
         Me.Panel5.Controls.Add(Me.DataGridView1)
         Me.Panel5.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox3.Name = "TextBox3"
+        Me.TextBox4.Name = "TextBox4"
+        Me.TextBox5.Name = "TextBox5"
+        Me.ComboBox1.Name = "ComboBox1"
+        Me.Button1.Name = "Button1"
+        Me.Button2.Name = "Button2"
+        Me.Button3.Name = "Button3"
+        Me.Button4.Name = "Button4"
+        Me.Button5.Name = "Button5"
+        Me.Button6.Name = "Button6"
+        Me.Button7.Name = "Button7"
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.ListView1.Name = "ListView1"
         Me.ClientSize = New System.Drawing.Size(1030, 569)
         Me.Controls.Add(Me.Panel5)
         Me.Controls.Add(Me.Panel3)
