@@ -2,29 +2,24 @@ Namespace App.Forms3
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents BackgroundWorker4 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents Panel5 As System.Windows.Forms.Panel
-    Friend WithEvents MyProgress1 As Utilities2.ProgressIndicator
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 
     Private Sub HandleFormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
         ' Clears the flag on the shell form behind the main form, so that form no longer counts
         ' this view as created once it closes.
-        CType(CType(GetBillingRecord(GetNameSource()), App.Ui.MainForm)._sourceItem, PanelShell.MainForm)._fifthViewCreated = False
+        CType(GetBillingRecord(GetNameSource()), App.Ui.MainForm)._sourceItem._fifthViewCreated = False
         ' A new delegate over the same method and the same form instance compares equal to the one
         ' built on load, so these calls act on the same handler registrations as the load step.
-        ApplyTrackerEvent(Application2.AppState.Events, New Events.EventHub.ProgressHandler(AddressOf HandleProgressChanged))
-        ApplyTrackerItem(Application2.AppState.Events, New Events.EventHub.StringEventHandler(AddressOf HandleStatusText))
+        ReleaseTrackerEvent(Application2.AppState.Events, New Events.EventHub.ProgressHandler(AddressOf HandleProgressChanged))
+        RemoveTrackerItem(Application2.AppState.Events, New Events.EventHub.StringEventHandler(AddressOf HandleStatusText))
     End Sub
 
     Private Sub HandleFormLoad(sender As Object, e As System.EventArgs)
         Dim notBusy As Boolean
         ' Registration happens before the worker starts, so progress and status events raised by
         ' the job's first run reach this form's handlers.
-        ReleaseTrackerEvent(Application2.AppState.Events, New Events.EventHub.ProgressHandler(AddressOf HandleProgressChanged))
+        ApplyTrackerEvent(Application2.AppState.Events, New Events.EventHub.ProgressHandler(AddressOf HandleProgressChanged))
         InvokeReload(Me)
-        RemoveTrackerItem(Application2.AppState.Events, New Events.EventHub.StringEventHandler(AddressOf HandleStatusText))
+        ApplyTrackerItem(Application2.AppState.Events, New Events.EventHub.StringEventHandler(AddressOf HandleStatusText))
         InvokeRefresh(Me)
         ' Ties the progress indicator to Panel5 before any progress events can arrive.
         ApplyStatusValue(GetProgressBar(Me), GetPanel5(Me))

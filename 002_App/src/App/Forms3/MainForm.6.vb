@@ -4,7 +4,6 @@ Imports App.Dialogs3
 Imports Application2
 Imports Controls
 Imports DataExport2
-Imports Prompts
 Imports Startup2
 
 Namespace App.Forms3
@@ -43,7 +42,7 @@ Namespace App.Forms3
         End Sub
 
         Private Sub OnImportClick(sender As Object, e As EventArgs)
-            Dim progress As New ProgressDialog()
+            Dim progress As New DataEntryForms.EntryForm()
             Dim confirmed As Boolean = ShowFormDialog(progress) = DialogResult.OK
             If Not confirmed Then
                 Return
@@ -320,6 +319,356 @@ Namespace App.Forms3
 
         Friend Shared Sub InitializeApplication()
             Bootstrapper.Initialize()
+        End Sub
+
+        Friend Shared Sub RunFormSetup(f As MainForm)
+            f.InitializeComponent()
+        End Sub
+        Friend Shared Sub CallPostSetup(f As MainForm)
+            InitializeApplication()
+        End Sub
+        Friend Shared Function GetResourceObject(id As Integer) As Object
+            Return Localization3.ResourceLookup.GetString(id)
+        End Function
+        Friend Shared Function GetNameSource() As Object
+            Return Application.OpenForms
+        End Function
+        Friend Shared Function GetBillingRecord(forms As Object) As Object
+            Return CType(forms, FormCollection).OfType(Of App.Ui.MainForm)().FirstOrDefault()
+        End Function
+        Friend Shared Sub ApplyTrackerEvent(hub As Object, handler As Object)
+            CType(hub, Global.Events.EventHub).emn(CType(handler, Global.Events.EventHub.ProgressHandler))
+        End Sub
+        Friend Shared Sub ApplyTrackerItem(hub As Object, handler As Object)
+            CType(hub, Global.Events.EventHub).emk(CType(handler, Global.Events.EventHub.StringEventHandler))
+        End Sub
+        Friend Shared Sub ReleaseTrackerEvent(hub As Object, handler As Object)
+            CType(hub, Global.Events.EventHub).emo(CType(handler, Global.Events.EventHub.ProgressHandler))
+        End Sub
+        Friend Shared Sub RemoveTrackerItem(hub As Object, handler As Object)
+            CType(hub, Global.Events.EventHub).eml(CType(handler, Global.Events.EventHub.StringEventHandler))
+        End Sub
+        Friend Shared Sub InvokeReload(f As MainForm)
+            f.Refresh()
+        End Sub
+        Friend Shared Sub InvokeRefresh(f As MainForm)
+            f.Invalidate()
+        End Sub
+        Friend Shared Function GetFormState(f As MainForm) As System.ComponentModel.BackgroundWorker
+            Return f._backgroundWorker1
+        End Function
+        Friend Shared Function GetPendingRecordSet(f As MainForm) As System.ComponentModel.BackgroundWorker
+            Return f._secondBackgroundWorker
+        End Function
+        Friend Shared Function GetActiveRecordSet(f As MainForm) As System.ComponentModel.BackgroundWorker
+            Return f._thirdBackgroundWorker
+        End Function
+        Friend Shared Function GetCachedDataView(f As MainForm) As System.ComponentModel.BackgroundWorker
+            Return f._backgroundWorker4
+        End Function
+        Friend Shared Function GetProgressBar(f As MainForm) As Utilities2.ProgressIndicator
+            Return f._myProgress1
+        End Function
+        Friend Shared Function GetPanel5(f As MainForm) As Panel
+            Return f._fifthPanel
+        End Function
+        Friend Shared Function GetDataGridView1(f As MainForm) As DataGridView
+            Return f._dataGridView
+        End Function
+        Friend Shared Function GetLabel4(f As MainForm) As Label
+            Return f._fourthLabel
+        End Function
+        Friend Shared Function GetListView1(f As MainForm) As ListView
+            Return f._listView
+        End Function
+        Friend Shared Function GetComboBox1(f As MainForm) As ComboBox
+            Return f._comboBox
+        End Function
+        Friend Shared Function GetTextBox1(f As MainForm) As TextBox
+            Return f._firstTextBox
+        End Function
+        Friend Shared Function GetTextBox2(f As MainForm) As TextBox
+            Return f._secondTextBox
+        End Function
+        Friend Shared Function GetTextBox3(f As MainForm) As TextBox
+            Return f._thirdTextBox
+        End Function
+        Friend Shared Function GetTextBox4(f As MainForm) As TextBox
+            Return f._fourthTextBox
+        End Function
+        Friend Shared Function GetTextBox5(f As MainForm) As TextBox
+            Return f._fifthTextBox
+        End Function
+        Friend Shared Function GetTextBox6(f As MainForm) As TextBox
+            Return f._sixthTextBox
+        End Function
+        Friend Shared Function GetTextBox7(f As MainForm) As TextBox
+            Return f._seventhTextBox
+        End Function
+        Friend Shared Function GetTextBox8(f As MainForm) As TextBox
+            Return f._eighthTextBox
+        End Function
+        Friend Shared Sub ApplyStatusValue(progress As Utilities2.ProgressIndicator, host As Control)
+            progress.InitProgress(host.FindForm())
+        End Sub
+        Friend Shared Sub SetReportedValue(progress As Utilities2.ProgressIndicator, value As Long)
+            progress.Value = value
+        End Sub
+        Friend Shared Sub ReportErrorText(progress As Utilities2.ProgressIndicator, text As Object)
+            progress.Text = CStr(text)
+        End Sub
+        Friend Shared Sub ApplyStatusReset(progress As Utilities2.ProgressIndicator)
+            progress.Refresh()
+        End Sub
+        Friend Shared Sub SetVisible(c As Control, value As Boolean)
+            c.Visible = value
+        End Sub
+        Friend Shared Function GetRowsSnapshot(f As MainForm) As InitState
+            Return f.ReadRecord()
+        End Function
+        Friend Shared Sub ForwardAction(f As MainForm, record As InitState)
+            f.WriteRecord(record)
+        End Sub
+        Friend Shared Function CanProceed(f As MainForm) As Boolean
+            Return f.ValidateConnection()
+        End Function
+        Friend Shared Sub RunQuery(f As MainForm)
+            f.LoadRecords()
+        End Sub
+        Private Sub OnTableRowChanged(sender As Object, e As EventArgs)
+            HandleLoad(CType(sender, DataTable), e)
+        End Sub
+        Private Sub OnTableRowDeleted(sender As Object, e As EventArgs)
+            HandleLoad(CType(sender, DataTable), e)
+        End Sub
+        Private Sub FetchList(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+            Dim rows(0) As String
+            _hasMore = DataAccess5.DatabaseHelper.FillStringRows(rows)
+            _lastState = rows
+        End Sub
+        Private Sub FetchSearchList(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+            Dim rows(0) As String
+            _hasMore = DataAccess5.DatabaseHelper.ExecuteQueryIntoArray(rows, GetTextBox2(Me).Text)
+            _lastState = rows
+        End Sub
+        Friend Shared Function ConvertObjectValue(key As Object) As DataTable
+            Return DataAccess5.DatabaseHelper.GetDataTable(key)
+        End Function
+        Friend Shared Function NormalizeObjectValue(text As Object) As DataTable
+            Return DataAccess5.DatabaseHelper.LoadDataTable(text)
+        End Function
+        Friend Shared Function IsLongValueValid(id As Long) As Boolean
+            Return DataAccess5.DatabaseHelper.HasRecordForId(id)
+        End Function
+        Friend Shared Function IsObjectValueValid(record As InitState) As Boolean
+            Return DataAccess5.DatabaseHelper.UpdateRecord(record)
+        End Function
+        Friend Shared Function CompareObjectValues(label As Object, title As Object) As Boolean
+            Return DataAccess5.DatabaseHelper.SaveRecordText(label, title)
+        End Function
+        Friend Shared Function IsValueEmpty(record As InitState) As Boolean
+            Return DataAccess5.DatabaseHelper.InsertRecord(record)
+        End Function
+        Friend Shared Function IsShortValue(record As InitState) As Boolean
+            Return DataAccess5.DatabaseHelper.SaveRecordWithParameters(record)
+        End Function
+        Friend Shared Function AreValuesEqual(label As Object, title As Object) As Boolean
+            Return DataAccess5.DatabaseHelper.RunStoredQuery(label, title)
+        End Function
+        Friend Shared Function IsBlankValue(label As Object) As Boolean
+            Return DataAccess5.DatabaseHelper.RunCommand(label)
+        End Function
+        Friend Shared Function IsFlagged(label As Object) As Boolean
+            Return DataAccess5.DatabaseHelper.CheckRecord(label)
+        End Function
+        Friend Shared Function ValidatePair(grid As DataGridView, path As String) As Boolean
+            Return ExportHelper.LoadExcelIntoGrid(grid, path)
+        End Function
+        Friend Shared Function IsDigitChar(c As Char) As Boolean
+            Return Char.IsDigit(c)
+        End Function
+        Friend Shared Function GetPressedKeyChar(e As KeyPressEventArgs) As Char
+            Return e.KeyChar
+        End Function
+        Friend Shared Sub SetKeyHandled(e As KeyPressEventArgs, value As Boolean)
+            e.Handled = value
+        End Sub
+        Friend Shared Function CharToText(c As Char) As String
+            Return CStr(c)
+        End Function
+        Friend Shared Function CompareTextValues(a As Object, b As Object, textCompare As Boolean) As Integer
+            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(a), CStr(b), textCompare)
+        End Function
+        Friend Shared Function FindTextPosition(text As Object, part As Object, method As CompareMethod) As Integer
+            Return InStr(CStr(text), CStr(part), method)
+        End Function
+        Friend Shared Function GetTextLength(text As Object) As Integer
+            Return Len(CStr(text))
+        End Function
+        Friend Shared Function GetTextBoxText(box As Control) As String
+            Return box.Text
+        End Function
+        Friend Shared Sub SetTextBoxText(box As Control, text As Object)
+            box.Text = CStr(text)
+        End Sub
+        Friend Shared Function GetComboBoxText(box As ComboBox) As String
+            Return box.Text
+        End Function
+        Friend Shared Sub SetComboBoxText(box As ComboBox, text As Object)
+            box.Text = CStr(text)
+        End Sub
+        Friend Shared Function ParseNumericText(text As Object) As Double
+            Return Val(text)
+        End Function
+        Friend Shared Function ParseObjectNumber(value As Object) As Double
+            Return Val(value)
+        End Function
+        Friend Shared Function DoubleToText(value As Double) As String
+            Return CStr(value)
+        End Function
+        Friend Shared Function IntToText(value As Integer) As String
+            Return CStr(value)
+        End Function
+        Friend Shared Function ObjectToText(value As Object) As String
+            Return CStr(value)
+        End Function
+        Friend Shared Function ToLongValue(value As Object) As Long
+            Return CLng(value)
+        End Function
+        Friend Shared Function TrimText(text As Object) As String
+            Return Trim(CStr(text))
+        End Function
+        Friend Shared Function ConcatStrings(a As Object, b As Object, c As Object) As String
+            Return CStr(a) & CStr(b) & CStr(c)
+        End Function
+        Friend Shared Function JoinFourStrings(a As Object, b As Object, c As Object, d As Object) As String
+            Return CStr(a) & CStr(b) & CStr(c) & CStr(d)
+        End Function
+        Friend Shared Sub SetGridDataSource(grid As DataGridView, table As Object)
+            grid.DataSource = table
+        End Sub
+        Friend Shared Sub SetLabelText(l As Label, text As String)
+            l.Text = text
+        End Sub
+        Friend Shared Function GetGridRowCount(grid As DataGridView) As Integer
+            Return grid.RowCount
+        End Function
+        Friend Shared Function GetListItems(list As ListView) As ListView.ListViewItemCollection
+            Return list.Items
+        End Function
+        Friend Shared Sub ClearListItems(items As ListView.ListViewItemCollection)
+            items.Clear()
+        End Sub
+        Friend Shared Sub AddListViewItem(items As ListView.ListViewItemCollection, item As ListViewItem)
+            items.Add(item)
+        End Sub
+        Friend Shared Function GetArrayUpperBound(values As Object, rank As Integer) As Integer
+            Return UBound(CType(values, Array), rank)
+        End Function
+        Friend Shared Function GetSelectedListItems(list As ListView) As ListView.SelectedListViewItemCollection
+            Return list.SelectedItems
+        End Function
+        Friend Shared Function GetSelectedItemCount(items As ListView.SelectedListViewItemCollection) As Integer
+            Return items.Count
+        End Function
+        Friend Shared Function GetSelectedListItem(items As ListView.SelectedListViewItemCollection, index As Integer) As ListViewItem
+            Return items(index)
+        End Function
+        Friend Shared Function GetListItemSubItems(item As ListViewItem) As ListViewItem.ListViewSubItemCollection
+            Return item.SubItems
+        End Function
+        Friend Shared Function GetSubItemAt(items As ListViewItem.ListViewSubItemCollection, index As Integer) As ListViewItem.ListViewSubItem
+            Return items(index)
+        End Function
+        Friend Shared Function GetSubItemText(item As ListViewItem.ListViewSubItem) As String
+            Return item.Text
+        End Function
+        Friend Shared Sub InvokeOnControl(c As Control, handler As [Delegate], args As Object())
+            c.Invoke(handler, args)
+        End Sub
+        Friend Shared Function ShowFormDialog(f As Form) As DialogResult
+            Return f.ShowDialog()
+        End Function
+        Friend Shared Function ShowDialogBox(d As CommonDialog) As DialogResult
+            Return d.ShowDialog()
+        End Function
+        Friend Shared Sub SetWorkerReportsProgress(w As System.ComponentModel.BackgroundWorker, value As Boolean)
+            w.WorkerReportsProgress = value
+        End Sub
+        Friend Shared Sub SetWorkerSupportsCancellation(w As System.ComponentModel.BackgroundWorker, value As Boolean)
+            w.WorkerSupportsCancellation = value
+        End Sub
+        Friend Shared Function IsWorkerBusy(w As System.ComponentModel.BackgroundWorker) As Boolean
+            Return w.IsBusy
+        End Function
+        Friend Shared Sub StartWorkerAsync(w As System.ComponentModel.BackgroundWorker)
+            w.RunWorkerAsync()
+        End Sub
+        Friend Shared Sub ProcessPendingEvents()
+            Application.DoEvents()
+        End Sub
+        Friend Shared Sub FocusControl(c As Control)
+            c.Focus()
+        End Sub
+        Friend Shared Sub SetFileFilter(d As FileDialog, filter As Object)
+            d.Filter = CStr(filter)
+        End Sub
+        Friend Shared Sub SetFilterIndex(d As FileDialog, index As Integer)
+            d.FilterIndex = index
+        End Sub
+        Friend Shared Sub SetRestoreDirectory(d As FileDialog, value As Boolean)
+            d.RestoreDirectory = value
+        End Sub
+        Friend Shared Function GetFileName(d As FileDialog) As String
+            Return d.FileName
+        End Function
+        Friend Shared Function GetColumns(grid As DataGridView) As DataGridViewColumnCollection
+            Return grid.Columns
+        End Function
+        Friend Shared Function GetColumnAt(columns As DataGridViewColumnCollection, index As Integer) As DataGridViewColumn
+            Return columns(index)
+        End Function
+        Friend Shared Function GetHeaderText(column As DataGridViewColumn) As String
+            Return column.HeaderText
+        End Function
+        Friend Shared Function GetGridRows(grid As DataGridView) As DataGridViewRowCollection
+            Return grid.Rows
+        End Function
+        Friend Shared Function GetGridRowAt(rows As DataGridViewRowCollection, index As Integer) As DataGridViewRow
+            Return rows(index)
+        End Function
+        Friend Shared Function GetRowCells(row As DataGridViewRow) As DataGridViewCellCollection
+            Return row.Cells
+        End Function
+        Friend Shared Function GetCellAt(cells As DataGridViewCellCollection, index As Integer) As DataGridViewCell
+            Return cells(index)
+        End Function
+        Friend Shared Function GetCellValue(cell As DataGridViewCell) As Object
+            Return cell.Value
+        End Function
+        Friend Shared Sub SetCellValue(cell As DataGridViewCell, value As Object)
+            cell.Value = value
+        End Sub
+        Friend Shared Function GetCurrentGridCell(grid As DataGridView) As DataGridViewCell
+            Return grid.CurrentCell
+        End Function
+        Friend Shared Function GetCellRowIndex(cell As DataGridViewCell) As Integer
+            Return cell.RowIndex
+        End Function
+        Friend Shared Function GetDragData(e As DragEventArgs) As IDataObject
+            Return e.Data
+        End Function
+        Friend Shared Function HasDataFormat(data As IDataObject, format As String) As Boolean
+            Return data.GetDataPresent(format)
+        End Function
+        Friend Shared Function GetDataOfFormat(data As IDataObject, format As String, autoConvert As Boolean) As Object
+            Return data.GetData(format, autoConvert)
+        End Function
+        Friend Shared Sub SetDragEffect(e As DragEventArgs, effect As DragDropEffects)
+            e.Effect = effect
+        End Sub
+        Friend Shared Sub SendKeystrokes(keys As Object)
+            SendKeys.Send(CStr(keys))
         End Sub
     End Class
 End Namespace

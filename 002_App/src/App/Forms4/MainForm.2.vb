@@ -2,16 +2,9 @@ Namespace App.Forms4
     Partial Friend Class MainForm
         Inherits System.Windows.Forms.Form
 
-        Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
-        Friend WithEvents 删除ToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
-        Friend WithEvents ColumnHeader1 As ColumnHeader
-        Friend WithEvents ListView1 As ListView
-        Friend WithEvents Panel1 As Panel
-        Friend WithEvents MyProgress1 As Utilities2.ProgressIndicator
 
         Private Overloads Sub OnFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
-            CType(CType(GetBillingModule(GetDataSource()), App.Ui.MainForm)._sourceItem, PanelShell.MainForm)._sixthViewCreated = False
+            CType(GetBillingModule(GetDataSource()), App.Ui.MainForm)._sourceItem._sixthViewCreated = False
             ForwardAddItem(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf RefreshOnProgress))
             ForwardRemoveItem(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf ShowStatusMessage))
         End Sub

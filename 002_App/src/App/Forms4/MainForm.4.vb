@@ -307,5 +307,282 @@ Namespace App.Forms4
         Friend Shared Sub AddFormClosingHandler(target As Object, handler As Object)
             AddHandler DirectCast(target, Form).FormClosing, DirectCast(handler, FormClosingEventHandler)
         End Sub
+        Friend Shared Function LookupObject(id As Integer) As Object
+            Return Localization3.ResourceLookup.GetString(id)
+        End Function
+        Friend Shared Function GetDataSource() As Object
+            Return Application.OpenForms
+        End Function
+        Friend Shared Function GetBillingModule(forms As Object) As Object
+            Return CType(forms, FormCollection).OfType(Of App.Ui.MainForm)().FirstOrDefault()
+        End Function
+        Friend Shared Sub ForwardUpdateItem(hub As Object, handler As Object)
+            CType(hub, Global.Events.EventHub).emn(CType(handler, Global.Events.EventHub.ProgressHandler))
+        End Sub
+        Friend Shared Sub ForwardDeleteItem(hub As Object, handler As Object)
+            CType(hub, Global.Events.EventHub).emk(CType(handler, Global.Events.EventHub.StringEventHandler))
+        End Sub
+        Friend Shared Sub ForwardAddItem(hub As Object, handler As Object)
+            CType(hub, Global.Events.EventHub).emo(CType(handler, Global.Events.EventHub.ProgressHandler))
+        End Sub
+        Friend Shared Sub ForwardRemoveItem(hub As Object, handler As Object)
+            CType(hub, Global.Events.EventHub).eml(CType(handler, Global.Events.EventHub.StringEventHandler))
+        End Sub
+        Friend Shared Sub InvokeRefreshView(f As MainForm)
+            f.Refresh()
+        End Sub
+        Friend Shared Sub InvokeResetView(f As MainForm)
+            f.Invalidate()
+        End Sub
+        Friend Shared Function LoadAuxData(f As MainForm) As System.ComponentModel.BackgroundWorker
+            Return f.BackgroundWorker1
+        End Function
+        Friend Shared Function GetSummaryItems(f As MainForm) As System.ComponentModel.BackgroundWorker
+            Return f.BackgroundWorker2
+        End Function
+        Friend Shared Function GetDetailSource(f As MainForm) As System.ComponentModel.BackgroundWorker
+            Return f.BackgroundWorker3
+        End Function
+        Friend Shared Function GetUserState(f As MainForm) As System.ComponentModel.BackgroundWorker
+            Return f.BackgroundWorker4
+        End Function
+        Friend Shared Function ReadDataGrid(f As MainForm) As DataGridView
+            Return f.DataGridView1
+        End Function
+        Friend Shared Function ReadLabelFour(f As MainForm) As Label
+            Return f.Label4
+        End Function
+        Friend Shared Function ReadProgress(f As MainForm) As Utilities2.ProgressIndicator
+            Return f.ProgressIndicator1
+        End Function
+        Friend Shared Function ReadPanelFive(f As MainForm) As Panel
+            Return f.Panel5
+        End Function
+        Friend Shared Function GetListView1(f As MainForm) As ListView
+            Return f.ListView1
+        End Function
+        Friend Shared Function ReadTextBoxOne(f As MainForm) As TextBox
+            Return f.TextBox1
+        End Function
+        Friend Shared Function GetTextBox2(f As MainForm) As TextBox
+            Return f.TextBox2
+        End Function
+        Friend Shared Function GetTextBox3(f As MainForm) As TextBox
+            Return f.TextBox3
+        End Function
+        Friend Shared Function GetTextBox4(f As MainForm) As TextBox
+            Return f.TextBox4
+        End Function
+        Friend Shared Function GetTextBox5(f As MainForm) As TextBox
+            Return f.TextBox5
+        End Function
+        Friend Shared Function ReadTextBoxSix(f As MainForm) As ComboBox
+            Return f.ComboBox2
+        End Function
+        Friend Shared Function ReadTextBoxSeven(f As MainForm) As TextBox
+            Return f.TextBox7
+        End Function
+        Friend Shared Function ReadTextBoxEight(f As MainForm) As TextBox
+            Return f.TextBox8
+        End Function
+        Friend Shared Function ReadTextBoxNine(f As MainForm) As TextBox
+            Return f.TextBox9
+        End Function
+        Friend Shared Function ReadComboBox(f As MainForm) As ComboBox
+            Return f.ComboBox1
+        End Function
+        Friend Shared Sub SetSessionValue(progress As Utilities2.ProgressIndicator, host As Control)
+            progress.InitProgress(host.FindForm())
+        End Sub
+        Friend Shared Sub SetSessionLimit(progress As Utilities2.ProgressIndicator, value As Long)
+            progress.Value = value
+        End Sub
+        Friend Shared Sub SetSessionName(progress As Utilities2.ProgressIndicator, text As Object)
+            progress.ProgressText = CStr(text)
+        End Sub
+        Friend Shared Sub SetSessionPath(progress As Utilities2.ProgressIndicator, text As Object)
+            progress.Text = CStr(text)
+        End Sub
+        Friend Shared Sub ForwardSessionReset(progress As Utilities2.ProgressIndicator)
+            progress.Refresh()
+        End Sub
+        Friend Shared Function GetCaptionGradientColor() As System.Drawing.Color
+            Return System.Drawing.SystemColors.GradientActiveCaption
+        End Function
+        Friend Shared Function GetDefaultHighlightColor() As System.Drawing.Color
+            Return System.Drawing.SystemColors.Highlight
+        End Function
+        Friend Shared Function GetComputedTotal(f As MainForm) As cq.DetailInfo
+            Return f.BuildItemRecord()
+        End Function
+        Friend Shared Sub ProcessRecord(f As MainForm, k As cq.DetailInfo)
+            f.FillControlsFromRecord(k)
+        End Sub
+        Friend Shared Function IsReady(f As MainForm) As Boolean
+            Return f.ValidateInputs()
+        End Function
+        Friend Shared Sub RefreshState(f As MainForm)
+            f.ReadRecordFromForm()
+        End Sub
+        Private Sub HandleTableChanged(sender As Object, e As EventArgs)
+            ShowResults(ConvertAmount(sender), e)
+        End Sub
+        Private Sub HandleTableRowChanged(sender As Object, e As EventArgs)
+            ShowResults(CType(sender, DataTable), e)
+        End Sub
+        Private Sub FetchList(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+            Dim rows(0) As String
+            _hasMore = DataAccess7.DatabaseHelper.ReadStringColumn(rows)
+            _pendingState = rows
+        End Sub
+        Private Sub FetchSummary(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+            Dim rows(0) As String
+            _hasMore = DataAccess7.DatabaseHelper.ReadStringColumnWithArg(rows, GetTextBox2(Me).Text)
+            _pendingState = rows
+        End Sub
+        Friend Shared Function ConvertAmount(key As Object) As DataTable
+            Return DataAccess7.DatabaseHelper.GetDataTable(key)
+        End Function
+        Friend Shared Function IsValidLong(id As Long) As Boolean
+            Return DataAccess7.DatabaseHelper.HasRecordForId(id)
+        End Function
+        Friend Shared Function IsValidValue(k As cq.DetailInfo) As Boolean
+            Return DataAccess7.DatabaseHelper.UpdateEntityRecord(k)
+        End Function
+        Friend Shared Function IsWithinRange(name As String, category As String, low As Double, high As Double) As Boolean
+            Return DataAccess7.DatabaseHelper.SaveRecordWithRange(name, category, low, high)
+        End Function
+        Friend Shared Function IsEmptyValue(k As cq.DetailInfo) As Boolean
+            Return DataAccess7.DatabaseHelper.InsertEntityRecord(k)
+        End Function
+        Friend Shared Function IsEqualValue(name As String, category As String) As Boolean
+            Return DataAccess7.DatabaseHelper.SaveRecord(name, category)
+        End Function
+        Friend Shared Function IsLessValue(name As String, category As String) As Boolean
+            Return DataAccess7.DatabaseHelper.RunNamedQuery(name, category)
+        End Function
+        Friend Shared Function CanProcessValue(name As String) As Boolean
+            Return DataAccess7.DatabaseHelper.RemoveRecord(name)
+        End Function
+        Friend Shared Function IsValidEntry(k As cq.DetailInfo) As Boolean
+            Return DataAccess7.DatabaseHelper.SaveEntityRecord(k)
+        End Function
+        Friend Shared Function IsPlaceholder(name As String) As Boolean
+            Return DataAccess7.DatabaseHelper.CheckRecordExists(name)
+        End Function
+        Friend Shared Function CompareValues(grid As DataGridView, path As String) As Boolean
+            Return ExportHelper.LoadExcelIntoGrid(grid, path)
+        End Function
+        Friend Shared Function GetSelectedItems(list As ListView) As ListView.SelectedListViewItemCollection
+            Return list.SelectedItems
+        End Function
+        Friend Shared Function GetSelectedCount(items As ListView.SelectedListViewItemCollection) As Integer
+            Return items.Count
+        End Function
+        Friend Shared Function GetSelectedItemAt(items As ListView.SelectedListViewItemCollection, index As Integer) As ListViewItem
+            Return items(index)
+        End Function
+        Friend Shared Function GetSubItems(item As ListViewItem) As ListViewItem.ListViewSubItemCollection
+            Return item.SubItems
+        End Function
+        Friend Shared Function GetSubItemAt(items As ListViewItem.ListViewSubItemCollection, index As Integer) As ListViewItem.ListViewSubItem
+            Return items(index)
+        End Function
+        Friend Shared Function GetSubItemText(item As ListViewItem.ListViewSubItem) As String
+            Return item.Text
+        End Function
+        Friend Shared Function JoinThreeStrings(a As Object, b As Object, c As Object) As String
+            Return CStr(a) & CStr(b) & CStr(c)
+        End Function
+        Friend Shared Function ConcatFourStrings(a As Object, b As Object, c As Object, d As Object) As String
+            Return CStr(a) & CStr(b) & CStr(c) & CStr(d)
+        End Function
+        Friend Shared Function ShowFormDialog(f As Form) As DialogResult
+            Return f.ShowDialog()
+        End Function
+        Friend Shared Function ShowFileDialog(d As OpenFileDialog) As DialogResult
+            Return d.ShowDialog()
+        End Function
+        Friend Shared Sub SetWorkerReportsProgress(w As System.ComponentModel.BackgroundWorker, value As Boolean)
+            w.WorkerReportsProgress = value
+        End Sub
+        Friend Shared Sub SetWorkerSupportsCancellation(w As System.ComponentModel.BackgroundWorker, value As Boolean)
+            w.WorkerSupportsCancellation = value
+        End Sub
+        Friend Shared Function IsWorkerBusy(w As System.ComponentModel.BackgroundWorker) As Boolean
+            Return w.IsBusy
+        End Function
+        Friend Shared Sub StartWorker(w As System.ComponentModel.BackgroundWorker)
+            w.RunWorkerAsync()
+        End Sub
+        Friend Shared Sub SetControlVisible(c As Control, value As Boolean)
+            c.Visible = value
+        End Sub
+        Friend Shared Sub ProcessPendingEvents()
+            Application.DoEvents()
+        End Sub
+        Friend Shared Sub FocusControl(c As Control)
+            c.Focus()
+        End Sub
+        Friend Shared Sub SetFileFilter(d As FileDialog, filter As Object)
+            d.Filter = CStr(filter)
+        End Sub
+        Friend Shared Sub SetFilterIndex(d As FileDialog, index As Integer)
+            d.FilterIndex = index
+        End Sub
+        Friend Shared Sub SetRestoreDirectory(d As FileDialog, value As Boolean)
+            d.RestoreDirectory = value
+        End Sub
+        Friend Shared Function GetFileName(d As FileDialog) As String
+            Return d.FileName
+        End Function
+        Friend Shared Sub SetLabelText(l As Label, text As String)
+            l.Text = text
+        End Sub
+        Friend Shared Function ConvertIntToString(value As Integer) As String
+            Return CStr(value)
+        End Function
+        Friend Shared Function GetRowCount(grid As DataGridView) As Integer
+            Return grid.RowCount
+        End Function
+        Friend Shared Function CompareStrings(a As Object, b As Object, textCompare As Boolean) As Integer
+            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(a), CStr(b), textCompare)
+        End Function
+        Friend Shared Function GetColumns(grid As DataGridView) As DataGridViewColumnCollection
+            Return grid.Columns
+        End Function
+        Friend Shared Function GetColumnAt(columns As DataGridViewColumnCollection, index As Integer) As DataGridViewColumn
+            Return columns(index)
+        End Function
+        Friend Shared Function GetHeaderText(column As DataGridViewColumn) As String
+            Return column.HeaderText
+        End Function
+        Friend Shared Function GetGridRows(grid As DataGridView) As DataGridViewRowCollection
+            Return grid.Rows
+        End Function
+        Friend Shared Function GetRowAt(rows As DataGridViewRowCollection, index As Integer) As DataGridViewRow
+            Return rows(index)
+        End Function
+        Friend Shared Function GetCells(row As DataGridViewRow) As DataGridViewCellCollection
+            Return row.Cells
+        End Function
+        Friend Shared Function GetCellAt(cells As DataGridViewCellCollection, index As Integer) As DataGridViewCell
+            Return cells(index)
+        End Function
+        Friend Shared Function GetCellValue(cell As DataGridViewCell) As Object
+            Return cell.Value
+        End Function
+        Friend Shared Sub SetCellValue(cell As DataGridViewCell, value As Object)
+            cell.Value = value
+        End Sub
+        Friend Shared Function ConvertToText(value As Object) As String
+            Return CStr(value)
+        End Function
+        Friend Shared Function ConvertToDouble(value As Object) As Double
+            Return Val(value)
+        End Function
+        Friend Shared Sub SendKeystrokes(keys As Object)
+            SendKeys.Send(CStr(keys))
+        End Sub
     End Class
 End Namespace

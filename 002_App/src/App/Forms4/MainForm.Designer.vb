@@ -542,6 +542,40 @@ Namespace App.Forms4
             Me.Controls.Add(Me.Panel1)
             Me.Name = CStr(LookupObject(50038))
             Me.Text = CStr(LookupObject(50038))
+            AddHandler Me.Load, AddressOf Me.OnFormLoad
+            AddHandler Me.FormClosing, AddressOf Me.OnFormClosing
+            AddHandler Me.BackgroundWorker1.DoWork, AddressOf Me.FetchList
+            AddHandler Me.BackgroundWorker1.RunWorkerCompleted, AddressOf Me.OnRowsFilled
+            AddHandler Me.BackgroundWorker2.DoWork, AddressOf Me.FetchSummary
+            AddHandler Me.BackgroundWorker2.RunWorkerCompleted, AddressOf Me.OnRowsLoaded
+            AddHandler Me.BackgroundWorker3.DoWork, AddressOf Me.PrepareWork
+            AddHandler Me.BackgroundWorker3.RunWorkerCompleted, AddressOf Me.LockControlOnWork
+            AddHandler Me.BackgroundWorker4.DoWork, AddressOf Me.BindLoadedHandler
+            AddHandler Me.BackgroundWorker4.RunWorkerCompleted, AddressOf Me.UnlockControlOnDone
+            AddHandler Me.TextBox2.KeyPress, AddressOf Me.HandleKeyPress
+            AddHandler Me.ListView1.MouseClick, AddressOf Me.OnItemMouseSelect
+            AddHandler Me.ListDeleteToolStripMenuItem.Click, AddressOf Me.HandleLoadClick
+            AddHandler Me.DataGridView1.MouseDoubleClick, AddressOf Me.ReadRowIntoRecord
+            AddHandler Me.DataGridView1.DragEnter, AddressOf Me.HandleDragEnter
+            AddHandler Me.DataGridView1.DragDrop, AddressOf Me.HandleDragDrop
+            AddHandler Me.TextBox8.KeyPress, AddressOf Me.FilterDigitsKeyPress
+            AddHandler Me.TextBox7.KeyPress, AddressOf Me.FilterSearchKeyPress
+            AddHandler Me.TextBox9.KeyPress, AddressOf Me.FilterNameKeyPress
+            AddHandler Me.TextBox5.KeyPress, AddressOf Me.FilterPathKeyPress
+            AddHandler Me.TextBox4.KeyPress, AddressOf Me.FilterNumberKeyPress
+            AddHandler Me.TextBox3.KeyPress, AddressOf Me.FilterInputKeyPress
+            AddHandler Me.Button5.Click, AddressOf Me.OnStateUpdate
+            AddHandler Me.Button3.Click, AddressOf Me.OnValidateAndSave
+            AddHandler Me.Button2.Click, AddressOf Me.OnDeleteClicked
+            AddHandler Me.Button4.Click, AddressOf Me.OnConfirmAction
+            AddHandler Me.Button1.Click, AddressOf Me.HandleSaveClick
+            AddHandler Me.Button6.Click, AddressOf Me.HandleBrowseClick
+            AddHandler Me.Button7.Click, AddressOf Me.CheckControlState
+            AddHandler Me.CutToolStripMenuItem.Click, AddressOf Me.ExecuteCommand1
+            AddHandler Me.CopyToolStripMenuItem.Click, AddressOf Me.ExecuteCommand2
+            AddHandler Me.PasteToolStripMenuItem.Click, AddressOf Me.ExecuteCommand3
+            AddHandler Me.SelectAllToolStripMenuItem.Click, AddressOf Me.ExecuteCommand4
+            AddHandler Me.DeleteToolStripMenuItem.Click, AddressOf Me.ExecuteCommand5
             CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
             Me.Panel5.ResumeLayout(False)
             Me.Panel3.ResumeLayout(False)
