@@ -1,5 +1,7 @@
 Imports MySql.Data.MySqlClient
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Points the program's connection holder at the MariaDB that .ci/run starts on this machine
 ''' (../shared/start-mariadb.sh; DB_NAME, DB_USER, DB_PASS as there), for tests of methods whose

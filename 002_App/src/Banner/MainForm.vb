@@ -11,7 +11,7 @@ Partial Class MainForm
     ''' Bound to StateChanged, not Click, despite the handler name.
     ''' </summary>
     Private Sub PngButtonLable1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PngButtonLable1.StateChanged
-        Dim f As New Global.av.HelpDialog
+        Dim f As New Global.App.Forms11.HelpDialog
         f.ShowDialog()
     End Sub
 

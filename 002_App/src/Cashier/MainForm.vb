@@ -72,11 +72,11 @@ Partial Class MainForm
         Dim reportForm As Reports2.ReportForm
         If SettingsLoaded = False Then
             reportForm = New Reports2.ReportForm
-            SettingsData = d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.AddPage(reportForm)
+            SettingsData = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(reportForm)
             ' Set only after AddPage returns, so if AddPage throws, the next click tries again.
             SettingsLoaded = True
         Else
-            d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(SettingsData, i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(SettingsData, i.DialogData))
         End If
     End Sub
 
@@ -85,17 +85,9 @@ Partial Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Same create-once pattern as LoadSettings, for the sales report page.
+    ''' The sales report page that this tile opened is not part of the program: the tile does nothing.
     ''' </summary>
     Public Sub SavePage()
-        Dim salesForm As SalesReports.SalesReportForm
-        If PageLoaded = False Then
-            salesForm = New SalesReports.SalesReportForm
-            PageData = d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.AddPage(salesForm)
-            PageLoaded = True
-        Else
-            d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(PageData, i.DialogData))
-        End If
     End Sub
 
     Private Sub PngButtonLable2_StateChanged(sender As Object, e As EventArgs) Handles PngButtonLable2.StateChanged

@@ -49,19 +49,19 @@ Partial Class ReportChartForm
     End Sub
 
     Private Sub PngButtonLableLong1_Click(sender As Object, e As EventArgs) Handles PngButtonLableLong1.Click
-        App.Ui.MainForm.ShowModuleA()
+        My.Forms.快递出账易综合版.ShowModuleA()
     End Sub
 
     Private Sub PngButtonLableLong2_Click(sender As Object, e As EventArgs) Handles PngButtonLableLong2.Click
-        App.Ui.MainForm.ShowModuleB()
+        My.Forms.快递出账易综合版.ShowModuleB()
     End Sub
 
     Private Sub PngButtonLableLong3_Click(sender As Object, e As EventArgs) Handles PngButtonLableLong3.Click
-        App.Ui.MainForm.ShowModuleC()
+        My.Forms.快递出账易综合版.ShowModuleC()
     End Sub
 
     Private Sub PngButtonLableLong5_Click(sender As Object, e As EventArgs) Handles PngButtonLableLong5.Click
-        App.Ui.MainForm.ShowModuleJ()
+        My.Forms.快递出账易综合版.ShowModuleJ()
     End Sub
 
     Private Sub Label_MouseEnter(sender As Object, e As EventArgs) Handles Label5.MouseEnter, Label11.MouseEnter, Label10.MouseEnter, Label9.MouseEnter, Label8.MouseEnter, Label6.MouseEnter, Label4.MouseEnter
@@ -75,11 +75,11 @@ Partial Class ReportChartForm
     End Sub
 
     Private Sub Label5_Click(sender As Object, e As EventArgs) Handles Label5.Click
-        App.Ui.MainForm.ShowModuleD()
+        My.Forms.快递出账易综合版.ShowModuleD()
     End Sub
 
     Private Sub Label4_Click(sender As Object, e As EventArgs) Handles Label4.Click
-        App.Ui.MainForm.ShowModuleE()
+        My.Forms.快递出账易综合版.ShowModuleE()
     End Sub
 
     Private Sub Label6_Click(sender As Object, e As EventArgs) Handles Label6.Click
@@ -88,19 +88,19 @@ Partial Class ReportChartForm
     End Sub
 
     Private Sub Label9_Click(sender As Object, e As EventArgs) Handles Label9.Click
-        App.Ui.MainForm.ShowModuleF()
+        My.Forms.快递出账易综合版.ShowModuleF()
     End Sub
 
     Private Sub Label8_Click(sender As Object, e As EventArgs) Handles Label8.Click
-        App.Ui.MainForm.ShowModuleG()
+        My.Forms.快递出账易综合版.ShowModuleG()
     End Sub
 
     Private Sub Label11_Click(sender As Object, e As EventArgs) Handles Label11.Click
-        App.Ui.MainForm.ShowModuleH()
+        My.Forms.快递出账易综合版.ShowModuleH()
     End Sub
 
     Private Sub Label10_Click(sender As Object, e As EventArgs) Handles Label10.Click
-        App.Ui.MainForm.ShowModuleI()
+        My.Forms.快递出账易综合版.ShowModuleI()
     End Sub
 
     Private Sub Worker_DoWork(sender As Object, e As DoWorkEventArgs) Handles Worker.DoWork

@@ -1,5 +1,5 @@
 Imports App.Workflow
-Imports DataExport
+Imports App.Export
 Imports Records
 
 Namespace DialogLauncher
@@ -104,10 +104,10 @@ Friend Class MainForm
     End Sub
 
     Public Sub ShowThirdDialog()
-        Dim form As Global.bg.ThirdDialogForm
+        Dim form As Global.App.Bindings.ThirdDialogForm
         If Not Me.ThirdDialogCreated Then
             '如果窗体不存在
-            form = New Global.bg.ThirdDialogForm()
+            form = New Global.App.Bindings.ThirdDialogForm()
             Me.ThirdDialog = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(form)
             Me.ThirdDialogCreated = True
         Else

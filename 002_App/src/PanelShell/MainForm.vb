@@ -106,14 +106,14 @@ Namespace PanelShell
                 view = New App.Forms5.MainForm()
                 ' What AddPage returns, not the new form itself, is kept. That stored value is what
                 ' SelectPage receives later.
-                Me._firstView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._firstView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 ' The flag is set only after AddPage returns. If that call throws, the flag stays
                 ' False and the next press tries to create the page again.
                 Me._firstViewCreated = True
             Else
                 ' A later press never builds a new page. It passes back the stored object, and the
                 ' DirectCast throws InvalidCastException if that object is not an i.DialogData.
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._firstView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._firstView, i.DialogData))
             End If
         End Sub
 
@@ -133,10 +133,10 @@ Namespace PanelShell
             Dim view As App.Forms6.MainForm
             If Not Me._secondViewCreated Then
                 view = New App.Forms6.MainForm()
-                Me._secondView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._secondView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._secondViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._secondView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._secondView, i.DialogData))
             End If
         End Sub
 
@@ -148,10 +148,10 @@ Namespace PanelShell
             Dim view As Views2.MainForm
             If Not Me._thirdViewCreated Then
                 view = New Views2.MainForm()
-                Me._thirdView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._thirdView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._thirdViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._thirdView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._thirdView, i.DialogData))
             End If
         End Sub
 
@@ -163,10 +163,10 @@ Namespace PanelShell
             Dim view As App2.MainForm
             If Not Me._fourthViewCreated Then
                 view = New App2.MainForm()
-                Me._fourthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._fourthView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._fourthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fourthView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fourthView, i.DialogData))
             End If
         End Sub
 
@@ -178,10 +178,10 @@ Namespace PanelShell
             Dim view As App.Forms3.MainForm
             If Not Me._fifthViewCreated Then
                 view = New App.Forms3.MainForm()
-                Me._fifthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._fifthView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._fifthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fifthView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fifthView, i.DialogData))
             End If
         End Sub
 
@@ -193,10 +193,10 @@ Namespace PanelShell
             Dim view As App.Forms4.MainForm
             If Not Me._sixthViewCreated Then
                 view = New App.Forms4.MainForm()
-                Me._sixthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._sixthView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._sixthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._sixthView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._sixthView, i.DialogData))
             End If
         End Sub
 
@@ -221,10 +221,10 @@ Namespace PanelShell
             Dim view As App.Forms5.MainForm
             If Not Me._firstViewCreated Then
                 view = New App.Forms5.MainForm()
-                Me._firstView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._firstView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._firstViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._firstView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._firstView, i.DialogData))
             End If
         End Sub
 
@@ -232,10 +232,10 @@ Namespace PanelShell
             Dim view As App.Forms6.MainForm
             If Not Me._secondViewCreated Then
                 view = New App.Forms6.MainForm()
-                Me._secondView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._secondView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._secondViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._secondView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._secondView, i.DialogData))
             End If
         End Sub
 
@@ -243,10 +243,10 @@ Namespace PanelShell
             Dim view As Views2.MainForm
             If Not Me._thirdViewCreated Then
                 view = New Views2.MainForm()
-                Me._thirdView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._thirdView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._thirdViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._thirdView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._thirdView, i.DialogData))
             End If
         End Sub
 
@@ -254,10 +254,10 @@ Namespace PanelShell
             Dim view As App2.MainForm
             If Not Me._fourthViewCreated Then
                 view = New App2.MainForm()
-                Me._fourthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._fourthView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._fourthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fourthView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fourthView, i.DialogData))
             End If
         End Sub
 
@@ -265,10 +265,10 @@ Namespace PanelShell
             Dim view As App.Forms3.MainForm
             If Not Me._fifthViewCreated Then
                 view = New App.Forms3.MainForm()
-                Me._fifthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._fifthView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._fifthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fifthView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._fifthView, i.DialogData))
             End If
         End Sub
 
@@ -276,10 +276,10 @@ Namespace PanelShell
             Dim view As App.Forms4.MainForm
             If Not Me._sixthViewCreated Then
                 view = New App.Forms4.MainForm()
-                Me._sixthView = d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(view)
+                Me._sixthView = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(view)
                 Me._sixthViewCreated = True
             Else
-                d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._sixthView, i.DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(DirectCast(Me._sixthView, i.DialogData))
             End If
         End Sub
 

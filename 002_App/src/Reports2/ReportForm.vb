@@ -32,7 +32,7 @@ Partial Class ReportForm
     ''' to, the closed form.
     ''' </summary>
     Private Sub ReportForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        CType(App.Ui.MainForm._extraValue, Cashier.MainForm).SettingsLoaded = False
+        CType(My.Forms.快递出账易综合版._extraValue, Cashier.MainForm).SettingsLoaded = False
         RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgress
         RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf OnMessage
     End Sub

@@ -1,6 +1,6 @@
 Namespace Screens
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class StartupForm
+Partial Class FirstRunForm
     Inherits App.Forms9.SkinForm
 
     <System.Diagnostics.DebuggerNonUserCode()> _

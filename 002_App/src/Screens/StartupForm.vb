@@ -3,15 +3,15 @@ Imports Microsoft.Win32
 Imports Localization3
 
 Namespace Screens
-Partial Class StartupForm
+Partial Class FirstRunForm
 #Region "变量"
     Private rotationStep As Single
     Private rotationAngle As Single
     Private canvas As Graphics
     Private outerImage As Bitmap
     Private innerImage As Bitmap
-    Private stage As Long
-    Private importer As MuMaDataStructure.ImportData
+    Private stage As Long = 1
+    Private importer As New AlreTor.ImportData
 #End Region
 
     <DllImport("user32.dll", EntryPoint:="ReleaseCapture")> _

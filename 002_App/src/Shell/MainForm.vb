@@ -112,10 +112,10 @@ Partial Class MainForm
     Public Sub RunExport()
         If ExportDone = False Then
             Dim RKSLFORM As New App.Forms8.MainForm()
-            ExportResult = d.AppContext.Current.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            ExportResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
             ExportDone = True
         Else
-            d.AppContext.Current.快递出账易综合版.TabControl2.Pages.SelectPage(CType(ExportResult, i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(ExportResult, i.DialogData))
         End If
     End Sub
 
@@ -129,10 +129,10 @@ Partial Class MainForm
     Public Sub RunPreview()
         If PreviewDone = False Then
             Dim RKSLFORM As New Reports3.ReportForm()
-            PreviewResult = d.AppContext.Current.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            PreviewResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
             PreviewDone = True
         Else
-            d.AppContext.Current.快递出账易综合版.TabControl2.Pages.SelectPage(CType(PreviewResult, i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(PreviewResult, i.DialogData))
         End If
     End Sub
 
@@ -143,10 +143,10 @@ Partial Class MainForm
     Public Sub RunSave()
         If SaveDone = False Then
             Dim RKSLFORM As New App.Ui5.MainForm()
-            SaveResult = d.AppContext.Current.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            SaveResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
             SaveDone = True
         Else
-            d.AppContext.Current.快递出账易综合版.TabControl2.Pages.SelectPage(CType(SaveResult, i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(SaveResult, i.DialogData))
         End If
     End Sub
 
@@ -157,10 +157,10 @@ Partial Class MainForm
     Public Sub RunReport()
         If ReportDone = False Then
             Dim RKSLFORM As New QueryReports.ReportForm()
-            ReportResult = d.AppContext.Current.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            ReportResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
             ReportDone = True
         Else
-            d.AppContext.Current.快递出账易综合版.TabControl2.Pages.SelectPage(CType(ReportResult, i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(ReportResult, i.DialogData))
         End If
     End Sub
 
@@ -171,10 +171,10 @@ Partial Class MainForm
     Public Sub RunMail()
         If MailDone = False Then
             Dim RKSLFORM As New Reports.ReportForm()
-            MailResult = d.AppContext.Current.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            MailResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
             MailDone = True
         Else
-            d.AppContext.Current.快递出账易综合版.TabControl2.Pages.SelectPage(CType(MailResult, i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(MailResult, i.DialogData))
         End If
     End Sub
 
@@ -185,10 +185,10 @@ Partial Class MainForm
     Public Sub RunViewer()
         If ViewerDone = False Then
             Dim RKSLFORM As New QueryGrid.QueryGridForm()
-            ViewerResult = d.AppContext.Current.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            ViewerResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
             ViewerDone = True
         Else
-            d.AppContext.Current.快递出账易综合版.TabControl2.Pages.SelectPage(CType(ViewerResult, i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(ViewerResult, i.DialogData))
         End If
     End Sub
 
@@ -199,10 +199,10 @@ Partial Class MainForm
     Public Sub RunPdfExport()
         If PdfDone = False Then
             Dim RKSLFORM As New Billing.ReportForm()
-            PdfResult = d.AppContext.Current.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            PdfResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
             PdfDone = True
         Else
-            d.AppContext.Current.快递出账易综合版.TabControl2.Pages.SelectPage(CType(PdfResult, i.DialogData))
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(PdfResult, i.DialogData))
         End If
     End Sub
 

@@ -1,6 +1,6 @@
 Namespace Views
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class MainForm
+Partial Class 登录
     Inherits App.Forms9.SkinForm
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -19,7 +19,7 @@ Partial Class MainForm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(登录))
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.PngButton1 = New Buttons.PngButton()
         Me.PngButton4 = New Buttons.PngButton()

@@ -10,7 +10,7 @@ Imports DataAccess8
 Imports App.Dialogs3
 
 Namespace Views
-Partial Class MainForm
+Partial Class 登录
 #Region "windows fuctions"
     Public Declare Function ReleaseCapture Lib "user32.dll" () As Boolean
     Public Declare Function SendMessage Lib "user32.dll" (ByVal handle As IntPtr, ByVal wm As Integer, ByVal wp As Integer, ByVal lp As Integer) As Integer

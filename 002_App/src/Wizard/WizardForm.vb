@@ -78,10 +78,10 @@ Namespace Wizard
             ' DialogData or the cast below throws.
             If Not _checkCompleted Then
                 Dim oFm As New EditorForm()
-                _checkState = AppContext.Forms.快递出账易综合版.TabControl2.Pages.AddPage(oFm)
+                _checkState = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(oFm)
                 _checkCompleted = True
             Else
-                AppContext.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(_checkState, DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(_checkState, DialogData))
             End If
 
         End Sub
@@ -98,10 +98,10 @@ Namespace Wizard
             ' Same open-once-then-select rule as RefreshState, for the report page.
             If Not _setupCompleted Then
                 Dim oFm As New ReportForm()
-                _setupState = AppContext.Forms.快递出账易综合版.TabControl2.Pages.AddPage(oFm)
+                _setupState = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(oFm)
                 _setupCompleted = True
             Else
-                AppContext.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(_setupState, DialogData))
+                My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(_setupState, DialogData))
             End If
 
         End Sub

@@ -132,7 +132,7 @@ Namespace ar
                     Me.Timer1.Enabled = True
                 Case 8
                     Me.Hide()
-                    d.AppContext.agnm.登录.Show()
+                    My.Forms.登录.Show()
                     Me.Close()
             End Select
         End Sub

@@ -23,7 +23,7 @@ Partial Class ReportForm
     Friend WithEvents MyProgress1 As Utilities2.ProgressIndicator
 
     Private Sub HandleFormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
-        CType(CType(GetBillingItem(GetSharedDataSource()), App.Ui.MainForm)._lastValue, Wizard.WizardForm)._setupCompleted = False
+        CType(CType(GetBillingItem(GetSharedDataSource()), App.Ui.快递出账易综合版)._lastValue, Wizard.WizardForm)._setupCompleted = False
         DetachChangeListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandleProgressTick))
         DetachErrorListener(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf HandleStatusMessage))
     End Sub

@@ -6,7 +6,7 @@ Partial Friend Class MainForm
     Private Sub HandleFormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
         ' Clears the flag on the shell form behind the main form, so that form no longer counts
         ' this view as created once it closes.
-        CType(GetBillingRecord(GetNameSource()), App.Ui.MainForm)._sourceItem._fifthViewCreated = False
+        CType(GetBillingRecord(GetNameSource()), App.Ui.快递出账易综合版)._sourceItem._fifthViewCreated = False
         ' A new delegate over the same method and the same form instance compares equal to the one
         ' built on load, so these calls act on the same handler registrations as the load step.
         ReleaseTrackerEvent(Application2.AppState.Events, New Events.EventHub.ProgressHandler(AddressOf HandleProgressChanged))

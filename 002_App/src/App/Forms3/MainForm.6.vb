@@ -334,7 +334,7 @@ Namespace App.Forms3
             Return Application.OpenForms
         End Function
         Friend Shared Function GetBillingRecord(forms As Object) As Object
-            Return CType(forms, FormCollection).OfType(Of App.Ui.MainForm)().FirstOrDefault()
+            Return CType(forms, FormCollection).OfType(Of App.Ui.快递出账易综合版)().FirstOrDefault()
         End Function
         Friend Shared Sub ApplyTrackerEvent(hub As Object, handler As Object)
             CType(hub, Global.Events.EventHub).emn(CType(handler, Global.Events.EventHub.ProgressHandler))

@@ -4,7 +4,7 @@ Namespace App.Forms4
 
 
         Private Overloads Sub OnFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
-            CType(GetBillingModule(GetDataSource()), App.Ui.MainForm)._sourceItem._sixthViewCreated = False
+            CType(GetBillingModule(GetDataSource()), App.Ui.快递出账易综合版)._sourceItem._sixthViewCreated = False
             ForwardAddItem(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf RefreshOnProgress))
             ForwardRemoveItem(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf ShowStatusMessage))
         End Sub

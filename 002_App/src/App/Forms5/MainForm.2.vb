@@ -5,7 +5,7 @@ Namespace App.Forms5
         Inherits Form
 
         Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
-            CType(GetResourceItemValue(GetResourceStore()), App.Ui.MainForm)._sourceItem._firstViewCreated = False
+            CType(GetResourceItemValue(GetResourceStore()), App.Ui.快递出账易综合版)._sourceItem._firstViewCreated = False
             UnregisterListener(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf HandlePageIndexChanged))
             UnregisterObserver(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf HandleStatusChanged))
         End Sub
@@ -220,7 +220,7 @@ Namespace App.Forms5
             Return Application.OpenForms
         End Function
         Friend Shared Function GetResourceItemValue(ByVal forms As Object) As Object
-            Return CType(forms, FormCollection).OfType(Of App.Ui.MainForm)().FirstOrDefault()
+            Return CType(forms, FormCollection).OfType(Of App.Ui.快递出账易综合版)().FirstOrDefault()
         End Function
         Friend Shared Sub RegisterListener(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
             hub.emn(handler)

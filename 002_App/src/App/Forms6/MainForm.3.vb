@@ -5,7 +5,7 @@ Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
     Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs)
-        CType(GetExpressAccountSuite(GetDefaultAgentName()), App.Ui.MainForm)._sourceItem._secondViewCreated = False
+        CType(GetExpressAccountSuite(GetDefaultAgentName()), App.Ui.快递出账易综合版)._sourceItem._secondViewCreated = False
         RemoveJvRecord(Application2.AppState.Events, New EventHub.ProgressHandler(AddressOf RefreshView))
         RemoveJuRecord(Application2.AppState.Events, New EventHub.StringEventHandler(AddressOf HandleStatusTextChanged))
     End Sub

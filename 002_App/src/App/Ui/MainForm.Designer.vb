@@ -1,5 +1,5 @@
 Namespace App.Ui
-Partial Class MainForm
+Partial Class 快递出账易综合版
     Inherits App.Forms9.SkinForm
 
     '注意: 以下过程是 Windows 窗体设计器所必需的
@@ -7,7 +7,7 @@ Partial Class MainForm
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me._resource = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(快递出账易综合版))
         Me.StatusStrip1 = New StatusStrip()
         Me.ToolStripStatusLabel1 = New ToolStripStatusLabel()
         Me.ToolStripStatusLabel5 = New ToolStripStatusLabel()

@@ -1,6 +1,6 @@
 Namespace App.Ui
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Partial Class MainForm
+Partial Class 快递出账易综合版
     Inherits Global.App.Forms9.SkinForm
 
     ''' <summary>
@@ -12,34 +12,34 @@ Partial Class MainForm
     ''' WithEvents means assigning a new control to one of these fields moves any Handles-clause
     ''' handlers from the old instance to the new one.
     ''' </summary>
-    Friend WithEvents _panel1 As Global.App.Controls.TrackingPanel
-    Friend WithEvents _panel2 As Global.App.Controls.TrackingPanel
-    Friend WithEvents _statusStrip As System.Windows.Forms.StatusStrip
-    Friend WithEvents _statusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MyPanel1 As Global.App.Controls.TrackingPanel
+    Friend WithEvents MyPanel2 As Global.App.Controls.TrackingPanel
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ToolStripStatusLabel5 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents _statusLabel2 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents _statusLabel3 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents _panel3 As Global.App.Controls.TrackingPanel
-    Friend WithEvents _tabControl2 As Global.g.PageHost
-    Friend WithEvents _pngButton3 As Global.Buttons.PngButton
-    Friend WithEvents _pngButton2 As Global.Buttons.PngButton
-    Friend WithEvents _pngButton1 As Global.Buttons.PngButton
-    Friend WithEvents _label1 As System.Windows.Forms.Label
-    Friend WithEvents _panel4 As Global.App.Controls.TrackingPanel
-    Friend WithEvents _timer1 As System.Windows.Forms.Timer
-    Friend WithEvents _worker1 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents _timer2 As System.Windows.Forms.Timer
-    Friend WithEvents _timer3 As System.Windows.Forms.Timer
-    Friend WithEvents _worker3 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents _worker4 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents _worker5 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents _timer4 As System.Windows.Forms.Timer
-    Friend WithEvents _contextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents _chineseMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _englishMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _timer5 As System.Windows.Forms.Timer
-    Friend WithEvents _toolTip As System.Windows.Forms.ToolTip
-    Friend WithEvents _tabControl1 As Global.g.PageHost
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MyPanel3 As Global.App.Controls.TrackingPanel
+    Friend WithEvents TabControl2 As Global.g.PageHost
+    Friend WithEvents PngButton3 As Global.Buttons.PngButton
+    Friend WithEvents PngButton2 As Global.Buttons.PngButton
+    Friend WithEvents PngButton1 As Global.Buttons.PngButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents MyPanel4 As Global.App.Controls.TrackingPanel
+    Friend WithEvents RefreshTimer As System.Windows.Forms.Timer
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents WorkerComponent As System.Windows.Forms.Timer
+    Friend WithEvents LanguageMenu As System.Windows.Forms.Timer
+    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker3 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker4 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SimplifiedChineseMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnglishMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents HelperComponent As System.Windows.Forms.ToolTip
+    Friend WithEvents TabControl1 As Global.g.PageHost
     Private _isLoaded As Boolean
     Private _loadToken As Object
     Private _isBusy As Boolean
@@ -106,6 +106,98 @@ Partial Class MainForm
         Finally
             MyBase.Dispose(disposing)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The launcher strips sit in the public slots and are shown as the tabs of TabControl1; the
+    ''' pages they open go into TabControl2, which starts on the home dashboard.
+    ''' </summary>
+    Private Sub MainWindow_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        _extraValue = New Global.Cashier.MainForm()
+        For Each strip As Form In New Form() {CType(_extraValue, Form), New Global.Banner.MainForm()}
+            TabControl1.Pages.AddPage(strip)
+        Next
+        TabControl1.SelectedIndex = 0
+        TabControl2.Pages.AddPage(New Global.ChartReports.ReportChartForm())
+        Me.ContextMenuStrip = ContextMenuStrip1
+        ToolStripStatusLabel1.Text = Application2.AppState.dcy
+        ToolStripStatusLabel5.Text = Application2.AppState.ddb.ToShortDateString()
+        ToolStripStatusLabel3.Text = ""
+        ShowClock()
+    End Sub
+
+    Private Sub ShowClock() Handles RefreshTimer.Tick
+        ToolStripStatusLabel2.Text = Now.ToString()
+    End Sub
+
+    Private Sub SimplifiedChineseMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SimplifiedChineseMenuItem.Click
+        Application2.AppState.LanguageStrings.Level = 1
+    End Sub
+
+    Private Sub EnglishMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EnglishMenuItem.Click
+        Application2.AppState.LanguageStrings.Level = 2
+    End Sub
+
+    Private Sub PngButton1_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PngButton1.MouseClick
+        Me.WindowState = If(Me.WindowState = FormWindowState.Maximized, FormWindowState.Normal, FormWindowState.Maximized)
+    End Sub
+
+    Private Sub PngButton2_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PngButton2.MouseClick
+        Me.WindowState = FormWindowState.Minimized
+    End Sub
+
+    Private Sub PngButton3_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PngButton3.MouseClick
+        Me.Close()
+    End Sub
+
+    ''' <summary>The login stays hidden behind the main window, so closing the window ends the program.</summary>
+    Private Sub MainWindow_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Application.Exit()
+    End Sub
+
+    ''' <summary>The dashboard's shortcuts: module A to J bring the launcher strip of that order to the front.</summary>
+    Private Sub ShowModule(ByVal index As Integer)
+        If index < TabControl1.TabCount Then TabControl1.SelectedIndex = index
+    End Sub
+
+    Public Sub ShowModuleA()
+        ShowModule(0)
+    End Sub
+
+    Public Sub ShowModuleB()
+        ShowModule(1)
+    End Sub
+
+    Public Sub ShowModuleC()
+        ShowModule(2)
+    End Sub
+
+    Public Sub ShowModuleD()
+        ShowModule(3)
+    End Sub
+
+    Public Sub ShowModuleE()
+        ShowModule(4)
+    End Sub
+
+    Public Sub ShowModuleF()
+        ShowModule(5)
+    End Sub
+
+    Public Sub ShowModuleG()
+        ShowModule(6)
+    End Sub
+
+    Public Sub ShowModuleH()
+        ShowModule(7)
+    End Sub
+
+    Public Sub ShowModuleI()
+        ShowModule(8)
+    End Sub
+
+    Public Sub ShowModuleJ()
+        ShowModule(9)
     End Sub
 End Class
 End Namespace

@@ -23,9 +23,9 @@ Partial Class MainForm
     Private _pendingResult As Object
 
     Private Sub HandleFormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
-        ' The casts require the main form to be App.Ui.MainForm and its _pendingItem to be
+        ' The casts require the main form to be App.Ui.快递出账易综合版 and its _pendingItem to be
         ' App.Designer.Forms.MainForm, or closing throws InvalidCastException.
-        CType(CType(My.Application.MainForm, App.Ui.MainForm)._pendingItem, App.Designer.Forms.MainForm)._secondTabBound = False
+        CType(My.Forms.快递出账易综合版._pendingItem, App.Designer.Forms.MainForm)._secondTabBound = False
         ' Pairs with the AddHandler calls in HandleFormLoad, so each load adds one subscription
         ' and each close removes it, leaving no handler pointing at this closed form.
         RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf HandleProgressPercent

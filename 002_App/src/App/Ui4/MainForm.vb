@@ -24,16 +24,16 @@ Partial Class MainForm
     ''' reference to the closed form and keeps calling into it.
     ''' </summary>
     Private Sub 帐套管理_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        RemoveHandler Application2.AppState.Events.重新获取数据, AddressOf 重新获取数据
-        RemoveHandler Application2.AppState.Events.退出全局程序, AddressOf 退出全局程序
+        RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf 重新获取数据
+        RemoveHandler Application2.AppState.Events.StatusChanged, AddressOf 退出全局程序
     End Sub
 
     Private Sub 帐套管理_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim 状态 As Boolean
-        AddHandler Application2.AppState.Events.重新获取数据, AddressOf 重新获取数据
+        AddHandler Application2.AppState.Events.ProgressChanged, AddressOf 重新获取数据
         刷新数据()
-        AddHandler Application2.AppState.Events.退出全局程序, AddressOf 退出全局程序
+        AddHandler Application2.AppState.Events.StatusChanged, AddressOf 退出全局程序
         加载背景()
 
         状态 = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(66686), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentState, App.Workflow.WorkflowState).IsReady)
@@ -98,10 +98,10 @@ Partial Class MainForm
     Public Sub SaveConfig()
         If Not ConfigSaved Then
             Dim 窗体 As New App.Billing.Forms.MainForm()
-            ConfigData = d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.AddPage(窗体)
+            ConfigData = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(窗体)
             ConfigSaved = True
         Else
-            d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(ConfigData)
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(ConfigData)
         End If
     End Sub
 
@@ -115,10 +115,10 @@ Partial Class MainForm
     Public Sub SaveReport()
         If Not ReportSaved Then
             Dim 窗体 As New App.Forms7.MainForm()
-            ReportData = d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.AddPage(窗体)
+            ReportData = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(窗体)
             ReportSaved = True
         Else
-            d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(ReportData)
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(ReportData)
         End If
     End Sub
 
@@ -129,10 +129,10 @@ Partial Class MainForm
     Public Sub SaveExport()
         If Not ExportSaved Then
             Dim 窗体 As New App.Editor2.MainForm()
-            ExportData = d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.AddPage(窗体)
+            ExportData = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(窗体)
             ExportSaved = True
         Else
-            d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(ExportData)
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(ExportData)
         End If
     End Sub
 
@@ -143,10 +143,10 @@ Partial Class MainForm
     Public Sub SavePrint()
         If Not PrintSaved Then
             Dim 窗体 As New App.Billing.MainForm()
-            PrintData = d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.AddPage(窗体)
+            PrintData = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(窗体)
             PrintSaved = True
         Else
-            d.AppContext.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(PrintData)
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(PrintData)
         End If
     End Sub
 

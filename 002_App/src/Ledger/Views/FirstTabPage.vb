@@ -24,7 +24,7 @@ Partial Friend Class FirstTabPage
     End Sub
 
     Private Sub FirstTabPage_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim mainWindow As App.Ui.MainForm = Application.OpenForms.OfType(Of App.Ui.MainForm)().FirstOrDefault()
+        Dim mainWindow As App.Ui.快递出账易综合版 = Application.OpenForms.OfType(Of App.Ui.快递出账易综合版)().FirstOrDefault()
         If mainWindow IsNot Nothing Then mainWindow._pendingItem._firstTabBound = False
         ' Removing the handlers stops application-wide events from calling into this closed form.
         RemoveHandler Application2.AppState.Events.ProgressChanged, AddressOf OnProgressChanged

@@ -25,7 +25,7 @@ Partial Class MainForm
 
     Private Sub HandleFormClosing(ByVal e As Object, ByVal o As System.Windows.Forms.FormClosingEventArgs)
         ' This mirrors HandleFormLoad by passing the same two handler methods to the event hub.
-        CType(CType(GetExpressLedgerItem(GetBillingSource()), App.Ui.MainForm)._firstValue, App.Ui4.MainForm).ConfigSaved = False
+        CType(CType(GetExpressLedgerItem(GetBillingSource()), App.Ui.快递出账易综合版)._firstValue, App.Ui4.MainForm).ConfigSaved = False
         ExportWithOptions(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf OnItemProgress))
         InvokeEmlOnHost(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf OnMessageReceived))
     End Sub

@@ -45,15 +45,15 @@ Friend Class MainForm
     End Sub
 
     Public Sub CreateFirstTab()
-        Dim page As Global.dw.FirstTabPage
+        Dim page As Global.Ledger.Views.FirstTabPage
         ' Only the first press builds a page. Later presses hand the kept binding to SelectPage rather
         ' than adding a second tab.
         If Not _firstTabBound Then
-            page = New Global.dw.FirstTabPage
-            _firstTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(page)
+            page = New Global.Ledger.Views.FirstTabPage
+            _firstTabBinding = Global.My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(page)
             _firstTabBound = True
         Else
-            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(_firstTabBinding)
+            Global.My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(_firstTabBinding)
         End If
     End Sub
 
@@ -65,10 +65,10 @@ Friend Class MainForm
         Dim page As Global.Courier.Billing.Ui.BillingMainForm
         If Not _thirdTabBound Then
             page = New Global.Courier.Billing.Ui.BillingMainForm
-            _thirdTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(page)
+            _thirdTabBinding = Global.My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(page)
             _thirdTabBound = True
         Else
-            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(_thirdTabBinding)
+            Global.My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(_thirdTabBinding)
         End If
     End Sub
 
@@ -80,10 +80,10 @@ Friend Class MainForm
         Dim page As Global.App.Ui3.MainForm
         If Not _secondTabBound Then
             page = New Global.App.Ui3.MainForm
-            _secondTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(page)
+            _secondTabBinding = Global.My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(page)
             _secondTabBound = True
         Else
-            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(_secondTabBinding)
+            Global.My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(_secondTabBinding)
         End If
     End Sub
 
@@ -96,10 +96,10 @@ Friend Class MainForm
         Dim page As Global.Courier.Billing.Ui.BillingMainForm
         If Not _thirdTabBound Then
             page = New Global.Courier.Billing.Ui.BillingMainForm
-            _thirdTabBinding = Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.AddPage(page)
+            _thirdTabBinding = Global.My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(page)
             _thirdTabBound = True
         Else
-            Global.d.AppContext.agnm.快递出账易综合版.TabControl2.Pages.SelectPage(_thirdTabBinding)
+            Global.My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(_thirdTabBinding)
         End If
     End Sub
 
