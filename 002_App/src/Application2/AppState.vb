@@ -115,5 +115,49 @@ Namespace Application2
 
         Public Shared Scripts As Script() = New Script() {}
         Public Shared DataItems As DataItem() = New DataItem() {}
+
+        ''' <summary>What the splash gathers: the sound device flag, the machine's fingerprint parts and keys.</summary>
+        Public Shared dde As Boolean
+        Public Shared dco As String = ""
+        Public Shared dcp As String = ""
+        Public Shared dct As String = ""
+        Public Shared dcu As String = ""
+        Public Shared dcq As String()
+        Public Shared dcr As String()
+        Public Shared dcs As String()
+
+        ''' <summary>Empties the fingerprint lists before the splash fills them from index 1.</summary>
+        Public Shared Sub dek()
+            dcq = New String(0) {}
+            dcr = New String(0) {}
+            dcs = New String(0) {}
+        End Sub
+
+        ''' <summary>The signed-in Windows user of this machine.</summary>
+        Public Shared Function det() As String
+            Return Environment.UserName
+        End Function
+
+        ''' <summary>This machine's name.</summary>
+        Public Shared Function deu() As String
+            Return Environment.MachineName
+        End Function
+
+        ''' <summary>A login entry as it is checked: without surrounding blanks.</summary>
+        Public Shared Function dev(ByVal text As String) As String
+            Return Trim(text)
+        End Function
+
+        ''' <summary>Whether the first run registered the program's file type (ResourceLookup 13134 once done).</summary>
+        Public Shared Function dfg() As String
+            Return au.StoreHelper.fce(ResourceLookup.GetString(13226)).fbw
+        End Function
+
+        Public Shared Sub dfh(ByVal value As String)
+            Dim item As New at.DataItem
+            item.fbv = ResourceLookup.GetString(13226)
+            item.fbw = value
+            au.StoreHelper.fcg(item)
+        End Sub
     End Class
 End Namespace

@@ -164,22 +164,12 @@ Partial Class 登录
         End Try
         _configReady = AppState.ddt.IsReady()
         If _configReady Then
-            _serviceAvailable = dj.ms.usf()
+            _serviceAvailable = DataAccessHelper.ReadFlagFromQuery()
         End If
         _secondaryReady = AppState.ddt.IsReady()
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        If _secondaryReady Then
-            If ad.jf.djn(ResourceLookup.GetString(5500)) Then
-                Timer1.Enabled = False
-                Timer2.Enabled = False
-                Me.Hide()
-                Dim nextForm As New ae.jg
-                nextForm.Show()
-                Return
-            End If
-        End If
         If _configReady Then
             Timer2.Enabled = True
             PngButton2.Enabled = True
@@ -240,8 +230,8 @@ Partial Class 登录
                 ElseIf CStr(_sessionToken).ToLower() <> MyTextBox3.Text.Trim().ToLower() Then
                     Label9.Visible = True
                     Label9.Text = CStr(ResourceLookup.GetString(28572))
-                ElseIf dj.ms.usg(userName, password) Then
-                    AppState.dda = DataAccessHelper.uqy(userName)
+                ElseIf DataAccessHelper.CheckRecordExists(userName, password) Then
+                    AppState.dda = DataAccessHelper.LoadRecord(userName)
                     AppState.dcy = userName
                     AppState.dcz = password
                     Timer2.Enabled = False
