@@ -113,17 +113,21 @@ Partial Class 快递出账易综合版
     ''' pages they open go into TabControl2, which starts on the home dashboard.
     ''' </summary>
     Private Sub MainWindow_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        _extraValue = New Global.Cashier.MainForm()
-        For Each strip As Form In New Form() {CType(_extraValue, Form), New Global.Banner.MainForm()}
-            TabControl1.Pages.AddPage(strip)
-        Next
-        TabControl1.SelectedIndex = 0
-        TabControl2.Pages.AddPage(New Global.ChartReports.ReportChartForm())
         Me.ContextMenuStrip = ContextMenuStrip1
         ToolStripStatusLabel1.Text = Application2.AppState.dcy
         ToolStripStatusLabel5.Text = Application2.AppState.ddb.ToShortDateString()
         ToolStripStatusLabel3.Text = ""
         ShowClock()
+        _extraValue = New Global.Cashier.MainForm()
+        For Each strip As Form In New Form() {CType(_extraValue, Form), New Global.Banner.MainForm()}
+            TabControl1.Pages.AddPage(strip)
+        Next
+        TabControl1.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>The home dashboard opens once the window stands.</summary>
+    Private Sub MainWindow_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+        TabControl2.Pages.AddPage(New Global.ChartReports.ReportChartForm())
     End Sub
 
     Private Sub ShowClock() Handles RefreshTimer.Tick
@@ -150,7 +154,7 @@ Partial Class 快递出账易综合版
         Me.Close()
     End Sub
 
-    ''' <summary>The login stays hidden behind the main window, so closing the window ends the program.</summary>
+    ''' <summary>Hidden forms may stay open behind the main window, so closing the window ends the program.</summary>
     Private Sub MainWindow_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
         Application.Exit()
     End Sub
