@@ -267,19 +267,19 @@ Partial Friend Class DataEntryForm
     End Sub
 
     Friend Shared Sub InitializeContextMenu(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, DataEntryForm).RightClickMenu = DirectCast(value, ContextMenuStrip)
+        DirectCast(target, DataEntryForm).ContextMenuStrip1 = DirectCast(value, ContextMenuStrip)
     End Sub
 
     Friend Shared Sub AssignCutMenuItem(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, DataEntryForm).剪切ToolStripMenuItem1 = DirectCast(value, ToolStripMenuItem)
+        DirectCast(target, DataEntryForm).CutMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub AssignCopyMenuItem(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, DataEntryForm).复制ToolStripMenuItem1 = DirectCast(value, ToolStripMenuItem)
+        DirectCast(target, DataEntryForm).CopyMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub AssignPasteMenuItem(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, DataEntryForm).粘贴ToolStripMenuItem1 = DirectCast(value, ToolStripMenuItem)
+        DirectCast(target, DataEntryForm).PasteMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub AssignMenuSeparator(ByVal target As Object, ByVal value As Object)
@@ -287,11 +287,11 @@ Partial Friend Class DataEntryForm
     End Sub
 
     Friend Shared Sub AssignSelectAllMenuItem(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, DataEntryForm).全选ToolStripMenuItem1 = DirectCast(value, ToolStripMenuItem)
+        DirectCast(target, DataEntryForm).SelectAllMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub AssignDeleteMenuItem(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, DataEntryForm).删除ToolStripMenuItem1 = DirectCast(value, ToolStripMenuItem)
+        DirectCast(target, DataEntryForm).DeleteMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
     ''' <summary>
@@ -466,7 +466,7 @@ Partial Friend Class DataEntryForm
     End Function
 
     Friend Shared Function GetNamedControl(ByVal target As Object) As Object
-        Return DirectCast(target, DataEntryForm).RightClickMenu
+        Return DirectCast(target, DataEntryForm).ContextMenuStrip1
     End Function
 
     Friend Shared Function GetBackground2Image() As Object
@@ -601,6 +601,78 @@ Partial Friend Class DataEntryForm
     ''' </summary>
     Friend Shared Sub SetLabelAutoSize(ByVal target As Object, ByVal value As Boolean)
         DirectCast(target, Label).AutoSize = value
+    End Sub
+
+    Friend Shared Sub SendKeyStrokes(ByVal keys As Object)
+        SendKeys.Send(CStr(keys))
+    End Sub
+
+    Friend Shared Function IsDigitChar(ByVal c As Char) As Boolean
+        Return Char.IsDigit(c)
+    End Function
+
+    Friend Shared Function GetKeyChar(ByVal e As KeyPressEventArgs) As Char
+        Return e.KeyChar
+    End Function
+
+    Friend Shared Function CompareTexts(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(left), CStr(right), textCompare)
+    End Function
+
+    Friend Shared Function ConvertCharToText(ByVal c As Char) As String
+        Return CStr(c)
+    End Function
+
+    Friend Shared Sub SetKeyPressHandled(ByVal e As KeyPressEventArgs, ByVal value As Boolean)
+        e.Handled = value
+    End Sub
+
+    Friend Shared Function FindTextPosition(ByVal text As String, ByVal value As Object, ByVal compare As CompareMethod) As Integer
+        Return InStr(text, CStr(value), compare)
+    End Function
+
+    Friend Shared Function GetTextBoxText(ByVal box As Object) As String
+        Return DirectCast(box, Control).Text
+    End Function
+
+    Friend Shared Function GetTextLength(ByVal text As String) As Integer
+        Return Len(text)
+    End Function
+
+    Friend Shared Function GetTextBox6(ByVal target As Object) As Object
+        Return DirectCast(target, DataEntryForm).TextBox6
+    End Function
+
+    Friend Shared Function GetTextBox7(ByVal target As Object) As Object
+        Return DirectCast(target, DataEntryForm).TextBox7
+    End Function
+
+    Friend Shared Function GetTextBox9(ByVal target As Object) As ComboBox
+        Return DirectCast(target, DataEntryForm).TextBox9
+    End Function
+
+    Friend Shared Function GetComboBoxItems(ByVal box As ComboBox) As ComboBox.ObjectCollection
+        Return box.Items
+    End Function
+
+    Friend Shared Sub ClearComboBoxItems(ByVal items As ComboBox.ObjectCollection)
+        items.Clear()
+    End Sub
+
+    Friend Shared Sub AddComboBoxItem(ByVal items As ComboBox.ObjectCollection, ByVal item As Object)
+        items.Add(item)
+    End Sub
+
+    Friend Shared Function GetArrayUpperBound(ByVal array As Object, ByVal rank As Integer) As Long
+        Return UBound(DirectCast(array, System.Array), rank)
+    End Function
+
+    Friend Shared Sub SetComboBoxAutoCompleteMode(ByVal box As ComboBox, ByVal mode As AutoCompleteMode)
+        box.AutoCompleteMode = mode
+    End Sub
+
+    Friend Shared Sub SetComboBoxAutoCompleteSource(ByVal box As ComboBox, ByVal source As AutoCompleteSource)
+        box.AutoCompleteSource = source
     End Sub
 
 End Class

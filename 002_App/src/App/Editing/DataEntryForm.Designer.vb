@@ -58,7 +58,7 @@ Namespace App.Editing
             Me.Label5 = New System.Windows.Forms.Label()
             Me.Label13 = New System.Windows.Forms.Label()
             Me.Label8 = New System.Windows.Forms.Label()
-            Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
+            Me.Worker = New System.ComponentModel.BackgroundWorker()
             Me.MyPanel1.SuspendLayout()
             Me.MyPanel2.SuspendLayout()
             Me.ContextMenuStrip1.SuspendLayout()

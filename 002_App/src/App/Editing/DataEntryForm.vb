@@ -8,14 +8,93 @@ Partial Friend Class DataEntryForm
 
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents PngButton1 As Buttons.PngButton
-    Friend WithEvents RightClickMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents 剪切ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 复制ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 粘贴ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CutMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents 全选ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 删除ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectAllMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Worker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents TextBox1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents TextBox2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5 As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox9 As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBox10 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox11 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox12 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox13 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox14 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox15 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox16 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox17 As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBox18 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents TextBox19 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox20 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents MyPanel1 As App.Controls.TrackingPanel
+    Friend WithEvents MyPanel2 As App.Controls.TrackingPanel
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Private _ownedResource As System.ComponentModel.IContainer
+    Private _cachedObjectA As App.Models.TimingState
+
+    Declare Function ReleaseCapture Lib "user32.dll" () As Boolean
+    Declare Function SendMessage Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+
+    Public Sub New(ByVal record As App.Models.TimingState)
+        MyBase.New()
+        InitializeComponent()
+        _cachedObjectA = record
+        AddHandler Me.Load, AddressOf ApplyFormLayout
+        AddHandler Me.FormClosing, AddressOf ConfirmClose
+        AddHandler Button2.Click, AddressOf CancelButtonClick
+        AddHandler MyPanel1.MouseDown, AddressOf HandleTitleBarMouseDown
+        AddHandler Label6.MouseDown, AddressOf HandleTitleBarMouseDown
+        AddHandler CutMenuItem.Click, AddressOf ShowNotice1
+        AddHandler CopyMenuItem.Click, AddressOf ShowNotice2
+        AddHandler PasteMenuItem.Click, AddressOf ShowNotice3
+        AddHandler SelectAllMenuItem.Click, AddressOf ShowNotice4
+        AddHandler DeleteMenuItem.Click, AddressOf ShowNotice5
+        AddHandler TextBox6.KeyPress, AddressOf OnKeyPressFilter
+        AddHandler TextBox7.KeyPress, AddressOf OnKeyPressValidate
+        AddHandler Worker.RunWorkerCompleted, AddressOf OnLoadCompleted
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso _ownedResource IsNot Nothing Then _ownedResource.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private Sub Worker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles Worker.DoWork
+        Dim items As String() = Nothing
+        _hasPendingChange = DataLayer.DataAccess16.ReadRowValues(items)
+        _cachedObjectB = items
+    End Sub
 
     Private Sub HandleTitleBarMouseDown(ByVal s As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         ' A maximized window is never dragged.

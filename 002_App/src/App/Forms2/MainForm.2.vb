@@ -581,5 +581,199 @@ Partial Friend Class MainForm
 
     End Sub
 
+    Private Sub SearchWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SearchWorker.DoWork
+        If _isLoaded Then
+            _isPending = DataAccess.DbQueries.ExecuteQueryAndFill(_lastResult, _pendingState, _cachedItems, _cachedSelection)
+        Else
+            _isPending = DataAccess.DbQueries.ReadRowsIntoArray(_pendingState, _cachedItems, _cachedSelection)
+        End If
+    End Sub
+
+    Private Sub SearchWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
+        _progressIndicator.Visible = False
+        ApplyMainFormQ(Me)
+        If e.Error IsNot Nothing Then
+            ShowFormDialog(New DraggableForm(e.Error.Message, CStr(LookUpResource(3332))))
+            Exit Sub
+        End If
+        GetGridRows(GetDataGridView1(Me)).Clear()
+        If Not _isPending Then Exit Sub
+        For Each number As String In CType(_pendingState, String())
+            WriteRecord(DataAccess.DbQueries.LoadRecordData(number), GetGridRows(GetDataGridView1(Me)).Add())
+        Next
+    End Sub
+
+    Friend Shared Function GetCellRowIndex(ByVal cell As DataGridViewCell) As Integer
+        Return cell.RowIndex
+    End Function
+    Friend Shared Function GetGridCurrentCell(ByVal grid As DataGridView) As DataGridViewCell
+        Return grid.CurrentCell
+    End Function
+    Friend Shared Function GetDataGridView1(ByVal form As MainForm) As DataGridView
+        Return form.DetailGrid
+    End Function
+    Friend Shared Function ToStringValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+    Friend Shared Function GetCellValue(ByVal cell As DataGridViewCell) As Object
+        Return cell.Value
+    End Function
+    Friend Shared Function GetCellAt(ByVal cells As DataGridViewCellCollection, ByVal index As Integer) As DataGridViewCell
+        Return cells(index)
+    End Function
+    Friend Shared Function GetRowCells(ByVal row As DataGridViewRow) As DataGridViewCellCollection
+        Return row.Cells
+    End Function
+    Friend Shared Function GetRowAt(ByVal rows As DataGridViewRowCollection, ByVal index As Integer) As DataGridViewRow
+        Return rows(index)
+    End Function
+    Friend Shared Function GetGridRows(ByVal grid As DataGridView) As DataGridViewRowCollection
+        Return grid.Rows
+    End Function
+    Friend Shared Sub SetClipboardText(ByVal text As String)
+        Clipboard.SetText(text)
+    End Sub
+    Friend Shared Function CheckKkConditionO(ByVal number As Object) As Boolean
+        Return DataAccess.DbQueries.HasRecord(number)
+    End Function
+    Friend Shared Function CheckKkConditionN(ByVal number As Object) As Boolean
+        Return DataAccess.DbQueries.CheckRowExists(number)
+    End Function
+    Friend Shared Function CheckKkConditionP(ByVal record As TimingState) As Boolean
+        Return DataAccess.DbQueries.SetRecordParameters(record)
+    End Function
+    Friend Shared Function CheckKkConditionQ(ByVal record As TimingState) As Boolean
+        Return DataAccess.DbQueries.SetRecordParameters(record)
+    End Function
+    Friend Shared Function ReadKkNumber(ByVal record As TimingState) As Double
+        Return DataAccess2.DbHelpers.ComputeAmount(record)
+    End Function
+    Friend Shared Function LookUpResource(ByVal id As Integer) As String
+        Return Localization3.ResourceLookup.GetString(id)
+    End Function
+    Friend Shared Function ShowFormDialog(ByVal form As Form) As DialogResult
+        Return form.ShowDialog()
+    End Function
+    Friend Shared Sub RemoveGridRowAt(ByVal rows As DataGridViewRowCollection, ByVal index As Integer)
+        rows.RemoveAt(index)
+    End Sub
+    Friend Shared Sub FocusControl(ByVal control As System.Windows.Forms.Control)
+        control.Focus()
+    End Sub
+    Friend Shared Function ApplyMainFormLong(ByVal form As MainForm, ByVal rowIndex As Long) As TimingState
+        Return form.ReadRecord(rowIndex)
+    End Function
+    Friend Shared Sub ApplyMainFormRecord(ByVal form As MainForm, ByVal record As TimingState, ByVal rowIndex As Long)
+        form.WriteRecord(record, rowIndex)
+    End Sub
+    Friend Shared Function ParseLegacyNumber(ByVal text As String) As Double
+        Return Val(text)
+    End Function
+    Friend Shared Function ToNumberText(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+    Friend Shared Function ToDateValue(ByVal value As Object) As Date
+        Return CDate(value)
+    End Function
+    Friend Shared Function GetCurrentTime() As Date
+        Return Now
+    End Function
+    Friend Shared Sub SetCellValue(ByVal cell As DataGridViewCell, ByVal value As Object)
+        cell.Value = value
+    End Sub
+    Friend Shared Function GetGridRowCount(ByVal grid As DataGridView) As Integer
+        Return grid.Rows.Count
+    End Function
+    Friend Shared Sub ApplyMainFormPending(ByVal form As MainForm)
+        form.SearchPanel.Enabled = False
+    End Sub
+    Friend Shared Sub ApplyMainFormQ(ByVal form As MainForm)
+        form.SearchPanel.Enabled = True
+    End Sub
+    Friend Shared Sub ApplyProgressValue(ByVal progress As Utilities2.ProgressIndicator, ByVal value As Long)
+        progress.Value = value
+    End Sub
+    Friend Shared Function GetMyProgress1(ByVal form As MainForm) As Utilities2.ProgressIndicator
+        Return form._progressIndicator
+    End Function
+    Friend Shared Sub ApplyProgressText1(ByVal progress As Utilities2.ProgressIndicator, ByVal text As String)
+        progress.ProgressText = text
+    End Sub
+    Friend Shared Sub ApplyProgressText2(ByVal progress As Utilities2.ProgressIndicator, ByVal text As String)
+        progress.Text = text
+    End Sub
+    Friend Shared Sub RunOuAction(ByVal progress As Utilities2.ProgressIndicator)
+        progress.InitProgress(progress.FindForm())
+    End Sub
+    Friend Shared Sub SetOuValue(ByVal progress As Utilities2.ProgressIndicator, ByVal host As System.Windows.Forms.Control)
+        host.Controls.Add(progress)
+    End Sub
+    Friend Shared Sub SetOuRange(ByVal progress As Utilities2.ProgressIndicator, ByVal current As Long, ByVal total As Long)
+        progress.SetRange(current, total)
+    End Sub
+    Friend Shared Sub SetControlVisible(ByVal control As System.Windows.Forms.Control, ByVal visible As Boolean)
+        control.Visible = visible
+    End Sub
+    Friend Shared Sub ProcessPendingEvents()
+        Application.DoEvents()
+    End Sub
+    Friend Shared Function ConcatStringArray(ByVal parts As String()) As String
+        Return String.Concat(parts)
+    End Function
+    Friend Shared Function ConcatStrings(ByVal first As String, ByVal second As String) As String
+        Return first & second
+    End Function
+    Friend Shared Function IntToText(ByVal value As Integer) As String
+        Return CStr(value)
+    End Function
+    Friend Shared Function GetRadioButtonChecked(ByVal radio As RadioButton) As Boolean
+        Return radio.Checked
+    End Function
+    Friend Shared Function GetRadioButton4(ByVal form As MainForm) As RadioButton
+        Return form.ByStatusRadio
+    End Function
+    Friend Shared Function GetSharedSource() As Object
+        Return My.Forms.快递出账易综合版
+    End Function
+    Friend Shared Function GetDeliveryBillingEdition(ByVal source As Object) As App.Ui.快递出账易综合版
+        Return CType(source, App.Ui.快递出账易综合版)
+    End Function
+    Friend Shared Sub CommitJvRecord(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
+        hub.emn(handler)
+    End Sub
+    Friend Shared Sub ApplyJuRecord(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
+        hub.emk(handler)
+    End Sub
+    Friend Shared Sub PostJvRecord(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
+        hub.emo(handler)
+    End Sub
+    Friend Shared Sub PostJuRecord(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
+        hub.eml(handler)
+    End Sub
+    Friend Shared Sub RefreshMainForm(ByVal form As MainForm)
+        form.Refresh()
+    End Sub
+    Friend Shared Sub ResetMainForm(ByVal form As MainForm)
+        form.Invalidate()
+    End Sub
+    Friend Shared Function GetWorker(ByVal form As MainForm) As System.ComponentModel.BackgroundWorker
+        Return form.SearchWorker
+    End Function
+    Friend Shared Sub SetWorkerReportsProgress(ByVal worker As System.ComponentModel.BackgroundWorker, ByVal value As Boolean)
+        worker.WorkerReportsProgress = value
+    End Sub
+    Friend Shared Sub SetWorkerSupportsCancellation(ByVal worker As System.ComponentModel.BackgroundWorker, ByVal value As Boolean)
+        worker.WorkerSupportsCancellation = value
+    End Sub
+    Friend Shared Function GetWorkerIsBusy(ByVal worker As System.ComponentModel.BackgroundWorker) As Boolean
+        Return worker.IsBusy
+    End Function
+    Friend Shared Sub StartWorkerAsync(ByVal worker As System.ComponentModel.BackgroundWorker)
+        worker.RunWorkerAsync()
+    End Sub
+    Friend Shared Function FetchMainFormData(ByVal form As MainForm) As String
+        Return form.KeywordBox.Text
+    End Function
+
 End Class
 End Namespace

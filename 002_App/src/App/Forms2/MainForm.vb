@@ -5,7 +5,7 @@ Namespace App.Forms2
         Private Sub HandleFormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
             _isDirty = False
             ' Lets the launcher open this dialog again after it closes.
-            CType(CType(GetDeliveryBillingEdition(GetSharedSource()), App.Ui.快递出账易综合版)._leftItem, DialogLauncher.MainForm).FourthDialogCreated = False
+            CType(GetDeliveryBillingEdition(GetSharedSource()), App.Ui.快递出账易综合版)._leftItem.FourthDialogCreated = False
             ' These delegates match the ones passed in HandleFormLoad because delegates compare
             ' equal by target and method.
             PostJvRecord(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf RefreshView))
