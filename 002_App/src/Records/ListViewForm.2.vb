@@ -547,6 +547,220 @@ Partial Friend Class ListViewForm
         DirectCast(target, ListViewForm).删除ToolStripMenuItem1 = DirectCast(value, System.Windows.Forms.ToolStripMenuItem)
     End Sub
 
+    Private Sub OnListRowsWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Dim keys As String() = Nothing
+        _isBusy = Database2.DataAccess16.ReadStringRows(keys, GetLookupSourceA(Me), GetLookupSourceB(Me))
+        _rowData = keys
+    End Sub
+
+    Friend Shared Function GetGrid(ByVal target As Object) As DataGridView
+        Return DirectCast(target, ListViewForm).DataGridView1
+    End Function
+
+    Friend Shared Function GetListView(ByVal target As Object) As ListView
+        Return DirectCast(target, ListViewForm).ListView1
+    End Function
+
+    Friend Shared Function GetSearchBox(ByVal target As Object) As TextBox
+        Return DirectCast(target, ListViewForm).TextBox1
+    End Function
+
+    Friend Shared Function GetSecondSearchBox(ByVal target As Object) As TextBox
+        Return DirectCast(target, ListViewForm).TextBox2
+    End Function
+
+    Friend Shared Function GetProgressBar(ByVal target As Object) As Utilities2.ProgressIndicator
+        Return DirectCast(target, ListViewForm).MyProgress1
+    End Function
+
+    Friend Shared Function GetNamedValueC(ByVal target As Object) As System.ComponentModel.BackgroundWorker
+        Return DirectCast(target, ListViewForm).BackgroundWorker1
+    End Function
+
+    Friend Shared Function GetNamedValueD(ByVal target As Object) As System.ComponentModel.BackgroundWorker
+        Return DirectCast(target, ListViewForm).BackgroundWorker2
+    End Function
+
+    Friend Shared Function GetLookupSourceA(ByVal target As Object) As DateTimePicker
+        Return DirectCast(target, ListViewForm).DateTimePicker1
+    End Function
+
+    Friend Shared Function GetLookupSourceB(ByVal target As Object) As DateTimePicker
+        Return DirectCast(target, ListViewForm).DateTimePicker2
+    End Function
+
+    Friend Shared Function GetStringResource(ByVal id As Integer) As Object
+        Return Localization3.ResourceLookup.GetString(id)
+    End Function
+
+    Friend Shared Function ShowDialogResult(ByVal form As Form) As DialogResult
+        Return form.ShowDialog()
+    End Function
+
+    Friend Shared Sub SendKeystrokes(ByVal keys As Object)
+        SendKeys.Send(CStr(keys))
+    End Sub
+
+    Friend Shared Function GetKeyChar(ByVal e As KeyPressEventArgs) As Char
+        Return e.KeyChar
+    End Function
+
+    Friend Shared Sub SetKeyHandled(ByVal e As KeyPressEventArgs, ByVal value As Boolean)
+        e.Handled = value
+    End Sub
+
+    Friend Shared Function CompareTextWithMode(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(left), CStr(right), textCompare)
+    End Function
+
+    Friend Shared Function TrimText(ByVal text As String) As String
+        Return Trim(text)
+    End Function
+
+    Friend Shared Function GetTextBoxText(ByVal box As TextBox) As String
+        Return box.Text
+    End Function
+
+    Friend Shared Sub SetWorkerReportsProgress(ByVal worker As System.ComponentModel.BackgroundWorker, ByVal value As Boolean)
+        worker.WorkerReportsProgress = value
+    End Sub
+
+    Friend Shared Sub SetWorkerSupportsCancellation(ByVal worker As System.ComponentModel.BackgroundWorker, ByVal value As Boolean)
+        worker.WorkerSupportsCancellation = value
+    End Sub
+
+    Friend Shared Function IsWorkerBusy(ByVal worker As System.ComponentModel.BackgroundWorker) As Boolean
+        Return worker.IsBusy
+    End Function
+
+    Friend Shared Sub StartWorker(ByVal worker As System.ComponentModel.BackgroundWorker)
+        worker.RunWorkerAsync()
+    End Sub
+
+    Friend Shared Sub SetControlEnabled(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
+        control.Enabled = value
+    End Sub
+
+    Friend Shared Sub SetProgressValue(ByVal progress As Utilities2.ProgressIndicator, ByVal value As Long)
+        progress.Value = value
+    End Sub
+
+    Friend Shared Sub SetProgressText(ByVal progress As Utilities2.ProgressIndicator, ByVal text As Object)
+        progress.Text = CStr(text)
+    End Sub
+
+    Friend Shared Sub ExecuteTaskStep(ByVal progress As Utilities2.ProgressIndicator)
+        progress.InitProgress(progress.FindForm())
+    End Sub
+
+    Friend Shared Sub SetProgressVisible(ByVal progress As Utilities2.ProgressIndicator, ByVal value As Boolean)
+        progress.Visible = value
+    End Sub
+
+    Friend Shared Function GetListItems(ByVal list As ListView) As ListView.ListViewItemCollection
+        Return list.Items
+    End Function
+
+    Friend Shared Sub ClearListItems(ByVal items As ListView.ListViewItemCollection)
+        items.Clear()
+    End Sub
+
+    Friend Shared Sub AddListItem(ByVal items As ListView.ListViewItemCollection, ByVal item As ListViewItem)
+        items.Add(item)
+    End Sub
+
+    Friend Shared Function GetSubItems(ByVal item As ListViewItem) As ListViewItem.ListViewSubItemCollection
+        Return item.SubItems
+    End Function
+
+    Friend Shared Sub AddSubItemText(ByVal items As ListViewItem.ListViewSubItemCollection, ByVal text As Object)
+        items.Add(CStr(text))
+    End Sub
+
+    Friend Shared Function GetArrayUpperBound(ByVal array As Object, ByVal rank As Integer) As Long
+        Return UBound(DirectCast(array, System.Array), rank)
+    End Function
+
+    Friend Shared Sub PumpMessages()
+        Application.DoEvents()
+    End Sub
+
+    Friend Shared Function LookupFieldValueIndexed(ByVal key As Object, ByVal fromPicker As Object, ByVal toPicker As Object) As z.ChartDataRecord
+        Return Database2.DataAccess16.LoadRecord(key, fromPicker, toPicker)
+    End Function
+
+    Friend Shared Function IsValidEntry(ByVal key As Object) As Boolean
+        Return Database2.DataAccess16.CheckExists(key)
+    End Function
+
+    Friend Shared Function LookupFieldValueSimple(ByVal text As String) As System.Data.DataTable
+        Return DataAccess.DbQueries.GetDataTableSimple(text)
+    End Function
+
+    Friend Shared Function FormatLong(ByVal value As Long) As String
+        Return CStr(value)
+    End Function
+
+    Friend Shared Function FormatDouble(ByVal value As Double) As String
+        Return CStr(value)
+    End Function
+
+    Friend Shared Sub InvokeOnControl(ByVal target As System.Windows.Forms.Control, ByVal handler As System.EventHandler, ByVal args As Object())
+        target.Invoke(handler, New Object() {args(0), EventArgs.Empty})
+    End Sub
+
+    Friend Shared Sub HandleTableUpdated(ByVal target As ListViewForm, ByVal table As System.Data.DataTable, ByVal e As EventArgs)
+        target.DataGridView1.DataSource = table
+    End Sub
+
+    Friend Shared Function FetchRowByKey(ByVal target As ListViewForm, ByVal rowIndex As Long) As App.Models.TimingState
+        Return target.ReadRecord(rowIndex)
+    End Function
+
+    Friend Shared Function GetCurrentCell(ByVal grid As DataGridView) As DataGridViewCell
+        Return grid.CurrentCell
+    End Function
+
+    Friend Shared Function GetCellRowIndex(ByVal cell As DataGridViewCell) As Integer
+        Return cell.RowIndex
+    End Function
+
+    Friend Shared Function GetGridRows(ByVal grid As DataGridView) As DataGridViewRowCollection
+        Return grid.Rows
+    End Function
+
+    Friend Shared Function GetGridRowAt(ByVal rows As DataGridViewRowCollection, ByVal index As Integer) As DataGridViewRow
+        Return rows(index)
+    End Function
+
+    Friend Shared Function GetRowCells(ByVal row As DataGridViewRow) As DataGridViewCellCollection
+        Return row.Cells
+    End Function
+
+    Friend Shared Function GetCellAt(ByVal cells As DataGridViewCellCollection, ByVal index As Integer) As DataGridViewCell
+        Return cells(index)
+    End Function
+
+    Friend Shared Function GetCellValue(ByVal cell As DataGridViewCell) As Object
+        Return cell.Value
+    End Function
+
+    Friend Shared Function FormatObjectText(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Shared Function ParseNumber(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Shared Function ParseDateValue(ByVal value As Object) As Date
+        Return CDate(value)
+    End Function
+
+    Friend Shared Function GetCurrentTime() As Date
+        Return Now
+    End Function
+
 #End Region
 
 End Class
