@@ -451,5 +451,194 @@ Partial Class ThirdDialogForm
     Friend Shared Function GetComboBox3(target As Object) As Object
         Return DirectCast(target, ThirdDialogForm).ComboBox3
     End Function
+    Friend Shared Function InvokeFormRoutine(target As ThirdDialogForm) As App.Models.TimingState
+        Return target.BuildRecord()
+    End Function
+    Friend Shared Sub ResetFormState(target As ThirdDialogForm)
+        target.ClearFields()
+    End Sub
+    Friend Shared Function QueryStateFlag(number As Object) As Boolean
+        Return DataAccess.DbQueries.HasRowsForQuery(number)
+    End Function
+    Friend Shared Function ReadStateValue(number As Object) As App.Models.TimingState
+        Return DataAccess.DbQueries.LoadRecordData(number)
+    End Function
+    Friend Shared Function HasStatusFlag(record As App.Models.TimingState) As Boolean
+        Return DataAccess.DbQueries.AddRecordParameters(record)
+    End Function
+    Friend Shared Function CheckEntryValid(tracker As Global.Timing.TimestampTracker) As Boolean
+        Return DataAccess15.MySqlDataHelper.SaveRecord(tracker)
+    End Function
+    Friend Shared Function IsStateReady(number As Object) As Boolean
+        Return DataAccess.DbQueries.HasRecord(number)
+    End Function
+    Friend Shared Function IsStateActive(number As Object) As Boolean
+        Return DataAccess.DbQueries.CheckRowExists(number)
+    End Function
+    Friend Shared Function ResolveNuValue(text As String) As String
+        Return App.Database.DatabaseHelper.GetScalarString(text)
+    End Function
+    Friend Shared Function LookupValue(text As String) As String
+        Return App.Database.DatabaseHelper.FindRecord(text).Title
+    End Function
+    Friend Shared Function ResolveValue(text As String) As dk.DataRecord
+        Return DataAccess2.DbHelpers.ReadRecord(text)
+    End Function
+    Friend Shared Function ConvertViaHelper(text As Object) As dm.ItemRecord
+        Return App.Database.DatabaseHelper.FindRecord(text)
+    End Function
+    Friend Shared Sub ApplyFormSetting(target As ThirdDialogForm, record As App.Models.TimingState)
+        target.DataGridView1.Rows.Insert(0, target.DataGridView1.Rows.Count + 1, record.SecondCapturedAt, record.Caption, record.Subtitle, record.ScoreOne, record.ScoreTwo, record.Tooltip, record.Suffix, record.Placeholder, record.Hint, record.Notes, record.Title, record.Heading, record.Description, record.Comment, record.Remark)
+    End Sub
+    Friend Shared Function GetGridColumns(grid As Object) As DataGridViewColumnCollection
+        Return DirectCast(grid, DataGridView).Columns
+    End Function
+    Friend Shared Sub ClearGridColumns(columns As DataGridViewColumnCollection)
+        columns.Clear()
+    End Sub
+    Friend Shared Sub SetGridDataSource(grid As Object, value As Object)
+        DirectCast(grid, DataGridView).DataSource = value
+    End Sub
+    Friend Shared Sub AddGridColumn(columns As DataGridViewColumnCollection, name As String, header As Object)
+        columns.Add(name, CStr(header))
+    End Sub
+    Friend Shared Function GetGridColumn(columns As DataGridViewColumnCollection, index As Integer) As DataGridViewColumn
+        Return columns(index)
+    End Function
+    Friend Shared Sub SetColumnWidth(column As DataGridViewColumn, value As Integer)
+        column.Width = value
+    End Sub
+    Friend Shared Function IntToString(value As Integer) As String
+        Return CStr(value)
+    End Function
+    Friend Shared Function GetKeyPressChar(e As KeyPressEventArgs) As Char
+        Return e.KeyChar
+    End Function
+    Friend Shared Sub SetKeyPressHandled(e As KeyPressEventArgs, value As Boolean)
+        e.Handled = value
+    End Sub
+    Friend Shared Function IsDigitChar(c As Char) As Boolean
+        Return Char.IsDigit(c)
+    End Function
+    Friend Shared Function CharToText(c As Char) As String
+        Return CStr(c)
+    End Function
+    Friend Shared Function CompareStrings(left As Object, right As Object, textCompare As Boolean) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(left), CStr(right), textCompare)
+    End Function
+    Friend Shared Function FindSubstring(text As String, value As Object, compare As CompareMethod) As Integer
+        Return InStr(text, CStr(value), compare)
+    End Function
+    Friend Shared Function GetStringLength(text As String) As Integer
+        Return Len(text)
+    End Function
+    Friend Shared Function ConcatStrings(first As Object, second As Object) As String
+        Return CStr(first) & CStr(second)
+    End Function
+    Friend Shared Function JoinStrings(parts As String()) As String
+        Return String.Concat(parts)
+    End Function
+    Friend Shared Function TrimText(text As String) As String
+        Return Trim(text)
+    End Function
+    Friend Shared Sub FocusControl(target As Object)
+        DirectCast(target, Control).Focus()
+    End Sub
+    Friend Shared Function ShowFormDialog(form As Form) As DialogResult
+        Return form.ShowDialog()
+    End Function
+    Friend Shared Sub SendKeystrokes(keys As Object)
+        SendKeys.Send(CStr(keys))
+    End Sub
+    Friend Shared Function GetTextBoxText(target As Object) As String
+        Return DirectCast(target, Control).Text
+    End Function
+    Friend Shared Sub SetTextBoxText(target As Object, value As Object)
+        DirectCast(target, Control).Text = CStr(value)
+    End Sub
+    Friend Shared Function GetComboText(target As Object) As String
+        Return DirectCast(target, ComboBox).Text
+    End Function
+    Friend Shared Sub SetComboBoxText(target As Object, value As Object)
+        DirectCast(target, ComboBox).Text = CStr(value)
+    End Sub
+    Friend Shared Function GetCheckBoxChecked(target As Object) As Boolean
+        Return DirectCast(target, CheckBox).Checked
+    End Function
+    Friend Shared Sub SetAutoCompleteMode(target As Object, value As AutoCompleteMode)
+        DirectCast(target, ComboBox).AutoCompleteMode = value
+    End Sub
+    Friend Shared Sub SetAutoCompleteSource(target As Object, value As AutoCompleteSource)
+        DirectCast(target, ComboBox).AutoCompleteSource = value
+    End Sub
+    Friend Shared Function GetPickerDate(target As Object) As Date
+        Return DirectCast(target, DateTimePicker).Value
+    End Function
+    Friend Shared Sub SetPickerDate(target As Object, value As Date)
+        DirectCast(target, DateTimePicker).Value = value
+    End Sub
+    Friend Shared Function GetCurrentTime() As Date
+        Return Now
+    End Function
+    Friend Shared Function FormatValue(value As Object, format As Object) As String
+        Return Microsoft.VisualBasic.Format(value, CStr(format))
+    End Function
+    Friend Shared Function FormatDateAsText(value As Date) As String
+        Return FormatDateTime(value, DateFormat.ShortDate)
+    End Function
+    Friend Shared Function ParseDate(text As String) As Date
+        Return CDate(text)
+    End Function
+    Friend Shared Function ParseNumber(text As String) As Double
+        Return Val(text)
+    End Function
+    Friend Shared Function ParseDouble(text As String) As Double
+        Return CDbl(text)
+    End Function
+    Friend Shared Function GetDateTimePicker1(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).DateTimePicker1
+    End Function
+    Friend Shared Function GetTextBox1(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).TextBox1
+    End Function
+    Friend Shared Function GetTextBox2(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).TextBox2
+    End Function
+    Friend Shared Function GetTextBox3(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).TextBox3
+    End Function
+    Friend Shared Function GetTextBox4(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).TextBox4
+    End Function
+    Friend Shared Function GetTextBox5(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).TextBox5
+    End Function
+    Friend Shared Function GetTextBox6(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).TextBox6
+    End Function
+    Friend Shared Function GetTextBox7(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).TextBox7
+    End Function
+    Friend Shared Function GetComboBox1(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).ComboBox1
+    End Function
+    Friend Shared Function GetComboBox2(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).ComboBox2
+    End Function
+    Friend Shared Function GetComboBox4(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).ComboBox4
+    End Function
+    Friend Shared Function GetCheckBox1(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).CheckBox1
+    End Function
+    Friend Shared Function GetCheckBox2(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).CheckBox2
+    End Function
+    Friend Shared Function GetCheckBox4(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).CheckBox4
+    End Function
+    Friend Shared Function GetButton2(target As Object) As Object
+        Return DirectCast(target, ThirdDialogForm).Button2
+    End Function
 End Class
 End Namespace
