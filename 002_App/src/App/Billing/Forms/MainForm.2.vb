@@ -12,8 +12,8 @@ Partial Friend Class MainForm
         Dim emptyMessage As App.Dialogs.DraggableForm
         Dim hasChecked As Boolean = False
         Try
-            For i As Integer = 0 To ListView1.Items.Count - 1
-                If ListView1.Items(i).Checked Then
+            For i As Integer = 0 To FileListView.Items.Count - 1
+                If FileListView.Items(i).Checked Then
                     hasChecked = True
                     Exit For
                 End If
@@ -27,18 +27,18 @@ Partial Friend Class MainForm
                     ProgressBar1.Refresh()
                     ProgressBar1.Visible = True
 
-                    For j As Integer = 0 To ListView1.Items.Count - 1
+                    For j As Integer = 0 To FileListView.Items.Count - 1
                         ' Input and painting run between rows, so the list can change while it is
                         ' walked by index.
                         Application.DoEvents()
-                        If ListView1.Items(j).Checked Then
+                        If FileListView.Items(j).Checked Then
                             billNo = ""
                             ' Formatting Now and parsing it back drops whatever the format string
                             ' leaves out, and the parse follows the current culture. It is re-read
                             ' for every checked row.
                             billDate = CDate(Format(Now, LookupResource(16046)))
-                            billNo = ListView1.Items(j).SubItems(1).Text
-                            InvokeHelperXpz(billNo, ComputeTotals(Me), billDate, _contextValue, _pendingTag)
+                            billNo = FileListView.Items(j).SubItems(1).Text
+                            InvokeHelperXpz(billNo, BuildTimestampName(), billDate, _contextValue, _pendingTag)
                         End If
                     Next
 
@@ -124,14 +124,14 @@ Partial Friend Class MainForm
             Return
         End If
         e.Handled = True
-        flag = Trim(TextBox2.Text) <> ""
+        flag = Trim(PathTextBox.Text) <> ""
         If flag Then
             BackgroundWorker2.WorkerReportsProgress = True
             BackgroundWorker2.WorkerSupportsCancellation = True
             flag = Not BackgroundWorker2.IsBusy
             If flag Then
                 ' The box stays disabled until the completion handler enables it again.
-                TextBox2.Enabled = False
+                PathTextBox.Enabled = False
                 ProgressBar1.Value = 0
                 ProgressBar1.Text = LookupResource(26188)
                 ProgressBar1.Refresh()
@@ -147,14 +147,14 @@ Partial Friend Class MainForm
         Dim isValid As Boolean
 
         ' The list is cleared even when _isInitialized is false.
-        ListView1.Items.Clear()
+        FileListView.Items.Clear()
         isValid = _isInitialized
         If isValid Then
             For i As Long = 0 To UBound(_rowItems)
                 Application.DoEvents()
                 item = New ListViewItem("")
                 record = New z.ChartDataRecord()
-                record = CType(InvokeHelperXpy(_rowItems(i), DateTimePicker2, DateTimePicker3), z.ChartDataRecord)
+                record = CType(InvokeHelperXpy(_rowItems(i), StartDatePicker, EndDatePicker), z.ChartDataRecord)
                 item.SubItems.Add(_rowItems(i))
                 item.SubItems.Add(record.CurrentValue)
                 item.SubItems.Add(record.PreviousValue)
@@ -164,11 +164,81 @@ Partial Friend Class MainForm
                 Else
                     item.SubItems.Add(LookupResource(12904))
                 End If
-                ListView1.Items.Add(item)
+                FileListView.Items.Add(item)
             Next
         End If
         ProgressBar1.Visible = False
-        TextBox2.Enabled = True
+        PathTextBox.Enabled = True
     End Sub
+
+    Friend Shared Function LookupResource(ByVal id As Integer) As String
+        Return Localization3.ResourceLookup.GetString(id)
+    End Function
+
+    Private Sub ResetState()
+    End Sub
+
+    Private Sub PrepareSession()
+    End Sub
+
+    Friend Shared Sub AddItemToList(ByVal indicator As Object, ByVal panel As Object)
+        CType(indicator, Utilities2.ProgressIndicator).InitProgress(CType(panel, Control).FindForm())
+    End Sub
+
+    Friend Shared Function GetStateOne(ByVal form As MainForm) As BackgroundWorker
+        Return form.BackgroundWorker1
+    End Function
+
+    Friend Shared Function GetStateTwo(ByVal form As MainForm) As BackgroundWorker
+        Return form.SaveWorker
+    End Function
+
+    Friend Shared Sub SetLongValue(ByVal indicator As Object, ByVal value As Long)
+        CType(indicator, Utilities2.ProgressIndicator).Value = value
+    End Sub
+
+    Friend Shared Sub SetTextValue(ByVal indicator As Object, ByVal text As String)
+        CType(indicator, Utilities2.ProgressIndicator).ProgressText = text
+    End Sub
+
+    Friend Shared Sub SetAlternateTextValue(ByVal indicator As Object, ByVal text As String)
+        CType(indicator, Utilities2.ProgressIndicator).Text = text
+    End Sub
+
+    Friend Shared Sub ClearItemListState(ByVal indicator As Object)
+        CType(indicator, Utilities2.ProgressIndicator).Refresh()
+    End Sub
+
+    Friend Shared Sub InvokeEmnOnHost(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
+        hub.emn(handler)
+    End Sub
+
+    Friend Shared Sub InvokeEmkOnHost(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
+        hub.emk(handler)
+    End Sub
+
+    Friend Shared Sub ExportWithOptions(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
+        hub.emo(handler)
+    End Sub
+
+    Friend Shared Sub InvokeEmlOnHost(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
+        hub.eml(handler)
+    End Sub
+
+    Friend Shared Function InvokeHelperXpy(ByVal key As Object, ByVal fromPicker As Object, ByVal toPicker As Object) As z.ChartDataRecord
+        Return Database2.DataAccess16.LoadRecord(key, fromPicker, toPicker)
+    End Function
+
+    Friend Shared Function InvokeHelperXpv(ByVal key As Object, ByVal fromPicker As Object, ByVal toPicker As Object) As DataTable
+        Return Database2.DataAccess16.QueryDataTableByKey(key, fromPicker, toPicker)
+    End Function
+
+    Friend Shared Function InvokeHelperXpz(ByVal key As Object, ByVal billNo As Object, ByVal changedAt As Date, ByVal fromPicker As Object, ByVal toPicker As Object) As Boolean
+        Return Database2.DataAccess16.SaveParameterizedRecord(key, billNo, changedAt, fromPicker, toPicker)
+    End Function
+
+    Friend Shared Function IsValidValue(ByVal key As Object) As Boolean
+        Return Database2.DataAccess16.CheckExists(key)
+    End Function
 End Class
 End Namespace

@@ -23,8 +23,8 @@ Partial Friend Class MainForm
         Me.LeftSplitter = New System.Windows.Forms.Splitter
         Me.MenuSeparator = New System.Windows.Forms.ToolStripSeparator
         Me.PasteMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ExportWorker = New System.ComponentModel.BackgroundWorker
-        Me.ScanWorker = New System.ComponentModel.BackgroundWorker
+        Me.BackgroundWorker2 = New System.ComponentModel.BackgroundWorker
+        Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker
         Me.SaveWorker = New System.ComponentModel.BackgroundWorker
         Me.StatusPanel = New System.Windows.Forms.Panel
         Me.FileListView = New System.Windows.Forms.ListView
@@ -47,7 +47,7 @@ Partial Friend Class MainForm
         Me.TitleLabel = New System.Windows.Forms.Label
         Me.ContentPanel = New System.Windows.Forms.Panel
         Me.ResultGrid = New System.Windows.Forms.DataGridView
-        Me.ProgressIndicator1 = New Utilities2.ProgressIndicator
+        Me.ProgressBar1 = New Utilities2.ProgressIndicator
         Me.ToolbarPanel.SuspendLayout()
         Me.StatusPanel.SuspendLayout()
         Me.FooterPanel.SuspendLayout()
@@ -337,7 +337,7 @@ Partial Friend Class MainForm
         '
         'ContentPanel
         '
-        Me.ContentPanel.Controls.Add(Me.ProgressIndicator1)
+        Me.ContentPanel.Controls.Add(Me.ProgressBar1)
         Me.ContentPanel.Controls.Add(Me.ResultGrid)
         Me.ContentPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ContentPanel.Location = New System.Drawing.Point(336, 68)
@@ -369,17 +369,17 @@ Partial Friend Class MainForm
         Me.ResultGrid.Size = New System.Drawing.Size(679, 591)
         Me.ResultGrid.TabIndex = 4
         '
-        'ProgressIndicator1
+        'ProgressBar1
         '
-        Me.ProgressIndicator1.BackgroundImage = CType(resources.GetObject(CStr(LookupResource(26010))), System.Drawing.Image)
-        Me.ProgressIndicator1.Location = New System.Drawing.Point(170, 150)
-        Me.ProgressIndicator1.Name = CStr(LookupResource(26068))
-        SetLongValue(Me.ProgressIndicator1, 0L)
-        SetTextValue(Me.ProgressIndicator1, LookupResource(26094))
-        SetAlternateTextValue(Me.ProgressIndicator1, Nothing)
-        Me.ProgressIndicator1.Size = New System.Drawing.Size(380, 120)
-        Me.ProgressIndicator1.TabIndex = 5
-        Me.ProgressIndicator1.Visible = False
+        Me.ProgressBar1.BackgroundImage = CType(resources.GetObject(CStr(LookupResource(26010))), System.Drawing.Image)
+        Me.ProgressBar1.Location = New System.Drawing.Point(170, 150)
+        Me.ProgressBar1.Name = CStr(LookupResource(26068))
+        SetLongValue(Me.ProgressBar1, 0L)
+        SetTextValue(Me.ProgressBar1, LookupResource(26094))
+        SetAlternateTextValue(Me.ProgressBar1, Nothing)
+        Me.ProgressBar1.Size = New System.Drawing.Size(380, 120)
+        Me.ProgressBar1.TabIndex = 5
+        Me.ProgressBar1.Visible = False
         '
         'MainForm
         '
@@ -406,6 +406,24 @@ Partial Friend Class MainForm
         Me.ContentPanel.ResumeLayout(False)
         CType(Me.ResultGrid, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
+        AddHandler Me.Load, AddressOf HandleFormLoad
+        AddHandler Me.FormClosing, AddressOf HandleFormClosing
+        AddHandler Me.FirstButton.Click, AddressOf OnSessionStarted
+        AddHandler Me.ExportButton.Click, AddressOf RunExport
+        AddHandler Me.ContactLinkLabel.LinkClicked, AddressOf ToggleItemSelection
+        AddHandler Me.FileListView.MouseUp, AddressOf HandleGridMouseUp
+        AddHandler Me.PathTextBox.KeyPress, AddressOf OnKeyPressFilter
+        AddHandler Me.BackgroundWorker1.DoWork, AddressOf LoadRowItems
+        AddHandler Me.BackgroundWorker1.RunWorkerCompleted, AddressOf PopulateResultsList
+        AddHandler Me.BackgroundWorker2.DoWork, AddressOf SearchRowItems
+        AddHandler Me.BackgroundWorker2.RunWorkerCompleted, AddressOf OnWorkerCompleted
+        AddHandler Me.SaveWorker.DoWork, AddressOf StartBackgroundWork
+        AddHandler Me.SaveWorker.RunWorkerCompleted, AddressOf FinishBackgroundWork
+        AddHandler Me.CutMenuItem.Click, AddressOf RunFirstCommand
+        AddHandler Me.CopyMenuItem.Click, AddressOf RunSecondCommand
+        AddHandler Me.PasteMenuItem.Click, AddressOf RunThirdCommand
+        AddHandler Me.SelectAllMenuItem.Click, AddressOf RunFourthCommand
+        AddHandler Me.DeleteMenuItem.Click, AddressOf RunFifthCommand
 
     End Sub
     Friend WithEvents SelectAllMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -420,8 +438,8 @@ Partial Friend Class MainForm
     Friend WithEvents LeftSplitter As System.Windows.Forms.Splitter
     Friend WithEvents MenuSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PasteMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExportWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents ScanWorker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents SaveWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents StatusPanel As System.Windows.Forms.Panel
     Friend WithEvents FileListView As System.Windows.Forms.ListView
@@ -444,6 +462,6 @@ Partial Friend Class MainForm
     Friend WithEvents TitleLabel As System.Windows.Forms.Label
     Friend WithEvents ContentPanel As System.Windows.Forms.Panel
     Friend WithEvents ResultGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents ProgressIndicator1 As Utilities2.ProgressIndicator
+    Friend WithEvents ProgressBar1 As Utilities2.ProgressIndicator
 End Class
 End Namespace

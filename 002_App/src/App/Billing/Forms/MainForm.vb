@@ -3,29 +3,27 @@ Namespace App.Billing.Forms
 Partial Class MainForm
     Inherits Form
 
-    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
-    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
-    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents 剪切ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 复制ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Splitter2 As System.Windows.Forms.Splitter
     Friend WithEvents Panel5 As System.Windows.Forms.Panel
-    Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents MyProgress1 As Utilities2.ProgressIndicator
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 
     Private _rowItems As Object
     Private _isInitialized As Boolean
     Private _cachedTag As Object
     Private _contextValue As Object
     Private _pendingTag As Object
+    Private _components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
 
     Private Sub HandleFormClosing(ByVal e As Object, ByVal o As System.Windows.Forms.FormClosingEventArgs)
         ' This mirrors HandleFormLoad by passing the same two handler methods to the event hub.
-        CType(CType(GetExpressLedgerItem(GetBillingSource()), App.Ui.快递出账易综合版)._firstValue, App.Ui4.MainForm).ConfigSaved = False
+        My.Forms.快递出账易综合版._firstValue.ConfigSaved = False
         ExportWithOptions(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf OnItemProgress))
         InvokeEmlOnHost(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf OnMessageReceived))
     End Sub
@@ -36,17 +34,17 @@ Partial Class MainForm
         ResetState()
         InvokeEmkOnHost(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf OnMessageReceived))
         PrepareSession()
-        AddItemToList(MyProgress1, Panel2)
+        AddItemToList(ProgressBar1, ContentPanel)
         ' The date is reformatted and parsed back, then each picker gets the same date plus its
         ' own resource suffix. CDate throws if the combined text does not parse under the current
         ' culture.
-        dateValue = CDate(Format(DateTimePicker2.Value, LookupResource(25520)))
-        DateTimePicker2.Value = CDate(CStr(dateValue) & LookupResource(26108))
-        DateTimePicker3.Value = CDate(CStr(dateValue) & LookupResource(26130))
+        dateValue = CDate(Format(StartDatePicker.Value, LookupResource(25520)))
+        StartDatePicker.Value = CDate(CStr(dateValue) & LookupResource(26108))
+        EndDatePicker.Value = CDate(CStr(dateValue) & LookupResource(26130))
         ' The picker controls themselves are stored, not their values, so later readers see
         ' whatever the pickers hold at that moment.
-        _contextValue = DateTimePicker2
-        _pendingTag = DateTimePicker3
+        _contextValue = StartDatePicker
+        _pendingTag = EndDatePicker
     End Sub
 
     Private Sub OnItemProgress(ByVal value As Integer)
@@ -59,8 +57,8 @@ Partial Class MainForm
     End Sub
 
     Private Sub OnDataTableChanged(ByVal e As System.Data.DataTable, ByVal o As System.EventArgs)
-        DataGridView1.DataSource = e
-        Label4.Text = CStr(DataGridView1.Rows.Count)
+        ResultGrid.DataSource = e
+        SubtitleLabel.Text = CStr(ResultGrid.Rows.Count)
     End Sub
 
     Private Sub OnSessionStarted(ByVal e As Object, ByVal o As System.EventArgs)
@@ -68,12 +66,12 @@ Partial Class MainForm
         GetStateOne(Me).WorkerSupportsCancellation = True
         ' If the worker is already busy, the request is dropped rather than queued.
         If Not GetStateOne(Me).IsBusy Then
-            _contextValue = DateTimePicker2
-            _pendingTag = DateTimePicker3
-            SetLongValue(MyProgress1, 0L)
-            SetAlternateTextValue(MyProgress1, LookupResource(26188))
-            ClearItemListState(MyProgress1)
-            MyProgress1.Visible = True
+            _contextValue = StartDatePicker
+            _pendingTag = EndDatePicker
+            SetLongValue(ProgressBar1, 0L)
+            SetAlternateTextValue(ProgressBar1, LookupResource(26188))
+            ClearItemListState(ProgressBar1)
+            ProgressBar1.Visible = True
             ' This is a one-element array, so UBound returns 0 and the loop below runs once unless
             ' _rowItems is replaced before completion.
             _rowItems = New String(0) {}
@@ -82,7 +80,7 @@ Partial Class MainForm
     End Sub
 
     Private Sub PopulateResultsList(ByVal e As Object, ByVal o As System.ComponentModel.RunWorkerCompletedEventArgs)
-        ListView1.Items.Clear()
+        FileListView.Items.Clear()
         ' When not initialized, the list stays empty but the indicator is still hidden.
         If _isInitialized Then
             For i As Long = 0 To UBound(_rowItems, 1)
@@ -100,25 +98,25 @@ Partial Class MainForm
                 Else
                     listview1Item.SubItems.Add(LookupResource(12904))
                 End If
-                ListView1.Items.Add(listview1Item)
+                FileListView.Items.Add(listview1Item)
             Next
         End If
-        MyProgress1.Visible = False
+        ProgressBar1.Visible = False
     End Sub
 
-    Private Sub SelectAllItems(ByVal e As Object, ByVal o As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+    Private Sub SelectAllItems(ByVal e As Object, ByVal o As LinkLabelLinkClickedEventArgs) Handles SiteLinkLabel.LinkClicked
         Try
-            For i As Integer = 0 To ListView1.Items.Count - 1
-                ListView1.Items(i).Checked = True
+            For i As Integer = 0 To FileListView.Items.Count - 1
+                FileListView.Items(i).Checked = True
             Next
         Catch erro As System.Exception
         End Try
     End Sub
 
-    Private Sub DeselectAllItems(ByVal e As Object, ByVal o As LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
+    Private Sub DeselectAllItems(ByVal e As Object, ByVal o As LinkLabelLinkClickedEventArgs) Handles HelpLinkLabel.LinkClicked
         Try
-            For i As Integer = 0 To ListView1.Items.Count - 1
-                ListView1.Items(i).Checked = False
+            For i As Integer = 0 To FileListView.Items.Count - 1
+                FileListView.Items(i).Checked = False
             Next
         Catch erro As System.Exception
         End Try
@@ -126,25 +124,25 @@ Partial Class MainForm
 
     Private Sub ToggleItemSelection(ByVal e As Object, ByVal o As LinkLabelLinkClickedEventArgs)
         Try
-            For i As Integer = 0 To ListView1.Items.Count - 1
-                ListView1.Items(i).Checked = Not ListView1.Items(i).Checked
+            For i As Integer = 0 To FileListView.Items.Count - 1
+                FileListView.Items(i).Checked = Not FileListView.Items(i).Checked
             Next
         Catch erro As System.Exception
         End Try
     End Sub
 
     Private Sub HandleGridMouseUp(ByVal e As Object, ByVal o As System.Windows.Forms.MouseEventArgs)
-        If ListView1.SelectedItems.Count <> 0 Then
+        If FileListView.SelectedItems.Count <> 0 Then
             ' Sub-item 1 is the row text added in PopulateResultsList; sub-item 0 is the empty
             ' leading text.
-            _cachedTag = ListView1.SelectedItems(0).SubItems(1).Text
+            _cachedTag = FileListView.SelectedItems(0).SubItems(1).Text
             GetStateTwo(Me).WorkerReportsProgress = True
             GetStateTwo(Me).WorkerSupportsCancellation = True
             If Not GetStateTwo(Me).IsBusy Then
-                SetLongValue(MyProgress1, 0L)
-                SetAlternateTextValue(MyProgress1, LookupResource(26188))
-                ClearItemListState(MyProgress1)
-                MyProgress1.Visible = True
+                SetLongValue(ProgressBar1, 0L)
+                SetAlternateTextValue(ProgressBar1, LookupResource(26188))
+                ClearItemListState(ProgressBar1)
+                ProgressBar1.Visible = True
                 GetStateTwo(Me).RunWorkerAsync()
             End If
         End If
@@ -154,11 +152,23 @@ Partial Class MainForm
         ' The helper call runs on the worker thread; only handing over its result goes through the
         ' UI thread. With one argument, Control.Invoke passes that result to the EventHandler as
         ' sender, with EventArgs.Empty.
-        Me.Invoke(New EventHandler(AddressOf OnTableChanging), New Object() {InvokeHelperXpv(_cachedTag, _contextValue, _pendingTag)})
+        Me.Invoke(New EventHandler(AddressOf OnDataTableChanged), New Object() {InvokeHelperXpv(_cachedTag, _contextValue, _pendingTag)})
+    End Sub
+
+    Private Sub LoadRowItems(ByVal e As Object, ByVal o As System.ComponentModel.DoWorkEventArgs)
+        Dim rows As String() = New String(0) {}
+        _isInitialized = Database2.DataAccess16.ReadStringRows(rows, _contextValue, _pendingTag)
+        _rowItems = rows
+    End Sub
+
+    Private Sub SearchRowItems(ByVal e As Object, ByVal o As System.ComponentModel.DoWorkEventArgs)
+        Dim rows As String() = New String(0) {}
+        _isInitialized = Database2.DataAccess16.InsertParameterizedRow(Trim(PathTextBox.Text), rows, StartDatePicker, EndDatePicker)
+        _rowItems = rows
     End Sub
 
     Private Sub FinishBackgroundWork(ByVal e As Object, ByVal o As System.ComponentModel.RunWorkerCompletedEventArgs)
-        MyProgress1.Visible = False
+        ProgressBar1.Visible = False
     End Sub
 End Class
 End Namespace
