@@ -242,7 +242,7 @@ Namespace App.Billing
         ''' stored as Nothing.
         ''' </summary>
         Friend Shared Sub InitializeWorkerOne(e As Object, o As Object)
-            DirectCast(e, MainForm).BackgroundWorker12 = DirectCast(o, System.ComponentModel.BackgroundWorker)
+            DirectCast(e, MainForm).BackgroundWorker1 = DirectCast(o, System.ComponentModel.BackgroundWorker)
         End Sub
 
         Friend Shared Sub InitializeWorkerTwo(e As Object, o As Object)
@@ -561,6 +561,358 @@ Namespace App.Billing
         ''' </summary>
         Friend Shared Sub AddControl(e As Object, o As Object)
             DirectCast(e, Control.ControlCollection).Add(DirectCast(o, Control))
+        End Sub
+
+        Friend Shared Function GetButton1(e As Object) As Object
+            Return DirectCast(e, MainForm).Button1
+        End Function
+        Friend Shared Function GetButton2(e As Object) As Object
+            Return DirectCast(e, MainForm).Button2
+        End Function
+        Friend Shared Function GetButton3(e As Object) As Object
+            Return DirectCast(e, MainForm).Button3
+        End Function
+        Friend Shared Function GetButton4(e As Object) As Object
+            Return DirectCast(e, MainForm).Button4
+        End Function
+        Friend Shared Function GetButton5(e As Object) As Object
+            Return DirectCast(e, MainForm).Button5
+        End Function
+        Friend Shared Function GetSplitter1(e As Object) As Object
+            Return DirectCast(e, MainForm).Splitter1
+        End Function
+        Friend Shared Function GetSplitter2(e As Object) As Object
+            Return DirectCast(e, MainForm).Splitter2
+        End Function
+        Friend Shared Function GetLabel1(e As Object) As Object
+            Return DirectCast(e, MainForm).Label1
+        End Function
+        Friend Shared Function GetLabel2(e As Object) As Object
+            Return DirectCast(e, MainForm).Label2
+        End Function
+        Friend Shared Function GetLabel3(e As Object) As Object
+            Return DirectCast(e, MainForm).Label3
+        End Function
+        Friend Shared Function GetLabel4(e As Object) As Object
+            Return DirectCast(e, MainForm).Label4
+        End Function
+        Friend Shared Function GetLabel6(e As Object) As Object
+            Return DirectCast(e, MainForm).Label6
+        End Function
+        Friend Shared Function GetLabel9(e As Object) As Object
+            Return DirectCast(e, MainForm).Label9
+        End Function
+        Friend Shared Function GetTextBox1(e As Object) As Object
+            Return DirectCast(e, MainForm).TextBox1
+        End Function
+        Friend Shared Function GetTextBox3(e As Object) As Object
+            Return DirectCast(e, MainForm).TextBox3
+        End Function
+        Friend Shared Function GetDateTimePicker2(e As Object) As Object
+            Return DirectCast(e, MainForm).DateTimePicker2
+        End Function
+        Friend Shared Function GetDateTimePicker3(e As Object) As Object
+            Return DirectCast(e, MainForm).DateTimePicker3
+        End Function
+        Friend Shared Function GetMyProgress1(e As Object) As Object
+            Return DirectCast(e, MainForm).MyProgress1
+        End Function
+        Friend Shared Function ReadSecondTextBox(e As Object) As Object
+            Return DirectCast(e, MainForm).TextBox2
+        End Function
+        Friend Shared Function GetLayoutItem1(e As Object) As Object
+            Return DirectCast(e, MainForm).ColumnHeader1
+        End Function
+        Friend Shared Function GetLayoutItem2(e As Object) As Object
+            Return DirectCast(e, MainForm).ColumnHeader2
+        End Function
+        Friend Shared Function GetLayoutItem3(e As Object) As Object
+            Return DirectCast(e, MainForm).ColumnHeader3
+        End Function
+        Friend Shared Function GetLayoutItem4(e As Object) As Object
+            Return DirectCast(e, MainForm).ColumnHeader4
+        End Function
+        Friend Shared Function ReadInput(e As Object) As Object
+            Return DirectCast(e, MainForm).BackgroundWorker3
+        End Function
+        Friend Shared Function ReadCaption(e As Object) As Object
+            Return DirectCast(e, MainForm).BackgroundWorker2
+        End Function
+        Friend Shared Sub SetTabIndex(e As Object, o As Integer)
+            DirectCast(e, Control).TabIndex = o
+        End Sub
+        Friend Shared Sub SetLocation(e As Object, o As Point)
+            DirectCast(e, Control).Location = o
+        End Sub
+        Friend Shared Sub SetDock(e As Object, o As DockStyle)
+            DirectCast(e, Control).Dock = o
+        End Sub
+        Friend Shared Sub SetSplitterDock(e As Object, o As DockStyle)
+            DirectCast(e, Control).Dock = o
+        End Sub
+        Friend Shared Sub SetLabelText(e As Object, o As Object)
+            DirectCast(e, Control).Text = CStr(o)
+        End Sub
+        Friend Shared Sub SetButtonText(e As Object, o As Object)
+            DirectCast(e, Control).Text = CStr(o)
+        End Sub
+        Friend Shared Sub SetFormText(e As Object, o As Object)
+            DirectCast(e, Control).Text = CStr(o)
+        End Sub
+        Friend Shared Sub SetForeColor(e As Object, o As Color)
+            DirectCast(e, Control).ForeColor = o
+        End Sub
+        Friend Shared Sub SetBackColor(e As Object, o As Color)
+            DirectCast(e, Control).BackColor = o
+        End Sub
+        Friend Shared Sub SetFormBackColor(e As Object, o As Color)
+            DirectCast(e, Control).BackColor = o
+        End Sub
+        Friend Shared Sub SetButtonUseVisualStyleBackColor(e As Object, o As Boolean)
+            DirectCast(e, ButtonBase).UseVisualStyleBackColor = o
+        End Sub
+        Friend Shared Sub SetButtonFlatStyle(e As Object, o As FlatStyle)
+            DirectCast(e, ButtonBase).FlatStyle = o
+        End Sub
+        Friend Shared Sub SetButtonBackColor(e As Object, o As Color)
+            DirectCast(e, Control).BackColor = o
+        End Sub
+        Friend Shared Sub SetLabelAutoSize(e As Object, o As Boolean)
+            DirectCast(e, Control).AutoSize = o
+        End Sub
+        Friend Shared Sub SetLabelTextAlign(e As Object, o As ContentAlignment)
+            DirectCast(e, Label).TextAlign = o
+        End Sub
+        Friend Shared Sub SetContextMenuStrip2(e As Object, o As ContextMenuStrip)
+            DirectCast(e, Control).ContextMenuStrip = o
+        End Sub
+        Friend Shared Sub SetColumnHeaderWidth(e As Object, o As Integer)
+            DirectCast(e, ColumnHeader).Width = o
+        End Sub
+        Friend Shared Sub SetColumnHeaderText(e As Object, o As Object)
+            DirectCast(e, ColumnHeader).Text = CStr(o)
+        End Sub
+        Friend Shared Sub SetNumericValue(e As Object, o As Long)
+            DirectCast(e, Utilities2.ProgressIndicator).Value = o
+        End Sub
+        Friend Shared Sub ApplyOuText(e As Object, o As Object)
+            DirectCast(e, Utilities2.ProgressIndicator).ProgressText = CStr(o)
+        End Sub
+        Friend Shared Sub ApplyOuSecondText(e As Object, o As Object)
+            DirectCast(e, Control).Text = CStr(o)
+        End Sub
+        Friend Shared Sub SetVisible(e As Object, o As Boolean)
+            DirectCast(e, Control).Visible = o
+        End Sub
+        Friend Shared Sub SetEnabled(e As Object, o As Boolean)
+            DirectCast(e, Control).Enabled = o
+        End Sub
+        Friend Shared Sub SetSplitterTabStop(e As Object, o As Boolean)
+            DirectCast(e, Control).TabStop = o
+        End Sub
+        Friend Shared Sub SetSelectionMode(e As Object, o As DataGridViewSelectionMode)
+            DirectCast(e, DataGridView).SelectionMode = o
+        End Sub
+        Friend Shared Sub SetRowHeight(e As Object, o As Integer)
+            DirectCast(e, DataGridViewRow).Height = o
+        End Sub
+        Friend Shared Sub SetRowHeadersWidthSizeMode(e As Object, o As DataGridViewRowHeadersWidthSizeMode)
+            DirectCast(e, DataGridView).RowHeadersWidthSizeMode = o
+        End Sub
+        Friend Shared Sub SetReadOnly(e As Object, o As Boolean)
+            DirectCast(e, DataGridView).ReadOnly = o
+        End Sub
+        Friend Shared Sub SetMultiSelect(e As Object, o As Boolean)
+            DirectCast(e, DataGridView).MultiSelect = o
+        End Sub
+        Friend Shared Sub SetGridColor(e As Object, o As Color)
+            DirectCast(e, DataGridView).GridColor = o
+        End Sub
+        Friend Shared Sub SetFormat(e As Object, o As DateTimePickerFormat)
+            DirectCast(e, DateTimePicker).Format = o
+        End Sub
+        Friend Shared Sub SetCustomFormat(e As Object, o As Object)
+            DirectCast(e, DateTimePicker).CustomFormat = CStr(o)
+        End Sub
+        Friend Shared Sub SetColumnHeadersHeightSizeMode(e As Object, o As DataGridViewColumnHeadersHeightSizeMode)
+            DirectCast(e, DataGridView).ColumnHeadersHeightSizeMode = o
+        End Sub
+        Friend Shared Sub SetColumnHeadersHeight(e As Object, o As Integer)
+            DirectCast(e, DataGridView).ColumnHeadersHeight = o
+        End Sub
+        Friend Shared Sub SetClipboardCopyMode(e As Object, o As DataGridViewClipboardCopyMode)
+            DirectCast(e, DataGridView).ClipboardCopyMode = o
+        End Sub
+        Friend Shared Sub SetCellStyleBackColor(e As Object, o As Color)
+            DirectCast(e, DataGridViewCellStyle).BackColor = o
+        End Sub
+        Friend Shared Sub SetBorderStyle(e As Object, o As BorderStyle)
+            DirectCast(e, DataGridView).BorderStyle = o
+        End Sub
+        Friend Shared Sub SetBackgroundColor(e As Object, o As Color)
+            DirectCast(e, DataGridView).BackgroundColor = o
+        End Sub
+        Friend Shared Sub SetAlternatingRowsDefaultCellStyle(e As Object, o As DataGridViewCellStyle)
+            DirectCast(e, DataGridView).AlternatingRowsDefaultCellStyle = o
+        End Sub
+        Friend Shared Sub SetAllowUserToResizeRows(e As Object, o As Boolean)
+            DirectCast(e, DataGridView).AllowUserToResizeRows = o
+        End Sub
+        Friend Shared Sub SetAllowUserToDeleteRows(e As Object, o As Boolean)
+            DirectCast(e, DataGridView).AllowUserToDeleteRows = o
+        End Sub
+        Friend Shared Sub SetAllowUserToAddRows(e As Object, o As Boolean)
+            DirectCast(e, DataGridView).AllowUserToAddRows = o
+        End Sub
+        Friend Shared Sub SetView(e As Object, o As View)
+            DirectCast(e, ListView).View = o
+        End Sub
+        Friend Shared Sub SetUseCompatibleStateImageBehavior(e As Object, o As Boolean)
+            DirectCast(e, ListView).UseCompatibleStateImageBehavior = o
+        End Sub
+        Friend Shared Sub SetSorting(e As Object, o As SortOrder)
+            DirectCast(e, ListView).Sorting = o
+        End Sub
+        Friend Shared Sub SetShowItemToolTips(e As Object, o As Boolean)
+            DirectCast(e, ListView).ShowItemToolTips = o
+        End Sub
+        Friend Shared Sub SetFullRowSelect(e As Object, o As Boolean)
+            DirectCast(e, ListView).FullRowSelect = o
+        End Sub
+        Friend Shared Sub SetFormClientSize(e As Object, o As Size)
+            DirectCast(e, Form).ClientSize = o
+        End Sub
+        Friend Shared Sub SetFont(e As Object, o As Font)
+            DirectCast(e, Control).Font = o
+        End Sub
+        Friend Shared Sub SetBackgroundImage(e As Object, o As Image)
+            DirectCast(e, Control).BackgroundImage = o
+        End Sub
+        Friend Shared Sub SetAutoScaleMode(e As Object, o As AutoScaleMode)
+            DirectCast(e, ContainerControl).AutoScaleMode = o
+        End Sub
+        Friend Shared Sub SetAutoScaleDimensions(e As Object, o As SizeF)
+            DirectCast(e, ContainerControl).AutoScaleDimensions = o
+        End Sub
+        Friend Shared Sub SetWorkerSupportsCancellation(e As Object, o As Boolean)
+            DirectCast(e, System.ComponentModel.BackgroundWorker).WorkerSupportsCancellation = o
+        End Sub
+        Friend Shared Sub SetWorkerReportsProgress(e As Object, o As Boolean)
+            DirectCast(e, System.ComponentModel.BackgroundWorker).WorkerReportsProgress = o
+        End Sub
+        Friend Shared Sub ResumeControlLayout(e As Object, o As Boolean)
+            DirectCast(e, Control).ResumeLayout(o)
+        End Sub
+        Friend Shared Sub PerformControlLayout(e As Object)
+            DirectCast(e, Control).PerformLayout()
+        End Sub
+        Friend Shared Sub EndInitialization(e As Object)
+            DirectCast(e, System.ComponentModel.ISupportInitialize).EndInit()
+        End Sub
+        Friend Shared Function CreateRgbColor(r As Integer, g As Integer, b As Integer) As Color
+            Return Color.FromArgb(r, g, b)
+        End Function
+        Friend Shared Function GetWhiteColor() As Color
+            Return Color.White
+        End Function
+        Friend Shared Function GetTransparentColor() As Color
+            Return Color.Transparent
+        End Function
+        Friend Shared Function GetGradientActiveCaptionColor() As Color
+            Return SystemColors.GradientActiveCaption
+        End Function
+        Friend Shared Function GetRowTemplate(e As Object) As Object
+            Return DirectCast(e, DataGridView).RowTemplate
+        End Function
+        Friend Shared Function GetListViewColumns(e As Object) As Object
+            Return DirectCast(e, ListView).Columns
+        End Function
+        Friend Shared Sub AddColumnHeaders(e As Object, o As ColumnHeader())
+            DirectCast(e, ListView.ColumnHeaderCollection).AddRange(o)
+        End Sub
+        Friend Shared Function GetResourceObject(e As Object, o As Object) As Object
+            Return DirectCast(e, System.ComponentModel.ComponentResourceManager).GetObject(CStr(o))
+        End Function
+        Friend Shared Function IsWorkerBusy(e As Object) As Boolean
+            Return DirectCast(e, System.ComponentModel.BackgroundWorker).IsBusy
+        End Function
+        Friend Shared Sub StartWorker(e As Object)
+            DirectCast(e, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
+        End Sub
+        Friend Shared Sub RunTask(e As Object)
+            DirectCast(e, Control).Refresh()
+        End Sub
+        Friend Shared Function GetTextBoxText(e As Object) As String
+            Return DirectCast(e, TextBox).Text
+        End Function
+        Friend Shared Function TrimText(e As String) As String
+            Return Trim(e)
+        End Function
+        Friend Shared Function CompareStrings(a As String, b As String, textCompare As Boolean) As Integer
+            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(a, b, textCompare)
+        End Function
+        Friend Shared Sub InvokeOnControl(e As Object, o As [Delegate], args As Object())
+            DirectCast(e, Control).Invoke(o, args)
+        End Sub
+        Friend Shared Sub ShowModalDialog(e As Object)
+            DirectCast(e, Form).ShowDialog()
+        End Sub
+        Friend Shared Function GetCurrentCell(e As Object) As Object
+            Return DirectCast(e, DataGridView).CurrentCell
+        End Function
+        Friend Shared Function GetCellRowIndex(e As Object) As Long
+            Return DirectCast(e, DataGridViewCell).RowIndex
+        End Function
+        Friend Shared Function GetGridRows(e As Object) As Object
+            Return DirectCast(e, DataGridView).Rows
+        End Function
+        Friend Shared Function GetRowAt(e As Object, index As Integer) As Object
+            Return DirectCast(e, DataGridViewRowCollection)(index)
+        End Function
+        Friend Shared Function GetRowCells(e As Object) As Object
+            Return DirectCast(e, DataGridViewRow).Cells
+        End Function
+        Friend Shared Function GetCellAt(e As Object, index As Integer) As Object
+            Return DirectCast(e, DataGridViewCellCollection)(index)
+        End Function
+        Friend Shared Function GetCellValue(e As Object) As Object
+            Return DirectCast(e, DataGridViewCell).Value
+        End Function
+        Friend Shared Function CellToText(e As Object) As Object
+            Return CStr(e)
+        End Function
+        Friend Shared Sub CopyToClipboard(e As String)
+            Clipboard.SetText(e)
+        End Sub
+        Friend Shared Sub TrackInstance(e As Object)
+            _instances.Add(New WeakReference(e))
+        End Sub
+        Friend Shared Function SaveData(e As String) As DataTable
+            Return FilterBillNumbers(App.Data.RecordDataAccess.GetDataTable(), e)
+        End Function
+        Friend Shared Sub OnTableChanged(e As Object, table As DataTable, o As EventArgs)
+            DirectCast(e, MainForm).DataGridView1.DataSource = table : DirectCast(e, MainForm).Label4.Text = CStr(DirectCast(e, MainForm).DataGridView1.Rows.Count)
+        End Sub
+
+        Private Shared _instances As New List(Of WeakReference)
+
+        Friend Shared Function FilterBillNumbers(ByVal table As DataTable, ByVal text As String) As DataTable
+            For Each row As DataRow In table.Select()
+                If InStr(CStr(row(1)), text) = 0 Then row.Delete()
+            Next
+            table.AcceptChanges()
+            Return table
+        End Function
+
+        Public Sub New()
+            InitializeComponent()
+            AddFormLoadHandler(Me, New EventHandler(AddressOf RunStartupSequence))
+            AddHandler BackgroundWorker3.RunWorkerCompleted, AddressOf OnWorkerCompleted
+            AddHandler BackgroundWorker2.DoWork, AddressOf OnWorkerDoWork
+            AddHandler BackgroundWorker2.RunWorkerCompleted, AddressOf OnWorkerCompleted
+            AddHandler Button2.Click, AddressOf ValidateAndReload
+            AddHandler Button4.Click, AddressOf OnQueryRecord
+            AddHandler 复制账单号码ToolStripMenuItem.Click, AddressOf LoadBillNumber
         End Sub
 
     End Class
