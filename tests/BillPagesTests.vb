@@ -1,0 +1,64 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+Public Class BillPagesTests
+
+    Private Shared Sub Run(ByVal target As Object, ByVal name As String, ParamArray args As Object())
+        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
+    End Sub
+
+    <Fact>
+    Public Sub BillGenerationTicksAllNoneAndInverts()
+        Using form As New App.Billing.Forms.MainForm()
+            form.FileListView.Items.Add("a")
+            form.FileListView.Items.Add("b").Checked = True
+            Run(form, "ToggleItemSelection", form, Nothing)
+            Assert.True(form.FileListView.Items(0).Checked)
+            Assert.False(form.FileListView.Items(1).Checked)
+            Run(form, "SelectAllItems", form, Nothing)
+            Assert.Equal(2, form.FileListView.CheckedItems.Count)
+            Run(form, "DeselectAllItems", form, Nothing)
+            Assert.Equal(0, form.FileListView.CheckedItems.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BillGenerationSearchStartsOnlyOnEnterWithText()
+        Using form As New App.Billing.Forms.MainForm()
+            Dim key As New KeyPressEventArgs("a"c)
+            Run(form, "OnKeyPressFilter", form.PathTextBox, key)
+            Assert.False(key.Handled)
+            form.PathTextBox.Text = "   "
+            key = New KeyPressEventArgs(ChrW(13))
+            Run(form, "OnKeyPressFilter", form.PathTextBox, key)
+            Assert.True(key.Handled)
+            Assert.True(form.PathTextBox.Enabled)
+            Assert.False(form.BackgroundWorker2.IsBusy)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BillQueryShowsTheFoundBillsAndTheirCount()
+        Using form As New App.Billing.MainForm()
+            Dim table As New DataTable()
+            table.Columns.Add("id")
+            table.Columns.Add("no")
+            table.Rows.Add("1", "ZD001")
+            table.Rows.Add("2", "ZD002")
+            table.Rows.Add("3", "XY003")
+            App.Billing.MainForm.OnTableChanged(form, App.Billing.MainForm.FilterBillNumbers(table, "ZD"), EventArgs.Empty)
+            Assert.Equal(2, form.DataGridView1.Rows.Count)
+            Assert.Equal("2", form.Label4.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BillQueryIgnoresABlankSearch()
+        Using form As New App.Billing.MainForm()
+            form.TextBox1.Text = "  "
+            Run(form, "ValidateAndReload", form, EventArgs.Empty)
+            Assert.False(form.BackgroundWorker2.IsBusy)
+            Assert.False(form.MyProgress1.Visible)
+        End Using
+    End Sub
+End Class
