@@ -61,4 +61,24 @@ Public Class BillPagesTests
             Assert.False(form.MyProgress1.Visible)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub StatisticsTicksItemsAndShowsASearchResult()
+        Using form As New App.Editor2.MainForm()
+            form.ListView1.Items.Add("a").Checked = True
+            form.ListView1.Items.Add("b")
+            Run(form, "OnToggleAllLinkClicked", form, Nothing)
+            Assert.False(form.ListView1.Items(0).Checked)
+            Assert.True(form.ListView1.Items(1).Checked)
+            Run(form, "OnSelectAllLinkClicked", form, Nothing)
+            Assert.Equal(2, form.ListView1.CheckedItems.Count)
+            Run(form, "OnClearAllLinkClicked", form, Nothing)
+            Assert.Equal(0, form.ListView1.CheckedItems.Count)
+            Dim table As New DataTable()
+            table.Columns.Add("no")
+            table.Rows.Add("YD1")
+            Run(form, "OnDataTableChanged", table, EventArgs.Empty)
+            Assert.Equal("1", form.Label4.Text)
+        End Using
+    End Sub
 End Class

@@ -242,7 +242,7 @@ Namespace App.Editor2
         Private Sub StartBackgroundLoad(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
             ' DoWork runs off the UI thread; the ExecuteNjXnz result is passed as the single
             ' argument to HandleTableEventTwo through InvokeOnControl.
-            InvokeOnControl(Me, New System.EventHandler(AddressOf HandleTableEventTwo), New Object() {ExecuteNjXnz(GetTextBoxText(GetTextBox1(Me)))})
+            InvokeOnControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {ExecuteNjXnz(GetTextBoxText(GetTextBox1(Me)))})
         End Sub
 
         Private Sub OnLoadWorkerFinished(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -267,7 +267,7 @@ Namespace App.Editor2
         End Sub
 
         Private Sub StartBackgroundSave(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-            InvokeOnControl(Me, New System.EventHandler(AddressOf HandleTableEventThree), New Object() {ExecuteNjXoa(GetTextBoxText(GetTextBox2(Me)))})
+            InvokeOnControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {ExecuteNjXoa(GetTextBoxText(GetTextBox2(Me)))})
         End Sub
 
         Private Sub OnSaveWorkerFinished(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -349,6 +349,287 @@ Namespace App.Editor2
             End If
 
             SetControlVisible(GetMyProgress1(Me), False)
+        End Sub
+
+        Friend Shared Function GetDataGridView1(e As Object) As Object
+            Return DirectCast(e, MainForm).DataGridView1
+        End Function
+        Friend Shared Function GetDataGridView2(e As Object) As Object
+            Return DirectCast(e, MainForm).DataGridView2
+        End Function
+        Friend Shared Function GetMyProgress1(e As Object) As Object
+            Return DirectCast(e, MainForm).MyProgress1
+        End Function
+        Friend Shared Function GetListView1(e As Object) As Object
+            Return DirectCast(e, MainForm).ListView1
+        End Function
+        Friend Shared Function GetDateTimePicker2(e As Object) As Object
+            Return DirectCast(e, MainForm).DateTimePicker2
+        End Function
+        Friend Shared Function GetDateTimePicker3(e As Object) As Object
+            Return DirectCast(e, MainForm).DateTimePicker3
+        End Function
+        Friend Shared Function GetTextBox1(e As Object) As Object
+            Return DirectCast(e, MainForm).TextBox1
+        End Function
+        Friend Shared Function GetTextBox2(e As Object) As Object
+            Return DirectCast(e, MainForm).TextBox2
+        End Function
+        Friend Shared Function GetLabel4(e As Object) As Object
+            Return DirectCast(e, MainForm).Label4
+        End Function
+        Friend Shared Function InvokeStep3dc(e As Object) As Object
+            Return DirectCast(e, MainForm).BackgroundWorker1
+        End Function
+        Friend Shared Function InvokeNf58(e As Object) As Object
+            Return DirectCast(e, MainForm).BackgroundWorker2
+        End Function
+        Friend Shared Function InvokeNbb7(e As Object) As Object
+            Return DirectCast(e, MainForm).BackgroundWorker3
+        End Function
+        Friend Shared Function InvokeNefb(e As Object) As Object
+            Return DirectCast(e, MainForm).BackgroundWorker4
+        End Function
+        Friend Shared Function ResolveResource(id As Integer) As String
+            Return Localization3.ResourceLookup.GetString(id)
+        End Function
+        Friend Shared Function GetColumns(e As Object) As Object
+            Return DirectCast(e, DataGridView).Columns
+        End Function
+        Friend Shared Function GetRows(e As Object) As Object
+            Return DirectCast(e, DataGridView).Rows
+        End Function
+        Friend Shared Function GetRowAt(e As Object, index As Integer) As Object
+            Return DirectCast(e, DataGridViewRowCollection)(index)
+        End Function
+        Friend Shared Function GetRowCells(e As Object) As Object
+            Return DirectCast(e, DataGridViewRow).Cells
+        End Function
+        Friend Shared Function GetCellAt(e As Object, index As Integer) As Object
+            Return DirectCast(e, DataGridViewCellCollection)(index)
+        End Function
+        Friend Shared Function GetCellValue(e As Object) As Object
+            Return DirectCast(e, DataGridViewCell).Value
+        End Function
+        Friend Shared Sub SetCellValue(e As Object, o As Object)
+            DirectCast(e, DataGridViewCell).Value = o
+        End Sub
+        Friend Shared Sub SetCellSelected(e As Object, o As Boolean)
+            DirectCast(e, DataGridViewCell).Selected = o
+        End Sub
+        Friend Shared Sub SetRowSelected(e As Object, o As Boolean)
+            DirectCast(e, DataGridViewRow).Selected = o
+        End Sub
+        Friend Shared Function GetCurrentRow(e As Object) As Object
+            Return DirectCast(e, DataGridView).CurrentRow
+        End Function
+        Friend Shared Sub SetCurrentCell(e As Object, o As Object)
+            DirectCast(e, DataGridView).CurrentCell = DirectCast(o, DataGridViewCell)
+        End Sub
+        Friend Shared Sub ClearGridSelection(e As Object)
+            DirectCast(e, DataGridView).ClearSelection()
+        End Sub
+        Friend Shared Function AddRow(e As Object) As Integer
+            Return DirectCast(e, DataGridViewRowCollection).Add()
+        End Function
+        Friend Shared Sub ClearColumns(e As Object)
+            DirectCast(e, DataGridViewColumnCollection).Clear()
+        End Sub
+        Friend Shared Sub AddColumn(e As Object, name As String, header As String)
+            DirectCast(e, DataGridViewColumnCollection).Add(name, header)
+        End Sub
+        Friend Shared Function GetColumnAt(e As Object, index As Integer) As Object
+            Return DirectCast(e, DataGridViewColumnCollection)(index)
+        End Function
+        Friend Shared Sub SetColumnWidth(e As Object, o As Integer)
+            DirectCast(e, DataGridViewColumn).Width = o
+        End Sub
+        Friend Shared Sub SetDataSource(e As Object, o As Object)
+            DirectCast(e, DataGridView).DataSource = o
+        End Sub
+        Friend Shared Function GetRowCount(e As Object) As Integer
+            Return DirectCast(e, DataGridView).Rows.Count
+        End Function
+        Friend Shared Function GetCellRowIndex(e As DataGridViewCellMouseEventArgs) As Integer
+            Return e.RowIndex
+        End Function
+        Friend Shared Function GetCellColumnIndex(e As DataGridViewCellMouseEventArgs) As Integer
+            Return e.ColumnIndex
+        End Function
+        Friend Shared Function GetMouseButton(e As DataGridViewCellMouseEventArgs) As MouseButtons
+            Return e.Button
+        End Function
+        Friend Shared Function GetListViewItems(e As Object) As Object
+            Return DirectCast(e, ListView).Items
+        End Function
+        Friend Shared Sub ClearListViewItems(e As Object)
+            DirectCast(e, ListView.ListViewItemCollection).Clear()
+        End Sub
+        Friend Shared Sub AddListViewItem(e As Object, o As ListViewItem)
+            DirectCast(e, ListView.ListViewItemCollection).Add(o)
+        End Sub
+        Friend Shared Function GetListViewItemCount(e As Object) As Integer
+            Return DirectCast(e, ListView.ListViewItemCollection).Count
+        End Function
+        Friend Shared Function GetListViewItemAt(e As Object, index As Integer) As Object
+            Return DirectCast(e, ListView.ListViewItemCollection)(index)
+        End Function
+        Friend Shared Sub SetItemChecked(e As Object, o As Boolean)
+            DirectCast(e, ListViewItem).Checked = o
+        End Sub
+        Friend Shared Function IsItemChecked(e As Object) As Boolean
+            Return DirectCast(e, ListViewItem).Checked
+        End Function
+        Friend Shared Function GetSubItems(e As Object) As Object
+            Return DirectCast(e, ListViewItem).SubItems
+        End Function
+        Friend Shared Sub AddSubItem(e As Object, o As Object)
+            DirectCast(e, ListViewItem.ListViewSubItemCollection).Add(CStr(o))
+        End Sub
+        Friend Shared Function GetSubItemAt(e As Object, index As Integer) As Object
+            Return DirectCast(e, ListViewItem.ListViewSubItemCollection)(index)
+        End Function
+        Friend Shared Function GetSubItemText(e As Object) As String
+            Return DirectCast(e, ListViewItem.ListViewSubItem).Text
+        End Function
+        Friend Shared Function GetSelectedItems(e As Object) As Object
+            Return DirectCast(e, ListView).SelectedItems
+        End Function
+        Friend Shared Function GetSelectedCount(e As Object) As Integer
+            Return DirectCast(e, ListView.SelectedListViewItemCollection).Count
+        End Function
+        Friend Shared Function GetSelectedItemAt(e As Object, index As Integer) As Object
+            Return DirectCast(e, ListView.SelectedListViewItemCollection)(index)
+        End Function
+        Friend Shared Sub SetControlVisible(e As Object, o As Boolean)
+            DirectCast(e, Control).Visible = o
+        End Sub
+        Friend Shared Sub SetLabelText(e As Object, o As String)
+            DirectCast(e, Control).Text = o
+        End Sub
+        Friend Shared Function GetTextBoxText(e As Object) As String
+            Return DirectCast(e, TextBox).Text
+        End Function
+        Friend Shared Sub SetTextBoxText(e As Object, o As String)
+            DirectCast(e, TextBox).Text = o
+        End Sub
+        Friend Shared Function GetPickerValue(e As Object) As Date
+            Return DirectCast(e, DateTimePicker).Value
+        End Function
+        Friend Shared Sub SetPickerValue(e As Object, o As Date)
+            DirectCast(e, DateTimePicker).Value = o
+        End Sub
+        Friend Shared Sub SetProgressValue(e As Object, o As Long)
+            DirectCast(e, Utilities2.ProgressIndicator).Value = o
+        End Sub
+        Friend Shared Sub InvokeProgressAction2(e As Object, o As String)
+            DirectCast(e, Control).Text = o
+        End Sub
+        Friend Shared Sub RefreshReportHost(e As Object)
+            DirectCast(e, Control).Refresh()
+        End Sub
+        Friend Shared Sub SetWorkerReportsProgress(e As Object, o As Boolean)
+            DirectCast(e, System.ComponentModel.BackgroundWorker).WorkerReportsProgress = o
+        End Sub
+        Friend Shared Sub SetWorkerSupportsCancellation(e As Object, o As Boolean)
+            DirectCast(e, System.ComponentModel.BackgroundWorker).WorkerSupportsCancellation = o
+        End Sub
+        Friend Shared Function IsWorkerBusy(e As Object) As Boolean
+            Return DirectCast(e, System.ComponentModel.BackgroundWorker).IsBusy
+        End Function
+        Friend Shared Sub StartWorker(e As Object)
+            DirectCast(e, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
+        End Sub
+        Friend Shared Sub InvokeOnControl(e As Object, o As [Delegate], args As Object())
+            DirectCast(e, Control).Invoke(o, args)
+        End Sub
+        Friend Shared Sub ShowFormDialog(e As Object)
+            DirectCast(e, Form).ShowDialog()
+        End Sub
+        Friend Shared Sub RecordProjectError(ex As Exception)
+            Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex)
+        End Sub
+        Friend Shared Sub ClearProjectError()
+            Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError()
+        End Sub
+        Friend Shared Function IntToText(o As Integer) As String
+            Return CStr(o)
+        End Function
+        Friend Shared Function LongToText(o As Long) As String
+            Return CStr(o)
+        End Function
+        Friend Shared Function DoubleToText(o As Double) As String
+            Return CStr(o)
+        End Function
+        Friend Shared Function DateToText(o As Date) As String
+            Return CStr(o)
+        End Function
+        Friend Shared Function ValueToText(o As Object) As Object
+            Return CStr(o)
+        End Function
+        Friend Shared Function ParseDate(o As String) As Date
+            Return CDate(o)
+        End Function
+        Friend Shared Function FormatText(o As Object, style As String) As String
+            Return Format(o, style)
+        End Function
+        Friend Shared Function ConcatStrings(a As String, b As String) As String
+            Return a & b
+        End Function
+        Friend Shared Function TrimText(o As String) As String
+            Return Trim(o)
+        End Function
+        Friend Shared Function CompareText(a As String, b As String, textCompare As Boolean) As Integer
+            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(a, b, textCompare)
+        End Function
+        Friend Shared Function GetUpperBound(o As Object, rank As Integer) As Integer
+            Return UBound(DirectCast(o, Array), rank)
+        End Function
+        Friend Shared Sub ProcessPendingEvents()
+            Application.DoEvents()
+        End Sub
+        Friend Shared Sub CallEmnWithItemAction(hub As Global.Events.EventHub, handler As Global.Events.EventHub.ProgressHandler)
+            hub.emn(handler)
+        End Sub
+        Friend Shared Sub CallEmkWithItemState(hub As Global.Events.EventHub, handler As Global.Events.EventHub.StringEventHandler)
+            hub.emk(handler)
+        End Sub
+        Friend Shared Sub InvokeYid(e As Object)
+        End Sub
+        Friend Shared Sub InvokeYie(e As Object)
+        End Sub
+        Friend Shared Sub InvokeYig(e As Object)
+            DirectCast(e, MainForm).ConfigureColumns()
+        End Sub
+        Friend Shared Sub ApplyListEntry(e As Object, record As Global.Timestamps.TimestampRecord)
+            DirectCast(e, MainForm).FillRowFromRecord(record)
+        End Sub
+        Friend Shared Function ExecuteNjXod(key As Object, fromPicker As Object, toPicker As Object) As z.ChartDataRecord
+            Return DataAccess11.DatabaseHelper.ReadStatusRecord(key, fromPicker, toPicker)
+        End Function
+        Friend Shared Function ExecuteNjXoe(key As Object) As Global.Timestamps.TimestampRecord
+            Return DataAccess11.DatabaseHelper.ReadEntryRecord(key)
+        End Function
+        Friend Shared Function IsValidMu(key As Object) As Boolean
+            Return DataAccess11.DatabaseHelper.HasMatchingRecord(key)
+        End Function
+        Friend Shared Function ExecuteNjXnz(key As String) As DataTable
+            Return DataAccess11.DatabaseHelper.GetTableByKey(key)
+        End Function
+        Friend Shared Function ExecuteNjXoa(key As String) As DataTable
+            Return DataAccess11.DatabaseHelper.GetTableByName(key)
+        End Function
+
+        Private Sub LoadItems(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+            Dim rows As String() = New String(0) {}
+            _isBusy = DataAccess11.DatabaseHelper.FillStringRows(rows, _context, _lastState)
+            _cachedState = rows
+        End Sub
+
+        Private Sub LoadEntries(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+            Dim rows As String() = New String(0) {}
+            _isRunning = DataAccess11.DatabaseHelper.FillSevenColumnRows(_selectedValue, rows, _context, _lastState)
+            _dataSource = rows
         End Sub
 
     End Class
