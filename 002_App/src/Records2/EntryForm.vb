@@ -255,6 +255,14 @@ Friend Class EntryForm
         End If
     End Sub
 
+    Private Sub TextBox1_DropDown(sender As Object, e As EventArgs)
+        TextBox1.AutoCompleteMode = AutoCompleteMode.None
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+        是否查询 = MySqlAccess.MySqlDataHelper.ReadRowsIntoArray(Co)
+    End Sub
+
     ''' <summary>
     ''' Restores the same autocomplete settings that are used once the list has loaded.
     ''' </summary>

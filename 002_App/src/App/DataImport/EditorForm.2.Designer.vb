@@ -23,7 +23,7 @@ Partial Friend Class EditorForm
         Me.MenuSeparator = New System.Windows.Forms.ToolStripSeparator()
         Me.SelectAllMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DeleteMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Worker1 = New System.ComponentModel.BackgroundWorker()
+        Me.LoadWorker = New System.ComponentModel.BackgroundWorker()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.ListView1 = New System.Windows.Forms.ListView()
         Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader()

@@ -5,19 +5,19 @@ Partial Friend Class EditorForm
 
     Private _components As Object
 
-    Friend WithEvents HeaderPanel As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
 
-    Friend WithEvents SaveLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
 
-    Friend WithEvents ReloadLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
 
-    Friend WithEvents OpenLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
 
-    Friend WithEvents MainSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
 
-    Friend WithEvents SearchTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
 
-    Friend WithEvents ItemContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
 
     Friend WithEvents CutMenuItem As System.Windows.Forms.ToolStripMenuItem
 
@@ -25,7 +25,7 @@ Partial Friend Class EditorForm
 
     Friend WithEvents PasteMenuItem As System.Windows.Forms.ToolStripMenuItem
 
-    Friend WithEvents ContextSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuSeparator As System.Windows.Forms.ToolStripSeparator
 
     Friend WithEvents SelectAllMenuItem As System.Windows.Forms.ToolStripMenuItem
 
@@ -33,49 +33,51 @@ Partial Friend Class EditorForm
 
     Friend WithEvents LoadWorker As System.ComponentModel.BackgroundWorker
 
-    Friend WithEvents ItemListView As System.Windows.Forms.ListView
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
 
-    Friend WithEvents PathColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
 
-    Friend WithEvents SizeColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
 
-    Friend WithEvents DateColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
 
-    Friend WithEvents TypeColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
 
-    Friend WithEvents NameColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
 
-    Friend WithEvents ExportWorker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
 
-    Friend WithEvents _backgroundWorkerThird As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Worker2 As System.ComponentModel.BackgroundWorker
 
-    Friend WithEvents _toolbarPanel As System.Windows.Forms.Panel
+    Friend WithEvents Worker3 As System.ComponentModel.BackgroundWorker
 
-    Friend WithEvents _browseButton As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
 
-    Friend WithEvents _dateRangeLabel As System.Windows.Forms.Label
+    Friend WithEvents ThirdActionButton As System.Windows.Forms.Button
 
-    Friend WithEvents _statusLabel As System.Windows.Forms.Label
+    Friend WithEvents HintLabel As System.Windows.Forms.Label
 
-    Friend WithEvents _searchButton As System.Windows.Forms.Button
+    Friend WithEvents ValueLabel As System.Windows.Forms.Label
 
-    Friend WithEvents _endDatePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents FirstActionButton As System.Windows.Forms.Button
 
-    Friend WithEvents _startDatePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents EndDatePicker As System.Windows.Forms.DateTimePicker
 
-    Friend WithEvents _detailPanel As System.Windows.Forms.Panel
+    Friend WithEvents StartDatePicker As System.Windows.Forms.DateTimePicker
 
-    Friend WithEvents _pathLabel As System.Windows.Forms.Label
+    Friend WithEvents FooterPanel As System.Windows.Forms.Panel
 
-    Friend WithEvents _countLabel As System.Windows.Forms.Label
+    Friend WithEvents DetailLabel As System.Windows.Forms.Label
 
-    Friend WithEvents _splitterDetail As System.Windows.Forms.Splitter
+    Friend WithEvents HeaderLabel As System.Windows.Forms.Label
 
-    Friend WithEvents _statusPanel As System.Windows.Forms.Panel
+    Friend WithEvents SecondarySplitter As System.Windows.Forms.Splitter
 
-    Friend WithEvents _progressMeter As Utilities2.ProgressIndicator
+    Friend WithEvents LeftPanel As System.Windows.Forms.Panel
 
-    Friend WithEvents _resultsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents TaskProgress As Utilities2.ProgressIndicator
+
+    Friend WithEvents RecordsGrid As System.Windows.Forms.DataGridView
 
     Private _importedRows As Object
     Private _hasData As Boolean
@@ -86,6 +88,20 @@ Partial Friend Class EditorForm
     <System.Diagnostics.DebuggerNonUserCode()> _
     Public Sub New()
         InitializeComponent()
+        _keyColumn = StartDatePicker
+        _cachedResults = EndDatePicker
+        AddHandler FirstActionButton.Click, AddressOf HandleQueryClick
+        AddHandler ThirdActionButton.Click, AddressOf HandleAddItem
+        AddHandler TextBox2.KeyPress, AddressOf HandleKeyPress
+        AddHandler LoadWorker.DoWork, AddressOf LoadKeys
+        AddHandler LoadWorker.RunWorkerCompleted, AddressOf HandleWorkerCompleted
+        AddHandler Worker2.DoWork, AddressOf SearchKeys
+        AddHandler Worker2.RunWorkerCompleted, AddressOf HandleWorkerCompleted
+        AddHandler CutMenuItem.Click, AddressOf HandleCommand1Click
+        AddHandler CopyMenuItem.Click, AddressOf HandleCommand2Click
+        AddHandler PasteMenuItem.Click, AddressOf HandleCommand3Click
+        AddHandler SelectAllMenuItem.Click, AddressOf HandleCommand4Click
+        AddHandler DeleteMenuItem.Click, AddressOf HandleCommand5Click
     End Sub
 
     'Dispose 用于清理组件列表。

@@ -72,17 +72,17 @@ Namespace App.DataImport
                         Dim summary As String = ""
                         ' Rebuilt for every ticked entry, not once per run, so each record gets
                         ' the summary as it stands at that moment.
-                        summary = CStr(RebuildView(Me))
+                        summary = CStr(GenerateRandomCode())
 
                         ' Column 1 holds the key, because the completion handler gives each row
                         ' blank main text and adds the key as the first sub-item; the two layouts
                         ' must change together.
                         key = CStr(GetSubItemText(GetSubItemAt(GetSubItems(GetListItemAt(GetListItems(GetFileListView(Me)), index)), 1)))
 
-                        chartRecord = DirectCast(QueryWithArgs(key, _keyColumn, _cachedResults), ChartDataRecord)
+                        chartRecord = Database2.DataAccess16.LoadRecord(key, _keyColumn, _cachedResults)
 
                         Dim dataRecord As New DataRecord()
-                        dataRecord = DirectCast(ConvertToValue(key), DataRecord)
+                        dataRecord = DataLayer.DataAccess16.MapRecord(key)
 
                         Dim record As New TimestampRecord()
                         record.Label = key
@@ -94,10 +94,10 @@ Namespace App.DataImport
                         record.UpdatedAt = ParseDate(FormatValue(GetPickerDate(_keyColumn), LoadResourceById(16046)))
                         record.LastSeenAt = ParseDate(FormatValue(GetPickerDate(_cachedResults), LoadResourceById(16046)))
 
-                        ' An entry that fails IsQueryReady is skipped without a message, and the
+                        ' An entry that fails SaveDetailRecord is skipped without a message, and the
                         ' loop moves on to the next.
-                        If IsQueryReady(record) Then
-                            QueryByRange(key, summary, createdAt, _keyColumn, _cachedResults)
+                        If Database2.DataAccess16.SaveDetailRecord(record) Then
+                            Database2.DataAccess16.SaveParameterizedRecord(key, summary, createdAt, _keyColumn, _cachedResults)
                         End If
 
                     End If
@@ -256,7 +256,7 @@ Namespace App.DataImport
                     AddSubItemText(GetSubItems(item), DirectCast(_importedRows, Object())(CInt(index)))
 
                     chartRecord = New ChartDataRecord()
-                    chartRecord = DirectCast(QueryWithArgs(DirectCast(_importedRows, Object())(CInt(index)), _keyColumn, _cachedResults), ChartDataRecord)
+                    chartRecord = Database2.DataAccess16.LoadRecord(DirectCast(_importedRows, Object())(CInt(index)), _keyColumn, _cachedResults)
 
                     AddSubItemText(GetSubItems(item), LongToText(chartRecord.CurrentValue))
 
@@ -264,7 +264,7 @@ Namespace App.DataImport
 
                     ' The status column depends only on whether the key converts; the count and
                     ' weight do not affect it.
-                    If IsConvertibleValue(DirectCast(_importedRows, Object())(CInt(index))) Then
+                    If Database2.DataAccess16.CheckExists(DirectCast(_importedRows, Object())(CInt(index))) Then
                         AddSubItemText(GetSubItems(item), LoadResourceById(13134))
                     Else
                         AddSubItemText(GetSubItems(item), LoadResourceById(12904))
@@ -300,6 +300,155 @@ Namespace App.DataImport
             HandleDataLoaded(Me, DirectCast(sender, DataTable), e)
         End Sub
 
+        Private Sub LoadKeys(sender As Object, e As DoWorkEventArgs)
+            Dim rows() As String = Nothing
+            _hasData = Database2.DataAccess16.ReadStringRows(rows, _keyColumn, _cachedResults)
+            _importedRows = rows
+        End Sub
+
+        Private Sub SearchKeys(sender As Object, e As DoWorkEventArgs)
+            Dim rows() As String = Nothing
+            _hasData = Database2.DataAccess16.InsertParameterizedRow(GetTextBoxText(GetSearchTextBox(Me)), rows, _keyColumn, _cachedResults)
+            _importedRows = rows
+        End Sub
+
+        Private Sub HandleQueryClick(sender As Object, e As EventArgs)
+            If Not IsWorkerBusy(GetDesignerText(Me)) Then
+                SetControlVisible(GetTaskProgress(Me), True)
+                StartWorkerAsync(GetDesignerText(Me))
+            End If
+        End Sub
+
+        Friend Shared Function LoadResourceById(n As Integer) As String
+            Return Localization3.ResourceLookup.GetString(n)
+        End Function
+        Friend Shared Function GetFileListView(f As EditorForm) As ListView
+            Return f.ListView1
+        End Function
+        Friend Shared Function GetTaskProgress(f As EditorForm) As Utilities2.ProgressIndicator
+            Return f.TaskProgress
+        End Function
+        Friend Shared Function GetSearchTextBox(f As EditorForm) As TextBox
+            Return f.TextBox2
+        End Function
+        Friend Shared Function GetDesignerText(f As EditorForm) As BackgroundWorker
+            Return f.LoadWorker
+        End Function
+        Friend Shared Function GetDesignerCaption(f As EditorForm) As BackgroundWorker
+            Return f.Worker2
+        End Function
+        Friend Shared Function GetListItems(v As ListView) As ListView.ListViewItemCollection
+            Return v.Items
+        End Function
+        Friend Shared Function GetListItemCount(items As ListView.ListViewItemCollection) As Integer
+            Return items.Count
+        End Function
+        Friend Shared Function GetListItemAt(items As ListView.ListViewItemCollection, index As Integer) As ListViewItem
+            Return items(index)
+        End Function
+        Friend Shared Function IsItemChecked(item As ListViewItem) As Boolean
+            Return item.Checked
+        End Function
+        Friend Shared Sub ClearListItems(items As ListView.ListViewItemCollection)
+            items.Clear()
+        End Sub
+        Friend Shared Sub AddListItem(items As ListView.ListViewItemCollection, item As ListViewItem)
+            items.Add(item)
+        End Sub
+        Friend Shared Function GetSubItems(item As ListViewItem) As ListViewItem.ListViewSubItemCollection
+            Return item.SubItems
+        End Function
+        Friend Shared Function GetSubItemAt(items As ListViewItem.ListViewSubItemCollection, index As Integer) As ListViewItem.ListViewSubItem
+            Return items(index)
+        End Function
+        Friend Shared Function GetSubItemText(item As ListViewItem.ListViewSubItem) As String
+            Return item.Text
+        End Function
+        Friend Shared Sub AddSubItemText(items As ListViewItem.ListViewSubItemCollection, text As Object)
+            items.Add(CStr(text))
+        End Sub
+        Friend Shared Function ShowModalForm(f As Form) As DialogResult
+            Return f.ShowDialog()
+        End Function
+        Friend Shared Sub SetTaskProgressValue(p As Utilities2.ProgressIndicator, value As Long)
+            p.Value = value
+        End Sub
+        Friend Shared Sub SetTaskProgressStatus(p As Utilities2.ProgressIndicator, text As String)
+            p.Text = text
+        End Sub
+        Friend Shared Sub StopTask(p As Utilities2.ProgressIndicator)
+            p.Refresh()
+        End Sub
+        Friend Shared Sub SetControlVisible(c As Control, visible As Boolean)
+            c.Visible = visible
+        End Sub
+        Friend Shared Sub SetControlEnabled(c As Control, enabled As Boolean)
+            c.Enabled = enabled
+        End Sub
+        Friend Shared Sub ProcessPendingEvents()
+            Application.DoEvents()
+        End Sub
+        Friend Shared Function GetCurrentTime() As DateTime
+            Return DateTime.Now
+        End Function
+        Friend Shared Function FormatValue(value As Object, format As String) As String
+            Return Microsoft.VisualBasic.Format(value, format)
+        End Function
+        Friend Shared Function ParseDate(text As String) As DateTime
+            Return CDate(text)
+        End Function
+        Friend Shared Function GetPickerDate(picker As Object) As DateTime
+            Return DirectCast(picker, DateTimePicker).Value
+        End Function
+        Friend Shared Function NextRandom(r As Random, low As Integer, high As Integer) As Integer
+            Return r.Next(low, high)
+        End Function
+        Friend Shared Function ConcatStrings(parts As String()) As String
+            Return String.Concat(parts)
+        End Function
+        Friend Shared Sub SetWorkerReportsProgress(w As BackgroundWorker, value As Boolean)
+            w.WorkerReportsProgress = value
+        End Sub
+        Friend Shared Sub SetWorkerSupportsCancel(w As BackgroundWorker, value As Boolean)
+            w.WorkerSupportsCancellation = value
+        End Sub
+        Friend Shared Function IsWorkerBusy(w As BackgroundWorker) As Boolean
+            Return w.IsBusy
+        End Function
+        Friend Shared Sub StartWorkerAsync(w As BackgroundWorker)
+            w.RunWorkerAsync()
+        End Sub
+        Friend Shared Sub SendKeystrokes(keys As String)
+            SendKeys.Send(keys)
+        End Sub
+        Friend Shared Function GetKeyChar(e As KeyPressEventArgs) As Char
+            Return e.KeyChar
+        End Function
+        Friend Shared Sub SetKeyHandled(e As KeyPressEventArgs, value As Boolean)
+            e.Handled = value
+        End Sub
+        Friend Shared Function GetTextBoxText(t As TextBox) As String
+            Return t.Text
+        End Function
+        Friend Shared Function TrimText(text As String) As String
+            Return Trim(text)
+        End Function
+        Friend Shared Function CompareTextValues(a As String, b As String, textCompare As Boolean) As Integer
+            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(a, b, textCompare)
+        End Function
+        Friend Shared Function GetArrayUpperBound(a As Object, rank As Integer) As Integer
+            Return UBound(DirectCast(a, Array), rank)
+        End Function
+        Friend Shared Function LongToText(value As Long) As String
+            Return CStr(value)
+        End Function
+        Friend Shared Function DoubleToText(value As Double) As String
+            Return CStr(value)
+        End Function
+        Friend Shared Sub HandleDataLoaded(f As EditorForm, table As DataTable, e As EventArgs)
+            f.RecordsGrid.DataSource = table
+        End Sub
+
         Friend Shared Sub RunStartup()
 
             Startup2.Bootstrapper.Initialize()
@@ -326,10 +475,6 @@ Namespace App.DataImport
 
         Friend Shared Sub AddLoadHandler(target As Object, handler As Object)
             AddHandler DirectCast(target, Form).Load, DirectCast(handler, EventHandler)
-        End Sub
-
-        Friend Shared Sub ClearComponent(target As Object)
-            RegisterWeakReference(target)
         End Sub
 
         Friend Shared Sub RefreshInstance(target As Object)
@@ -410,31 +555,31 @@ Namespace App.DataImport
         End Sub
 
         Friend Shared Sub AssignContextMenu(target As Object, value As Object)
-            DirectCast(target, EditorForm).ItemContextMenu = DirectCast(value, ContextMenuStrip)
+            DirectCast(target, EditorForm).ContextMenuStrip1 = DirectCast(value, ContextMenuStrip)
         End Sub
 
         Friend Shared Sub AssignCutMenuItem(target As Object, value As Object)
-            DirectCast(target, EditorForm).剪切ToolStripMenuItem1 = DirectCast(value, ToolStripMenuItem)
+            DirectCast(target, EditorForm).CutMenuItem = DirectCast(value, ToolStripMenuItem)
         End Sub
 
         Friend Shared Sub AssignCopyMenuItem(target As Object, value As Object)
-            DirectCast(target, EditorForm).复制ToolStripMenuItem1 = DirectCast(value, ToolStripMenuItem)
+            DirectCast(target, EditorForm).CopyMenuItem = DirectCast(value, ToolStripMenuItem)
         End Sub
 
         Friend Shared Sub AssignPasteMenuItem(target As Object, value As Object)
-            DirectCast(target, EditorForm).粘贴ToolStripMenuItem1 = DirectCast(value, ToolStripMenuItem)
+            DirectCast(target, EditorForm).PasteMenuItem = DirectCast(value, ToolStripMenuItem)
         End Sub
 
         Friend Shared Sub AssignMenuSeparator(target As Object, value As Object)
-            DirectCast(target, EditorForm).ToolStripSeparator1 = DirectCast(value, ToolStripSeparator)
+            DirectCast(target, EditorForm).MenuSeparator = DirectCast(value, ToolStripSeparator)
         End Sub
 
         Friend Shared Sub AssignSelectAllMenuItem(target As Object, value As Object)
-            DirectCast(target, EditorForm).全选ToolStripMenuItem1 = DirectCast(value, ToolStripMenuItem)
+            DirectCast(target, EditorForm).SelectAllMenuItem = DirectCast(value, ToolStripMenuItem)
         End Sub
 
         Friend Shared Sub AssignDeleteMenuItem(target As Object, value As Object)
-            DirectCast(target, EditorForm).删除ToolStripMenuItem1 = DirectCast(value, ToolStripMenuItem)
+            DirectCast(target, EditorForm).DeleteMenuItem = DirectCast(value, ToolStripMenuItem)
         End Sub
 
         Friend Shared Sub AssignWorker1(target As Object, value As Object)
@@ -450,31 +595,31 @@ Namespace App.DataImport
         End Sub
 
         Friend Shared Sub AssignColumnHeader1(target As Object, value As Object)
-            DirectCast(target, EditorForm).PathColumn = DirectCast(value, ColumnHeader)
+            DirectCast(target, EditorForm).ColumnHeader1 = DirectCast(value, ColumnHeader)
         End Sub
 
         Friend Shared Sub AssignColumnHeader2(target As Object, value As Object)
-            DirectCast(target, EditorForm).SizeColumn = DirectCast(value, ColumnHeader)
+            DirectCast(target, EditorForm).ColumnHeader2 = DirectCast(value, ColumnHeader)
         End Sub
 
         Friend Shared Sub AssignColumnHeader3(target As Object, value As Object)
-            DirectCast(target, EditorForm).DateColumn = DirectCast(value, ColumnHeader)
+            DirectCast(target, EditorForm).ColumnHeader3 = DirectCast(value, ColumnHeader)
         End Sub
 
         Friend Shared Sub AssignColumnHeader4(target As Object, value As Object)
-            DirectCast(target, EditorForm).TypeColumn = DirectCast(value, ColumnHeader)
+            DirectCast(target, EditorForm).ColumnHeader4 = DirectCast(value, ColumnHeader)
         End Sub
 
         Friend Shared Sub AssignColumnHeader5(target As Object, value As Object)
-            DirectCast(target, EditorForm).NameColumn = DirectCast(value, ColumnHeader)
+            DirectCast(target, EditorForm).ColumnHeader5 = DirectCast(value, ColumnHeader)
         End Sub
 
         Friend Shared Sub AssignWorker2(target As Object, value As Object)
-            DirectCast(target, EditorForm).BackgroundWorker2 = DirectCast(value, BackgroundWorker)
+            DirectCast(target, EditorForm).Worker2 = DirectCast(value, BackgroundWorker)
         End Sub
 
         Friend Shared Sub AssignWorker3(target As Object, value As Object)
-            DirectCast(target, EditorForm).BackgroundWorker3 = DirectCast(value, BackgroundWorker)
+            DirectCast(target, EditorForm).Worker3 = DirectCast(value, BackgroundWorker)
         End Sub
 
         Friend Shared Sub AssignPanel1(target As Object, value As Object)
