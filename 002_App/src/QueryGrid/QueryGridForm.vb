@@ -10,7 +10,7 @@ Partial Class QueryGridForm
     End Sub
 
     Private Sub TJ_FormClosing(ByVal e As Object, ByVal e1 As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        CType(My.Forms.快递出账易综合版._displayValue, Global.Shell.MainForm).ViewerDone = False
+        My.Forms.快递出账易综合版._displayValue.ViewerDone = False
 
         ' The app-wide events would otherwise keep this closed form referenced and keep calling
         ' its handlers.

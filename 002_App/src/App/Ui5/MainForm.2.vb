@@ -81,7 +81,7 @@ Partial Friend Class MainForm
 
                 ' ProcessPendingEvents lets the form handle clicks while the loop runs, so
                 ' _cancelRequested is checked once per row.
-                For i As Long = 0 To rowCount
+                For i As Long = 0 To rowCount - 1
                     ProcessPendingEvents()
                     ' Rows saved before cancelling stay saved, and the completion dialog is not
                     ' shown.

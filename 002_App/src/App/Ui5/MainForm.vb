@@ -23,9 +23,9 @@ Partial Class MainForm
         SetPickerValue(GetDateTimePicker1(Me), ParseDateText(ConcatStrings(DateToText(baseDate), LookupResource(26470))))
         SetPickerValue(GetDateTimePicker2(Me), ParseDateText(ConcatStrings(DateToText(baseDate), LookupResource(26108))))
         SetPickerValue(GetDateTimePicker3(Me), ParseDateText(ConcatStrings(DateToText(baseDate), LookupResource(26130))))
-        DetachPrimaryHandler(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf RefreshList))
+        AttachPrimaryHandler(Application2.AppState.Events, New Global.Events.EventHub.ProgressHandler(AddressOf RefreshList))
         ReloadFormData(Me)
-        DetachSecondaryHandler(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf OnStatusChanged))
+        AttachSecondaryHandler(Application2.AppState.Events, New Global.Events.EventHub.StringEventHandler(AddressOf OnStatusChanged))
         ReloadFormItems(Me)
     End Sub
 
@@ -145,7 +145,7 @@ Partial Class MainForm
             Dim startDate As DateTime = ParseDateText(FormatByPattern(GetPickerValue(GetDateTimePicker1(Me)), LookupResource(25520)))
             SetPickerValue(GetDateTimePicker1(Me), ParseDateText(ConcatStrings(DateToText(startDate), LookupResource(26470))))
             Dim rowCount As Long = GetGridRowCount(GetDataGridView1(Me))
-            For rowIndex As Long = 0 To rowCount
+            For rowIndex As Long = 0 To rowCount - 1
                 ProcessPendingEvents()
                 If _cancelRequested Then
                     SetControlVisible(GetMyProgress1(Me), False)
