@@ -55,7 +55,7 @@ Partial Class QueryGridForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Grid binding has to happen on the UI thread, so the loaded table is handed to addInfo
         ' through Invoke as the delegate's first argument.
-        Me.Invoke(New EventHandler(AddressOf addInfo), New Object() {DataAccess14.TableLoader.LoadTable(Me.TextBox1.Text)})
+        Me.Invoke(New EventHandler(AddressOf addInfo), New Object() {DataAccess14.TableLoader.LoadTable(Me.TextBox1.Text), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

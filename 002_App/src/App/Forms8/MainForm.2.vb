@@ -6,7 +6,7 @@ Namespace App.Forms8
 Partial Class MainForm
 
     Private Sub LoadRanges(sender As Object, e As DoWorkEventArgs)
-        Invoke(New EventHandler(AddressOf ShowRanges), New Object() {DatabaseQueries.LoadTableByDateRange(_fromDatePicker, _toDatePicker)})
+        Invoke(New EventHandler(AddressOf ShowRanges), New Object() {DatabaseQueries.LoadTableByDateRange(_fromDatePicker, _toDatePicker), EventArgs.Empty})
     End Sub
 
     Private Sub ShowRanges(table As DataTable, e As EventArgs)

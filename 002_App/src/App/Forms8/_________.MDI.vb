@@ -178,6 +178,7 @@ Namespace App.Forms8
             Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
             Me.DataGridView1.ReadOnly = True
             Me._progressBar.Size = New System.Drawing.Size(380, 120)
+            Me._progressBar.Location = New System.Drawing.Point(240, 140)
             Me._progressBar.Visible = False
             Me.Panel3.Controls.Add(Me._progressBar)
             Me.Panel3.Controls.Add(Me.DataGridView1)

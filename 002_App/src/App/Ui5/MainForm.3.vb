@@ -265,7 +265,7 @@ Partial Friend Class MainForm
         w.RunWorkerAsync()
     End Sub
     Friend Shared Sub InvokeOnUiThread(c As Control, d As [Delegate], args As Object())
-        c.Invoke(d, args)
+        c.Invoke(d, New Object() {args(0), EventArgs.Empty})
     End Sub
     Friend Shared Sub SetFileDialogFilter(d As FileDialog, filter As Object)
         d.Filter = CStr(filter)
