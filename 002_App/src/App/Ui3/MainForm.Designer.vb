@@ -2,28 +2,28 @@ Namespace App.Ui3
 Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
     Friend WithEvents ListView1 As System.Windows.Forms.ListView
-    Friend WithEvents ListHeader As System.Windows.Forms.ColumnHeader
-    Friend WithEvents 全选ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 删除ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ListContextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents 删除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 复制ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 粘贴ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents 削除ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WholeNumberToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents StripMenuItemFalse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents TransferWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents DeleteWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents RefreshWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cha As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ChangJiang As System.ComponentModel.BackgroundWorker
+    Friend WithEvents bendi As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents lbl单号 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents Button8 As System.Windows.Forms.Button
-    Friend WithEvents Button7 As System.Windows.Forms.Button
-    Friend WithEvents Label7 As System.Windows.Forms.Label
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents btn详细 As System.Windows.Forms.Button
+    Friend WithEvents txtcha625 As System.Windows.Forms.Button
+    Friend WithEvents LabelSeparator As System.Windows.Forms.Label
+    Friend WithEvents txt工号 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
 End Class
 End Namespace
