@@ -115,5 +115,24 @@ Namespace Application2
 
         Public Shared Scripts As Script() = New Script() {}
         Public Shared DataItems As DataItem() = New DataItem() {}
+
+        Public Structure ImportItem
+            Public Label As Global.Models.ResizableLabel
+            Public Kind As String
+            Public IsActive As Boolean
+            Public Content As String
+            Public Text As String
+            Public Location As System.Drawing.Point
+            Public Size As System.Drawing.Size
+            Public Font As System.Drawing.Font
+            Public Image As System.Drawing.Image
+            Public StartPoint As System.Drawing.Point
+            Public EndPoint As System.Drawing.Point
+        End Structure
+
+        Public Structure ControlState
+            Public Items As ImportItem()
+            Public PanelSize As System.Drawing.Size
+        End Structure
     End Class
 End Namespace

@@ -44,7 +44,7 @@ Friend Class ResizableLabel : Inherits Label
         ' including an unset _lateTarget, is swallowed.
         Try
             Me.Focus()
-            _lateTarget.Invoke(Me)
+            _lateTarget.SetStatusLabel(Me)
         Catch ex As Exception
         End Try
     End Sub

@@ -110,7 +110,7 @@ Namespace App.Editor
                         ''添加一条新的线段
                         lastIndex = GetArrayUpperBound(_documentModel.Items, 1)
                         ReDim Preserve _documentModel.Items(CInt(lastIndex + 1))
-                        _documentModel.Items(CInt(lastIndex + 1)).Shape = CStr(FetchResource(61926))
+                        _documentModel.Items(CInt(lastIndex + 1)).Kind = CStr(FetchResource(61926))
                         _documentModel.Items(CInt(lastIndex + 1)).IsActive = True
                         _documentModel.Items(CInt(lastIndex + 1)).StartPoint = _anchor
                         _documentModel.Items(CInt(lastIndex + 1)).EndPoint = GetMouseLocation(e)
@@ -149,9 +149,9 @@ Namespace App.Editor
                 ' Index 0 is never drawn or tested. Segments are appended after the current upper
                 ' bound.
                 For i As Long = 1 To upperBound
-                    ' Must match the Shape string set when the segment is added, or the segment is
+                    ' Must match the Kind string set when the segment is added, or the segment is
                     ' skipped.
-                    If _documentModel.Items(CInt(i)).IsActive And _documentModel.Items(CInt(i)).Shape = CStr(FetchResource(61926)) Then
+                    If _documentModel.Items(CInt(i)).IsActive And _documentModel.Items(CInt(i)).Kind = CStr(FetchResource(61926)) Then
                         DrawLineSegment(canvas, New Pen(GetBlackColor()), _documentModel.Items(CInt(i)).StartPoint, _documentModel.Items(CInt(i)).EndPoint)
                     End If
                 Next
@@ -163,7 +163,7 @@ Namespace App.Editor
 
                 ''highlight the line near the mouse
                 For i As Long = 1 To upperBound
-                    If _documentModel.Items(CInt(i)).IsActive And _documentModel.Items(CInt(i)).Shape = CStr(FetchResource(61926)) Then
+                    If _documentModel.Items(CInt(i)).IsActive And _documentModel.Items(CInt(i)).Kind = CStr(FetchResource(61926)) Then
                         pointX = location.X
                         pointY = location.Y
                         startX = _documentModel.Items(CInt(i)).StartPoint.X
@@ -197,7 +197,7 @@ Namespace App.Editor
 
             upperBound = GetArrayUpperBound(_documentModel.Items, 1)
             For i As Long = 1 To upperBound
-                isMatch = _documentModel.Items(CInt(i)).IsActive And _documentModel.Items(CInt(i)).Shape = CStr(FetchResource(61926))
+                isMatch = _documentModel.Items(CInt(i)).IsActive And _documentModel.Items(CInt(i)).Kind = CStr(FetchResource(61926))
                 If isMatch Then
                     ''具体找到是第i条线被点中
                     pointX = location.X

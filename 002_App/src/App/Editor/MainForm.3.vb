@@ -150,7 +150,7 @@ Namespace App.Editor
                                 ' An item with empty stored text gets no new label. It stays
                                 ' active, so a later LoadItems finds no Label and deactivates it.
                                 If _documentModel.Items(i).Content <> "" Then
-                                    _documentModel.Items(i).Label = New Models.ResizableLabel()
+                                    _documentModel.Items(i).Label = New Global.Models.ResizableLabel()
                                     SetBackColor(_documentModel.Items(i).Label, GetBeigeColor())
                                     AddControl(GetControls(GetContentPanel(Me)), _documentModel.Items(i).Label)
                                     SetLabelAutoSize(_documentModel.Items(i).Label, False)
@@ -163,7 +163,7 @@ Namespace App.Editor
                                 End If
                             Case CStr(FetchResource(61858))
                                 If _documentModel.Items(i).Text <> "" Then
-                                    _documentModel.Items(i).Label = New Models.ResizableLabel()
+                                    _documentModel.Items(i).Label = New Global.Models.ResizableLabel()
                                     SetBackColor(_documentModel.Items(i).Label, GetGreenColor())
                                     AddControl(GetControls(GetContentPanel(Me)), _documentModel.Items(i).Label)
                                     SetLabelAutoSize(_documentModel.Items(i).Label, False)
@@ -174,7 +174,7 @@ Namespace App.Editor
                                 End If
                             Case CStr(FetchResource(61890))
                                 If _documentModel.Items(i).Text <> "" Then
-                                    _documentModel.Items(i).Label = New Models.ResizableLabel()
+                                    _documentModel.Items(i).Label = New Global.Models.ResizableLabel()
                                     ' This colour is shared with the image kind below, so the
                                     ' colour alone does not tell these two kinds apart.
                                     SetBackColor(_documentModel.Items(i).Label, GetPinkColor())
@@ -187,7 +187,7 @@ Namespace App.Editor
                                 End If
                             Case CStr(FetchResource(61826))
                                 If _documentModel.Items(i).Text <> "" Then
-                                    _documentModel.Items(i).Label = New Models.ResizableLabel()
+                                    _documentModel.Items(i).Label = New Global.Models.ResizableLabel()
                                     SetBackColor(_documentModel.Items(i).Label, GetCornflowerColor())
                                     AddControl(GetControls(GetContentPanel(Me)), _documentModel.Items(i).Label)
                                     SetLabelAutoSize(_documentModel.Items(i).Label, False)
@@ -201,7 +201,7 @@ Namespace App.Editor
                                 ' The image kind is created only when an image is stored, whatever
                                 ' its Content.
                                 If _documentModel.Items(i).Image IsNot Nothing Then
-                                    _documentModel.Items(i).Label = New Models.ResizableLabel()
+                                    _documentModel.Items(i).Label = New Global.Models.ResizableLabel()
                                     SetBackColor(_documentModel.Items(i).Label, GetPinkColor())
                                     AddControl(GetControls(GetContentPanel(Me)), _documentModel.Items(i).Label)
                                     SetLabelAutoSize(_documentModel.Items(i).Label, False)

@@ -31,15 +31,15 @@ Partial Class MainForm
         If isOk Then
             LoadImportData(_importData)
             InputImportData(_importData, _currentPath)
-            _documentModel.dih = GetImportSize(_importData)
+            _documentModel.PanelSize = GetImportSize(_importData)
             count = GetImportCount(_importData)
             ' ReDim takes an upper bound, so this creates slots 0 through count, while the loop
             ' fills only 1 through count and slot 0 keeps its default. For count 3 the array holds
             ' four items. CInt throws OverflowException if count is above Int32.MaxValue.
-            ReDim _documentModel.dii(CInt(count))
+            ReDim _documentModel.Items(CInt(count))
             For index = 1 To count
                 ' The loop index is passed last, so import row n fills slot n.
-                CType(_importData, SideSingleTemplate.MDImportData).GetOneData(_documentModel.dii(index).dij, _documentModel.dii(index).dik, _documentModel.dii(index).dil, _documentModel.dii(index).dim, _documentModel.dii(index).din, _documentModel.dii(index).dio, _documentModel.dii(index).dip, _documentModel.dii(index).dir, _documentModel.dii(index).dis, _documentModel.dii(index).dit, index)
+                CType(_importData, SideSingleTemplate.MDImportData).GetOneData(_documentModel.Items(index).StartPoint, _documentModel.Items(index).EndPoint, _documentModel.Items(index).Text, _documentModel.Items(index).Kind, _documentModel.Items(index).Content, _documentModel.Items(index).Font, _documentModel.Items(index).IsActive, _documentModel.Items(index).Location, _documentModel.Items(index).Size, _documentModel.Items(index).Image, index)
             Next
             InvokeLoadState(Me)
         End If
@@ -95,29 +95,29 @@ Partial Class MainForm
 
         state = GetControlState(Me)
         InvokeExportIntLoad(_exportData)
-        InvokeExportAddSize(_exportData, state.dih)
+        InvokeExportAddSize(_exportData, state.PanelSize)
         ' Starts at 1 to match the 1-based fill in OnOpenClick, so slot 0 is never exported.
-        For index = 1 To GetArrayUpperBound(state.dii, 1)
+        For index = 1 To GetArrayUpperBound(state.Items, 1)
             ' Or evaluates both comparisons. The 61926 kind is always exported. The 61902 kind is
             ' exported only when its label has an image. Every other kind needs a label whose text
             ' is not empty.
-            isShape = CompareText(state.dii(index).dim, FetchResource(61926), False) = 0 Or CompareText(state.dii(index).dim, FetchResource(61902), False) = 0
+            isShape = CompareText(state.Items(index).Kind, FetchResource(61926), False) = 0 Or CompareText(state.Items(index).Kind, FetchResource(61902), False) = 0
             If isShape Then
-                isMatch = CompareText(state.dii(index).dim, FetchResource(61902), False) = 0
+                isMatch = CompareText(state.Items(index).Kind, FetchResource(61902), False) = 0
                 If isMatch Then
-                    hasValue = Not (GetLabelImage(state.dii(index).diq) Is Nothing)
+                    hasValue = Not (GetLabelImage(state.Items(index).Label) Is Nothing)
                     If hasValue Then
-                        InvokeExportAddOneData(_exportData, state.dii(index).dij, state.dii(index).dik, state.dii(index).dil, state.dii(index).dim, state.dii(index).din, state.dii(index).dio, state.dii(index).dip, state.dii(index).dir, state.dii(index).dis, state.dii(index).dit)
+                        InvokeExportAddOneData(_exportData, state.Items(index).StartPoint, state.Items(index).EndPoint, state.Items(index).Text, state.Items(index).Kind, state.Items(index).Content, state.Items(index).Font, state.Items(index).IsActive, state.Items(index).Location, state.Items(index).Size, state.Items(index).Image)
                     End If
                 Else
-                    InvokeExportAddOneData(_exportData, state.dii(index).dij, state.dii(index).dik, state.dii(index).dil, state.dii(index).dim, state.dii(index).din, state.dii(index).dio, state.dii(index).dip, state.dii(index).dir, state.dii(index).dis, state.dii(index).dit)
+                    InvokeExportAddOneData(_exportData, state.Items(index).StartPoint, state.Items(index).EndPoint, state.Items(index).Text, state.Items(index).Kind, state.Items(index).Content, state.Items(index).Font, state.Items(index).IsActive, state.Items(index).Location, state.Items(index).Size, state.Items(index).Image)
                 End If
             Else
-                hasValue = Not (state.dii(index).diq Is Nothing)
+                hasValue = Not (state.Items(index).Label Is Nothing)
                 If hasValue Then
-                    isMatch = CompareText(GetLabelText(state.dii(index).diq), "", False) <> 0
+                    isMatch = CompareText(GetLabelText(state.Items(index).Label), "", False) <> 0
                     If isMatch Then
-                        InvokeExportAddOneData(_exportData, state.dii(index).dij, state.dii(index).dik, state.dii(index).dil, state.dii(index).dim, state.dii(index).din, state.dii(index).dio, state.dii(index).dip, state.dii(index).dir, state.dii(index).dis, state.dii(index).dit)
+                        InvokeExportAddOneData(_exportData, state.Items(index).StartPoint, state.Items(index).EndPoint, state.Items(index).Text, state.Items(index).Kind, state.Items(index).Content, state.Items(index).Font, state.Items(index).IsActive, state.Items(index).Location, state.Items(index).Size, state.Items(index).Image)
                     End If
                 End If
             End If
@@ -193,30 +193,30 @@ Partial Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Appends one beige label to the canvas and to _documentModel.dii. The three handlers below
+    ''' Appends one beige label to the canvas and to _documentModel.Items. The three handlers below
     ''' differ only in kind, colour, size and text.
     ''' </summary>
     Private Sub OnAddItemClick(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim lastIndex As Int64
 
-        lastIndex = GetArrayUpperBound(_documentModel.dii, 1)
+        lastIndex = GetArrayUpperBound(_documentModel.Items, 1)
         ' Copies into a new array one slot longer and fills that last slot. With an upper bound of
         ' 4 the new array spans 0 to 5 and the item goes to slot 5. CInt throws OverflowException
         ' past Int32.MaxValue.
-        _documentModel.dii = CType(CopyArrayContents(_documentModel.dii, New Application2.AppState.ImportItem(CInt(lastIndex + 1)) {}), Application2.AppState.ImportItem())
-        _documentModel.dii(lastIndex + 1).diq = New Models.ResizableLabel()
-        _documentModel.dii(lastIndex + 1).dim = CStr(FetchResource(61794))
-        _documentModel.dii(lastIndex + 1).dip = True
+        _documentModel.Items = CType(CopyArrayContents(_documentModel.Items, New Application2.AppState.ImportItem(CInt(lastIndex + 1)) {}), Application2.AppState.ImportItem())
+        _documentModel.Items(lastIndex + 1).Label = New Global.Models.ResizableLabel()
+        _documentModel.Items(lastIndex + 1).Kind = CStr(FetchResource(61794))
+        _documentModel.Items(lastIndex + 1).IsActive = True
         ' Every new label starts at (2, 2), so several added in a row stack on one another until
         ' moved.
-        SetControlLeft(_documentModel.dii(lastIndex + 1).diq, 2)
-        SetControlTop(_documentModel.dii(lastIndex + 1).diq, 2)
-        SetBackColor(_documentModel.dii(lastIndex + 1).diq, GetBeigeColor())
-        SetLabelText(_documentModel.dii(lastIndex + 1).diq, FetchResource(61806))
-        AddControl(GetControls(GetContentPanel(Me)), _documentModel.dii(lastIndex + 1).diq)
-        SetLabelAutoSize(_documentModel.dii(lastIndex + 1).diq, False)
-        _documentModel.dii(lastIndex + 1).diq._lateTarget = Me
+        SetControlLeft(_documentModel.Items(lastIndex + 1).Label, 2)
+        SetControlTop(_documentModel.Items(lastIndex + 1).Label, 2)
+        SetBackColor(_documentModel.Items(lastIndex + 1).Label, GetBeigeColor())
+        SetLabelText(_documentModel.Items(lastIndex + 1).Label, FetchResource(61806))
+        AddControl(GetControls(GetContentPanel(Me)), _documentModel.Items(lastIndex + 1).Label)
+        SetLabelAutoSize(_documentModel.Items(lastIndex + 1).Label, False)
+        _documentModel.Items(lastIndex + 1).Label._lateTarget = Me
 
     End Sub
 
@@ -224,18 +224,18 @@ Partial Class MainForm
 
         Dim lastIndex As Int64
 
-        lastIndex = GetArrayUpperBound(_documentModel.dii, 1)
-        _documentModel.dii = CType(CopyArrayContents(_documentModel.dii, New Application2.AppState.ImportItem(CInt(lastIndex + 1)) {}), Application2.AppState.ImportItem())
-        _documentModel.dii(lastIndex + 1).diq = New Models.ResizableLabel()
-        _documentModel.dii(lastIndex + 1).dim = CStr(FetchResource(61826))
-        _documentModel.dii(lastIndex + 1).dip = True
-        SetControlLeft(_documentModel.dii(lastIndex + 1).diq, 2)
-        SetControlTop(_documentModel.dii(lastIndex + 1).diq, 2)
-        SetBackColor(_documentModel.dii(lastIndex + 1).diq, GetCornflowerColor())
-        SetLabelText(_documentModel.dii(lastIndex + 1).diq, FetchResource(61838))
-        AddControl(GetControls(GetContentPanel(Me)), _documentModel.dii(lastIndex + 1).diq)
-        SetLabelAutoSize(_documentModel.dii(lastIndex + 1).diq, False)
-        _documentModel.dii(lastIndex + 1).diq._lateTarget = Me
+        lastIndex = GetArrayUpperBound(_documentModel.Items, 1)
+        _documentModel.Items = CType(CopyArrayContents(_documentModel.Items, New Application2.AppState.ImportItem(CInt(lastIndex + 1)) {}), Application2.AppState.ImportItem())
+        _documentModel.Items(lastIndex + 1).Label = New Global.Models.ResizableLabel()
+        _documentModel.Items(lastIndex + 1).Kind = CStr(FetchResource(61826))
+        _documentModel.Items(lastIndex + 1).IsActive = True
+        SetControlLeft(_documentModel.Items(lastIndex + 1).Label, 2)
+        SetControlTop(_documentModel.Items(lastIndex + 1).Label, 2)
+        SetBackColor(_documentModel.Items(lastIndex + 1).Label, GetCornflowerColor())
+        SetLabelText(_documentModel.Items(lastIndex + 1).Label, FetchResource(61838))
+        AddControl(GetControls(GetContentPanel(Me)), _documentModel.Items(lastIndex + 1).Label)
+        SetLabelAutoSize(_documentModel.Items(lastIndex + 1).Label, False)
+        _documentModel.Items(lastIndex + 1).Label._lateTarget = Me
 
     End Sub
 
@@ -243,20 +243,20 @@ Partial Class MainForm
 
         Dim lastIndex As Int64
 
-        lastIndex = GetArrayUpperBound(_documentModel.dii, 1)
-        _documentModel.dii = CType(CopyArrayContents(_documentModel.dii, New Application2.AppState.ImportItem(CInt(lastIndex + 1)) {}), Application2.AppState.ImportItem())
-        _documentModel.dii(lastIndex + 1).diq = New Models.ResizableLabel()
-        _documentModel.dii(lastIndex + 1).dim = CStr(FetchResource(61858))
-        _documentModel.dii(lastIndex + 1).dip = True
-        SetControlLeft(_documentModel.dii(lastIndex + 1).diq, 2)
-        SetControlTop(_documentModel.dii(lastIndex + 1).diq, 2)
-        SetBackColor(_documentModel.dii(lastIndex + 1).diq, GetGreenColor())
+        lastIndex = GetArrayUpperBound(_documentModel.Items, 1)
+        _documentModel.Items = CType(CopyArrayContents(_documentModel.Items, New Application2.AppState.ImportItem(CInt(lastIndex + 1)) {}), Application2.AppState.ImportItem())
+        _documentModel.Items(lastIndex + 1).Label = New Global.Models.ResizableLabel()
+        _documentModel.Items(lastIndex + 1).Kind = CStr(FetchResource(61858))
+        _documentModel.Items(lastIndex + 1).IsActive = True
+        SetControlLeft(_documentModel.Items(lastIndex + 1).Label, 2)
+        SetControlTop(_documentModel.Items(lastIndex + 1).Label, 2)
+        SetBackColor(_documentModel.Items(lastIndex + 1).Label, GetGreenColor())
         ' Sized explicitly at 150 by 50. The AddItem and AddText labels get no explicit size.
-        SetSize(_documentModel.dii(lastIndex + 1).diq, New Size(150, 50))
-        SetLabelText(_documentModel.dii(lastIndex + 1).diq, FetchResource(61870))
-        AddControl(GetControls(GetContentPanel(Me)), _documentModel.dii(lastIndex + 1).diq)
-        SetLabelAutoSize(_documentModel.dii(lastIndex + 1).diq, False)
-        _documentModel.dii(lastIndex + 1).diq._lateTarget = Me
+        SetSize(_documentModel.Items(lastIndex + 1).Label, New Size(150, 50))
+        SetLabelText(_documentModel.Items(lastIndex + 1).Label, FetchResource(61870))
+        AddControl(GetControls(GetContentPanel(Me)), _documentModel.Items(lastIndex + 1).Label)
+        SetLabelAutoSize(_documentModel.Items(lastIndex + 1).Label, False)
+        _documentModel.Items(lastIndex + 1).Label._lateTarget = Me
 
     End Sub
 
@@ -264,21 +264,21 @@ Partial Class MainForm
 
         Dim lastIndex As Int64
 
-        lastIndex = GetArrayUpperBound(_documentModel.dii, 1)
-        _documentModel.dii = CType(CopyArrayContents(_documentModel.dii, New Application2.AppState.ImportItem(CInt(lastIndex + 1)) {}), Application2.AppState.ImportItem())
-        _documentModel.dii(lastIndex + 1).diq = New Models.ResizableLabel()
-        _documentModel.dii(lastIndex + 1).dim = CStr(FetchResource(61890))
-        _documentModel.dii(lastIndex + 1).dip = True
-        SetControlLeft(_documentModel.dii(lastIndex + 1).diq, 2)
-        SetControlTop(_documentModel.dii(lastIndex + 1).diq, 2)
-        SetBackColor(_documentModel.dii(lastIndex + 1).diq, GetPeruColor())
+        lastIndex = GetArrayUpperBound(_documentModel.Items, 1)
+        _documentModel.Items = CType(CopyArrayContents(_documentModel.Items, New Application2.AppState.ImportItem(CInt(lastIndex + 1)) {}), Application2.AppState.ImportItem())
+        _documentModel.Items(lastIndex + 1).Label = New Global.Models.ResizableLabel()
+        _documentModel.Items(lastIndex + 1).Kind = CStr(FetchResource(61890))
+        _documentModel.Items(lastIndex + 1).IsActive = True
+        SetControlLeft(_documentModel.Items(lastIndex + 1).Label, 2)
+        SetControlTop(_documentModel.Items(lastIndex + 1).Label, 2)
+        SetBackColor(_documentModel.Items(lastIndex + 1).Label, GetPeruColor())
         ' Sized 100 by 100, and otherwise built like OnResizeItemClick, using the same text
         ' resource.
-        SetSize(_documentModel.dii(lastIndex + 1).diq, New Size(100, 100))
-        SetLabelText(_documentModel.dii(lastIndex + 1).diq, FetchResource(61870))
-        AddControl(GetControls(GetContentPanel(Me)), _documentModel.dii(lastIndex + 1).diq)
-        SetLabelAutoSize(_documentModel.dii(lastIndex + 1).diq, False)
-        _documentModel.dii(lastIndex + 1).diq._lateTarget = Me
+        SetSize(_documentModel.Items(lastIndex + 1).Label, New Size(100, 100))
+        SetLabelText(_documentModel.Items(lastIndex + 1).Label, FetchResource(61870))
+        AddControl(GetControls(GetContentPanel(Me)), _documentModel.Items(lastIndex + 1).Label)
+        SetLabelAutoSize(_documentModel.Items(lastIndex + 1).Label, False)
+        _documentModel.Items(lastIndex + 1).Label._lateTarget = Me
 
     End Sub
 

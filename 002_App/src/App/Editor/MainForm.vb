@@ -20,7 +20,7 @@ Partial Friend Class MainForm
     Friend WithEvents PropertyGrid1 As System.Windows.Forms.PropertyGrid
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents myToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
     Friend WithEvents btnNew As System.Windows.Forms.ToolStripButton
     Friend WithEvents btnOpen As System.Windows.Forms.ToolStripButton
     Friend WithEvents btnSave As System.Windows.Forms.ToolStripButton
@@ -28,22 +28,22 @@ Partial Friend Class MainForm
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents Splitter5 As System.Windows.Forms.Splitter
-    Friend WithEvents PngButtonLableLong3 As App.Imaging.ImageCard
+    Friend WithEvents PngButtonLong3 As App.Imaging.ImageCard
     Friend WithEvents Splitter4 As System.Windows.Forms.Splitter
-    Friend WithEvents PngButtonLableLong2 As App.Imaging.ImageCard
+    Friend WithEvents PngButtonLong2 As App.Imaging.ImageCard
     Friend WithEvents Splitter3 As System.Windows.Forms.Splitter
-    Friend WithEvents PngButtonLableLong1 As App.Imaging.ImageCard
-    Friend WithEvents PngButtonLableLong8 As App.Imaging.ImageCard
+    Friend WithEvents PngButtonLong1 As App.Imaging.ImageCard
+    Friend WithEvents PngButtonLong8 As App.Imaging.ImageCard
     Friend WithEvents Splitter9 As System.Windows.Forms.Splitter
-    Friend WithEvents PngButtonLableLong7 As App.Imaging.ImageCard
+    Friend WithEvents PngButtonLong7 As App.Imaging.ImageCard
     Friend WithEvents Splitter8 As System.Windows.Forms.Splitter
-    Friend WithEvents PngButtonLableLong6 As App.Imaging.ImageCard
+    Friend WithEvents PngButtonLong6 As App.Imaging.ImageCard
     Friend WithEvents Splitter7 As System.Windows.Forms.Splitter
-    Friend WithEvents PngButtonLableLong5 As App.Imaging.ImageCard
+    Friend WithEvents PngButtonLong5 As App.Imaging.ImageCard
     Friend WithEvents Splitter6 As System.Windows.Forms.Splitter
-    Friend WithEvents PngButtonLableLong4 As App.Imaging.ImageCard
+    Friend WithEvents PngButtonLong4 As App.Imaging.ImageCard
     Friend WithEvents Splitter10 As System.Windows.Forms.Splitter
-    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
     Friend WithEvents Label5 As System.Windows.Forms.Label
 
     Private _documentModel As Application2.AppState.ControlState
@@ -66,6 +66,24 @@ Partial Friend Class MainForm
         ' Must run before any control field is touched. WithEvents fields are Nothing until
         ' assigned here, and their Handles methods attach only on assignment.
         Me.InitializeComponent()
+        ReDim _documentModel.Items(0)
+        AddHandler Me.Load, AddressOf OnFormLoaded
+        AddHandler Me.Resize, AddressOf OnFormResized
+        AddHandler Me.Shown, AddressOf OnFormShown
+        AddHandler Me.Panel4.MouseMove, AddressOf ShowMouseInfo
+        AddHandler Me.Panel4.MouseDown, AddressOf UpdatePoints
+        AddHandler Me.BtnNew.Click, AddressOf OnStatusChanged
+        AddHandler Me.BtnOpen.Click, AddressOf OnOpenClick
+        AddHandler Me.BtnSave.Click, AddressOf OnSaveClick
+        AddHandler Me.BtnSaveAs.Click, AddressOf OnExportClick
+        AddHandler Me.PngButtonLong1.Click, AddressOf UpdateStatus
+        AddHandler Me.PngButtonLong2.Click, AddressOf RefreshLayout
+        AddHandler Me.PngButtonLong3.Click, AddressOf ApplyVisibility
+        AddHandler Me.PngButtonLong4.Click, AddressOf OnAddItemClick
+        AddHandler Me.PngButtonLong5.Click, AddressOf OnAddTextClick
+        AddHandler Me.PngButtonLong6.Click, AddressOf OnResizeItemClick
+        AddHandler Me.PngButtonLong7.Click, AddressOf OnResizeSmallClick
+        AddHandler Me.PngButtonLong8.Click, AddressOf BuildSlots
     End Sub
 
     <DebuggerNonUserCode()>
