@@ -60,6 +60,13 @@ Public Class StartTests
             Assert.True(window.TabControl1.TabCount >= 2)
             window.ShowModuleB()
             Assert.Equal(1, window.TabControl1.SelectedIndex)
+            Dim console As App.Designer.Forms.MainForm = window._pendingItem
+            Assert.True(console.PngButtonLable1.Enabled)
+            Dim pages As Integer = window.TabControl2.TabCount
+            console.CreateFirstTab()
+            console.CreateFirstTab()
+            Assert.Equal(pages + 1, window.TabControl2.TabCount)
+            Assert.IsType(Of Ledger.Views.FirstTabPage)(window.TabControl2.SelectedTab.Controls(0))
         Finally
             IO.File.Delete(Application2.AppState.IniFilePath)
             IO.File.Delete(regions)

@@ -29,6 +29,10 @@ Class ExportForm
         Fangan = code
     End Sub
 
+    Public Sub New()
+        Me.New("")
+    End Sub
+
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
             Result = Global.App.Database.DatabaseHelper.ReadSchemeRows(canxingcolumns, Fangan)
