@@ -83,6 +83,7 @@ Public Class RateTablePagesTests
         Dim form As New App2.MainForm()
         form.Show()
         Dim workers = {form.BackgroundWorker1, form.BackgroundWorker2, form.BackgroundWorker3, form.BackgroundWorker4}
+        WaitForWorkers(workers)
         Dim messages As New List(Of String)
         Using AnswerDialogs(messages)
             form.TextBox1.Text = "north"
@@ -93,6 +94,7 @@ Public Class RateTablePagesTests
                 WaitForWorkers(workers)
             Next
             Run(form, "OnSaveClicked", form.Button2, EventArgs.Empty)
+            WaitForWorkers(workers)
             Assert.Equal(3, form.DataGridView1.Rows.Count)
             Assert.Equal({"north"}, form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
             form.DataGridView1.CurrentCell = form.DataGridView1.Rows(1).Cells(1)
