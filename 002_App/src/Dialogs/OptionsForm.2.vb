@@ -79,19 +79,19 @@ Partial Friend Class OptionsForm
     End Sub
 
     ''' <summary>
-    ''' TextBox1, TextBox2 and TextBox18 are read through Value, not Text. Any field added here
+    ''' DateTimePicker1, DateTimePicker2 and DateTimePicker18 are read through Value, not Text. Any field added here
     ''' needs a matching line in SaveRecord, or edits to it are lost.
     ''' </summary>
     Private Sub ApplyRecord(ByVal e As TimingState)
-        TextBox1.Value = e.FirstCapturedAt
-        TextBox2.Value = e.SecondCapturedAt
+        DateTimePicker1.Value = e.FirstCapturedAt
+        DateTimePicker2.Value = e.SecondCapturedAt
         TextBox3.Text = e.Caption
         TextBox4.Text = e.Subtitle
-        TextBox5.Text = e.Header
+        ComboBox5.Text = e.Header
         TextBox6.Text = FormatDouble(e.ScoreOne)
         TextBox7.Text = FormatDouble(e.ScoreTwo)
         TextBox8.Text = e.Prefix
-        TextBox9.Text = e.Suffix
+        ComboBox9.Text = e.Suffix
         TextBox10.Text = e.Placeholder
         TextBox11.Text = e.Hint
         TextBox12.Text = e.Notes
@@ -99,8 +99,8 @@ Partial Friend Class OptionsForm
         TextBox14.Text = e.Heading
         TextBox15.Text = e.Description
         TextBox16.Text = e.Comment
-        TextBox17.Text = e.ResourceValueA
-        TextBox18.Value = e.ThirdCapturedAt
+        ComboBox17.Text = e.ResourceValueA
+        DateTimePicker18.Value = e.ThirdCapturedAt
         TextBox19.Text = e.Summary
         TextBox20.Text = e.Remark
     End Sub
@@ -110,17 +110,17 @@ Partial Friend Class OptionsForm
     ''' InvalidCastException for any other type.
     ''' </summary>
     Private Sub SaveRecord()
-        DirectCast(_stateOne, TimingState).FirstCapturedAt = TextBox1.Value
-        DirectCast(_stateOne, TimingState).SecondCapturedAt = TextBox2.Value
+        DirectCast(_stateOne, TimingState).FirstCapturedAt = DateTimePicker1.Value
+        DirectCast(_stateOne, TimingState).SecondCapturedAt = DateTimePicker2.Value
         DirectCast(_stateOne, TimingState).Caption = TextBox3.Text
         DirectCast(_stateOne, TimingState).Subtitle = TextBox4.Text
-        DirectCast(_stateOne, TimingState).Header = TextBox5.Text
+        DirectCast(_stateOne, TimingState).Header = ComboBox5.Text
         ' The scores are shown with FormatDouble and read back with ParseNumber. Both must agree
         ' on the number format so an unedited value survives a save unchanged.
         DirectCast(_stateOne, TimingState).ScoreOne = ParseNumber(TextBox6.Text)
         DirectCast(_stateOne, TimingState).ScoreTwo = ParseNumber(TextBox7.Text)
         DirectCast(_stateOne, TimingState).Prefix = TextBox8.Text
-        DirectCast(_stateOne, TimingState).Suffix = TextBox9.Text
+        DirectCast(_stateOne, TimingState).Suffix = ComboBox9.Text
         DirectCast(_stateOne, TimingState).Placeholder = TextBox10.Text
         DirectCast(_stateOne, TimingState).Hint = TextBox11.Text
         DirectCast(_stateOne, TimingState).Notes = TextBox12.Text
@@ -128,8 +128,8 @@ Partial Friend Class OptionsForm
         DirectCast(_stateOne, TimingState).Heading = TextBox14.Text
         DirectCast(_stateOne, TimingState).Description = TextBox15.Text
         DirectCast(_stateOne, TimingState).Comment = TextBox16.Text
-        DirectCast(_stateOne, TimingState).ResourceValueA = TextBox17.Text
-        DirectCast(_stateOne, TimingState).ThirdCapturedAt = TextBox18.Value
+        DirectCast(_stateOne, TimingState).ResourceValueA = ComboBox17.Text
+        DirectCast(_stateOne, TimingState).ThirdCapturedAt = DateTimePicker18.Value
         DirectCast(_stateOne, TimingState).Summary = TextBox19.Text
         DirectCast(_stateOne, TimingState).Remark = TextBox20.Text
     End Sub

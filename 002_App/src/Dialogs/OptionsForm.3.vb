@@ -86,7 +86,7 @@ Partial Friend Class OptionsForm
     End Sub
 
     ''' <summary>
-    ''' Reloads the TextBox9 dropdown, which holds a ComboBox, from DataAccess16 each time the event
+    ''' Reloads the ComboBox9 dropdown, which holds a ComboBox, from DataAccess16 each time the event
     ''' fires.
     ''' </summary>
     Private Sub FillFromStringArray(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -177,11 +177,11 @@ Partial Friend Class OptionsForm
     End Sub
 
     Friend Shared Sub SetFirstPanel(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).MyPanel1 = CType(o, App.Controls.TrackingPanel)
+        CType(e, OptionsForm).Panel1 = CType(o, App.Controls.TrackingPanel)
     End Sub
 
     Friend Shared Sub SetSecondPanel(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).MyPanel2 = CType(o, App.Controls.TrackingPanel)
+        CType(e, OptionsForm).Panel2 = CType(o, App.Controls.TrackingPanel)
     End Sub
 
     Friend Shared Sub SetPngButton(ByVal e As Object, ByVal o As Object)
@@ -197,15 +197,15 @@ Partial Friend Class OptionsForm
     End Sub
 
     Friend Shared Sub SetCutItem(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).剪切ToolStripMenuItem1 = CType(o, ToolStripMenuItem)
+        CType(e, OptionsForm).CutToolStripMenuItem = CType(o, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetCopyItem(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).复制ToolStripMenuItem1 = CType(o, ToolStripMenuItem)
+        CType(e, OptionsForm).CopyToolStripMenuItem = CType(o, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetPasteItem(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).粘贴ToolStripMenuItem1 = CType(o, ToolStripMenuItem)
+        CType(e, OptionsForm).PasteToolStripMenuItem = CType(o, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetMenuDivider(ByVal e As Object, ByVal o As Object)
@@ -213,20 +213,20 @@ Partial Friend Class OptionsForm
     End Sub
 
     Friend Shared Sub SetSelectAllItem(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).全选ToolStripMenuItem1 = CType(o, ToolStripMenuItem)
+        CType(e, OptionsForm).SelectAllToolStripMenuItem = CType(o, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetDeleteItem(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).删除ToolStripMenuItem1 = CType(o, ToolStripMenuItem)
+        CType(e, OptionsForm).DeleteToolStripMenuItem = CType(o, ToolStripMenuItem)
     End Sub
 
     ''' <summary>
-    ''' TextBox1, TextBox2 and TextBox18 hold DateTimePicker controls, and TextBox5, TextBox9 and
-    ''' TextBox17 hold ComboBox controls; the other TextBox fields hold TextBox. Passing the wrong
+    ''' DateTimePicker1, DateTimePicker2 and DateTimePicker18 hold DateTimePicker controls, and ComboBox5, ComboBox9 and
+    ''' ComboBox17 hold ComboBox controls; the other TextBox fields hold TextBox. Passing the wrong
     ''' control type throws InvalidCastException.
     ''' </summary>
     Friend Shared Sub SetDateField(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).TextBox1 = CType(o, DateTimePicker)
+        CType(e, OptionsForm).DateTimePicker1 = CType(o, DateTimePicker)
     End Sub
 
     Friend Shared Sub SetLabelTwo(ByVal e As Object, ByVal o As Object)
@@ -234,23 +234,23 @@ Partial Friend Class OptionsForm
     End Sub
 
     Friend Shared Sub SetComboSeventeen(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).TextBox17 = CType(o, ComboBox)
+        CType(e, OptionsForm).ComboBox17 = CType(o, ComboBox)
     End Sub
 
     Friend Shared Sub SetComboNine(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).TextBox9 = CType(o, ComboBox)
+        CType(e, OptionsForm).ComboBox9 = CType(o, ComboBox)
     End Sub
 
     Friend Shared Sub SetComboFive(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).TextBox5 = CType(o, ComboBox)
+        CType(e, OptionsForm).ComboBox5 = CType(o, ComboBox)
     End Sub
 
     Friend Shared Sub SetDatePickerEighteen(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).TextBox18 = CType(o, DateTimePicker)
+        CType(e, OptionsForm).DateTimePicker18 = CType(o, DateTimePicker)
     End Sub
 
     Friend Shared Sub SetDatePickerTwo(ByVal e As Object, ByVal o As Object)
-        CType(e, OptionsForm).TextBox2 = CType(o, DateTimePicker)
+        CType(e, OptionsForm).DateTimePicker2 = CType(o, DateTimePicker)
     End Sub
 
     Friend Shared Sub SetTextTwenty(ByVal e As Object, ByVal o As Object)
@@ -394,7 +394,7 @@ Partial Friend Class OptionsForm
     End Sub
 
     Friend Shared Function GetFirstPanel(ByVal e As Object) As Object
-        Return CType(e, OptionsForm).MyPanel1
+        Return CType(e, OptionsForm).Panel1
     End Function
 
     ''' <summary>
@@ -406,7 +406,7 @@ Partial Friend Class OptionsForm
     End Sub
 
     Friend Shared Function GetSecondPanel(ByVal e As Object) As Object
-        Return CType(e, OptionsForm).MyPanel2
+        Return CType(e, OptionsForm).Panel2
     End Function
 
     Friend Shared Function GetBaseContainer(ByVal e As Object) As Object
@@ -554,6 +554,122 @@ Partial Friend Class OptionsForm
     Friend Shared Sub SetForeColor(ByVal e As Object, ByVal o As Color)
         CType(e, Control).ForeColor = o
     End Sub
+
+    Friend Shared Sub InvokeFirstStep(ByVal e As Object)
+        CType(e, OptionsForm).DragWindow()
+    End Sub
+
+    Friend Shared Sub AddChangedListener(ByVal e As Object, ByVal o As Object)
+        CType(e, Global.Events.EventHub).emn(CType(o, Global.Events.EventHub.ProgressHandler))
+    End Sub
+
+    Friend Shared Sub RemoveChangedListener(ByVal e As Object, ByVal o As Object)
+        CType(e, Global.Events.EventHub).emo(CType(o, Global.Events.EventHub.ProgressHandler))
+    End Sub
+
+    Friend Shared Sub AddErrorListener(ByVal e As Object, ByVal o As Object)
+        CType(e, Global.Events.EventHub).emk(CType(o, Global.Events.EventHub.StringEventHandler))
+    End Sub
+
+    Friend Shared Sub RemoveErrorListener(ByVal e As Object, ByVal o As Object)
+        CType(e, Global.Events.EventHub).eml(CType(o, Global.Events.EventHub.StringEventHandler))
+    End Sub
+
+    Friend Shared Sub RunPreviewStep(ByVal e As Object)
+        CType(e, OptionsForm).ResetPendingState()
+    End Sub
+
+    Friend Shared Sub RunCommitStep(ByVal e As Object)
+        CType(e, OptionsForm).ClearPendingState()
+    End Sub
+
+    Friend Shared Sub ApplyEditRequest(ByVal e As Object, ByVal o As Object)
+        CType(e, OptionsForm).ApplyRecord(CType(o, App.Models.TimingState))
+    End Sub
+
+    Friend Shared Sub ResetState(ByVal e As Object)
+        CType(e, OptionsForm).SaveRecord()
+    End Sub
+
+    Friend Shared Function FormatDouble(ByVal e As Double) As String
+        Return CStr(e)
+    End Function
+
+    Friend Shared Function ParseNumber(ByVal e As String) As Double
+        Return Val(e)
+    End Function
+
+    Friend Shared Sub SendKeysText(ByVal e As Object)
+        SendKeys.Send(CStr(e))
+    End Sub
+
+    Friend Shared Function IsDigitChar(ByVal e As Char) As Boolean
+        Return Char.IsDigit(e)
+    End Function
+
+    Friend Shared Function GetKeyPressChar(ByVal e As Object) As Char
+        Return CType(e, KeyPressEventArgs).KeyChar
+    End Function
+
+    Friend Shared Function CompareStrings(ByVal e As Object, ByVal o As Object, ByVal textCompare As Boolean) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(e), CStr(o), textCompare)
+    End Function
+
+    Friend Shared Function FormatChar(ByVal e As Char) As String
+        Return CStr(e)
+    End Function
+
+    Friend Shared Sub SetKeyPressHandled(ByVal e As Object, ByVal o As Boolean)
+        CType(e, KeyPressEventArgs).Handled = o
+    End Sub
+
+    Friend Shared Function FindSubstring(ByVal e As String, ByVal o As Object, ByVal compare As CompareMethod) As Integer
+        Return InStr(e, CStr(o), compare)
+    End Function
+
+    Friend Shared Function GetTextBoxText(ByVal e As Object) As String
+        Return CType(e, Control).Text
+    End Function
+
+    Friend Shared Function GetStringLength(ByVal e As String) As Integer
+        Return Len(e)
+    End Function
+
+    Friend Shared Function GetTextBox6(ByVal e As Object) As Object
+        Return CType(e, OptionsForm).TextBox6
+    End Function
+
+    Friend Shared Function GetTextBox7(ByVal e As Object) As Object
+        Return CType(e, OptionsForm).TextBox7
+    End Function
+
+    Friend Shared Function GetTextBox9(ByVal e As Object) As Object
+        Return CType(e, OptionsForm).ComboBox9
+    End Function
+
+    Friend Shared Function GetComboBoxItems(ByVal e As Object) As Object
+        Return CType(e, ComboBox).Items
+    End Function
+
+    Friend Shared Sub ClearComboBoxItems(ByVal e As Object)
+        CType(e, ComboBox.ObjectCollection).Clear()
+    End Sub
+
+    Friend Shared Sub AddComboBoxItem(ByVal e As Object, ByVal o As Object)
+        CType(e, ComboBox.ObjectCollection).Add(o)
+    End Sub
+
+    Friend Shared Function GetArrayUpperBound(ByVal e As Object, ByVal o As Integer) As Integer
+        Return UBound(CType(e, Array), o)
+    End Function
+
+    Friend Sub SetContextMenu(ByVal e As ContextMenuStrip)
+        ContextMenuStrip1 = e
+    End Sub
+
+    Friend Function GetContextMenu() As ContextMenuStrip
+        Return ContextMenuStrip1
+    End Function
 
 End Class
 End Namespace

@@ -661,6 +661,20 @@ Partial Friend Class OptionsForm
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = LookupResource(66734)
+        AddHandler Me.Load, AddressOf Me.OnFormLoad
+        AddHandler Me.FormClosing, AddressOf Me.OnFormClosing
+        AddHandler Me.Button1.Click, AddressOf Me.OnShown
+        AddHandler Me.Button2.Click, AddressOf Me.OnDeclineClick
+        AddHandler Me.PngButton1.Click, AddressOf Me.OnDismissClick
+        AddHandler Me.Panel1.MouseDown, AddressOf Me.HandleMouseUp
+        AddHandler Me.CutToolStripMenuItem.Click, AddressOf Me.OnHelpTopic1Click
+        AddHandler Me.CopyToolStripMenuItem.Click, AddressOf Me.OnHelpTopic2Click
+        AddHandler Me.PasteToolStripMenuItem.Click, AddressOf Me.OnHelpTopic3Click
+        AddHandler Me.SelectAllToolStripMenuItem.Click, AddressOf Me.OnHelpTopic4Click
+        AddHandler Me.DeleteToolStripMenuItem.Click, AddressOf Me.OnHelpTopic5Click
+        AddHandler Me.TextBox6.KeyPress, AddressOf Me.HandleEditorKeyPress
+        AddHandler Me.TextBox7.KeyPress, AddressOf Me.HandleKeyPressFilter
+        AddHandler Me.ComboBox9.DropDown, AddressOf Me.FillFromStringArray
         Me.Panel1.ResumeLayout(False)
         Me.Panel1.PerformLayout()
         Me.Panel2.ResumeLayout(False)

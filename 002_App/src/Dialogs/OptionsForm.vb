@@ -33,5 +33,11 @@ Partial Class OptionsForm
 
     Private _stateTwo As Object
 
+    Public Sub New(ByVal record As App.Models.TimingState)
+        InitializeComponent()
+        _stateTwo = record
+        _stateOne = record.Copy()
+    End Sub
+
 End Class
 End Namespace

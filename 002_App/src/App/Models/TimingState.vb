@@ -66,5 +66,9 @@ Partial Friend Class TimingState
         ResourceValueC = Localization3.ResourceLookup.GetString(12904)
         FifthCapturedAt = Format(Now(), Localization3.ResourceLookup.GetString(16046))
     End Sub
+
+    Friend Function Copy() As TimingState
+        Return CType(MemberwiseClone(), TimingState)
+    End Function
 End Class
 End Namespace
