@@ -275,6 +275,22 @@ Namespace App.Forms7
             Me.Controls.Add(Me.Panel1)
             Me.Controls.Add(Me.Panel5)
             Me.Text = LookupOrderValue(66356)
+            Me.TextBox1.Name = "TextBox1"
+            Me.TextBox2.Name = "TextBox2"
+            Me.TextBox3.Name = "TextBox3"
+            Me.Button1.Name = "Button1"
+            Me.Button2.Name = "Button2"
+            Me.Button3.Name = "Button3"
+            Me.Button4.Name = "Button4"
+            Me.Button5.Name = "Button5"
+            Me.DataGridView1.Name = "DataGridView1"
+            Me.DataGridView2.Name = "DataGridView2"
+            Me.ListView1.Name = "ListView1"
+            Me.LinkLabel1.Name = "LinkLabel1"
+            Me.LinkLabel2.Name = "LinkLabel2"
+            Me.LinkLabel3.Name = "LinkLabel3"
+            Me.DateTimePicker2.Name = "DateTimePicker2"
+            Me.DateTimePicker3.Name = "DateTimePicker3"
             AddHandler Me.LinkLabel2.LinkClicked, AddressOf Me.ClearSelection2
             AddHandler Me.LinkLabel3.LinkClicked, AddressOf Me.InvertSelection
             AddHandler Me.Button1.Click, AddressOf Me.RunImportWorkflow
