@@ -416,7 +416,7 @@ Partial Friend Class MainForm
     End Sub
 
     Friend Shared Sub AssignTextBox5(ByVal target As Object, ByVal control As Object)
-        DirectCast(target, MainForm).TextBox5 = DirectCast(control, TextBox)
+        DirectCast(target, MainForm).ScaleBox = DirectCast(control, TextBox)
     End Sub
 
     Friend Shared Sub AssignLabel1(ByVal target As Object, ByVal control As Object)
@@ -424,7 +424,7 @@ Partial Friend Class MainForm
     End Sub
 
     Friend Shared Sub AssignTextBox1(ByVal target As Object, ByVal control As Object)
-        DirectCast(target, MainForm).TextBox1 = DirectCast(control, TextBox)
+        DirectCast(target, MainForm).CaptionBox = DirectCast(control, TextBox)
     End Sub
 
     Friend Shared Sub AssignContextMenu(ByVal target As Object, ByVal control As Object)
@@ -433,6 +433,296 @@ Partial Friend Class MainForm
 
     Friend Shared Sub AssignCutMenuItem(ByVal target As Object, ByVal control As Object)
         DirectCast(target, MainForm).剪切ToolStripMenuItem1 = DirectCast(control, ToolStripMenuItem)
+    End Sub
+
+    Friend Shared Function GetString(ByVal id As Integer) As String
+        Return Localization3.ResourceLookup.GetString(id)
+    End Function
+
+    Friend Shared Function DecryptString(ByVal id As Integer) As String
+        Return Localization3.ResourceLookup.GetString(id)
+    End Function
+
+    Friend Shared Function ComputeTotals(ByVal target As Object) As DefaultValues
+        Return DirectCast(target, MainForm).CaptureViewState()
+    End Function
+
+    Friend Shared Sub ApplyReportParams(ByVal target As Object, ByVal state As DefaultValues)
+        DirectCast(target, MainForm).RestoreViewState(state)
+    End Sub
+
+    Friend Shared Function CheckPreconditions(ByVal target As Object) As Boolean
+        Return DirectCast(target, MainForm).ValidateInputs()
+    End Function
+
+    Friend Shared Sub ResetForm(ByVal target As Object)
+        DirectCast(target, MainForm).LoadRecord()
+    End Sub
+
+    Friend Shared Function BuildRowSource(ByVal target As Object) As System.ComponentModel.BackgroundWorker
+        Return DirectCast(target, MainForm).RowSourceWorker
+    End Function
+
+    Friend Shared Function GetDataGrid(ByVal target As Object) As DataGridView
+        Return DirectCast(target, MainForm).RecordGrid
+    End Function
+
+    Friend Shared Function GetCountLabel(ByVal target As Object) As Label
+        Return DirectCast(target, MainForm).CountLabel
+    End Function
+
+    Friend Shared Function GetStatusBar(ByVal target As Object) As Utilities2.ProgressIndicator
+        Return DirectCast(target, MainForm).LoadingHost
+    End Function
+
+    Private ReadOnly Property LoadingIndicator() As Form
+        Get
+            Return Me
+        End Get
+    End Property
+
+    Friend Shared Function CompareValues(ByVal grid As Object, ByVal path As Object) As Boolean
+        Return DataExport2.ExportHelper.LoadExcelIntoGrid(grid, path)
+    End Function
+
+    Friend Shared Function MatchesValue(ByVal caption As Object, ByVal description As Object) As Boolean
+        Return DataAccess4.MySqlGateway.CreateRecord(caption, description)
+    End Function
+
+    Friend Shared Function IsEmptyValue(ByVal record As DefaultValues) As Boolean
+        Return DataAccess4.MySqlGateway.AddRecord(record)
+    End Function
+
+    Friend Shared Function IsPositiveValue(ByVal record As DefaultValues) As Boolean
+        Return DataAccess4.MySqlGateway.UpdateRecord(record)
+    End Function
+
+    Friend Shared Function IsValidLong(ByVal id As Long) As Boolean
+        Return DataAccess4.MySqlGateway.HasRecordWithId(id)
+    End Function
+
+    Friend Shared Function IsValidValue(ByVal record As DefaultValues) As Boolean
+        Return DataAccess4.MySqlGateway.DeleteRecord(record)
+    End Function
+
+    Friend Shared Function IsInRange(ByVal caption As Object, ByVal description As Object) As Boolean
+        Return DataAccess4.MySqlGateway.InsertPageEntry(caption, description)
+    End Function
+
+    Friend Shared Function IsNullOrBlank(ByVal caption As Object) As Boolean
+        Return DataAccess4.MySqlGateway.HasMatchingRecords(caption)
+    End Function
+
+    Friend Shared Function IsValidEntry(ByVal caption As Object) As Boolean
+        Return DataAccess4.MySqlGateway.HasRecordByName(caption)
+    End Function
+
+    Friend Shared Function ValidateInputValue(ByVal caption As Object) As DataTable
+        Return DataAccess4.MySqlGateway.SelectTable(caption)
+    End Function
+
+    Friend Shared Function NormalizeValue(ByVal text As Object) As DataTable
+        Return DataAccess4.MySqlGateway.SelectTableByValue(text)
+    End Function
+
+    Private Sub OnTableChanged(ByVal sender As Object, ByVal e As EventArgs)
+        HandleTableLoaded(DirectCast(sender, DataTable), e)
+    End Sub
+
+    Private Sub OnTableRowChanged(ByVal sender As Object, ByVal e As EventArgs)
+        HandleTableLoaded(DirectCast(sender, DataTable), e)
+    End Sub
+
+    Private Sub FillAllRows(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Dim rows As String() = New String() {}
+        _hasPendingRows = DataAccess4.MySqlGateway.FillStringColumn(rows)
+        _cachedValue = rows
+    End Sub
+
+    Private Sub FillMatchingRows(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Dim rows As String() = New String() {}
+        _hasPendingRows = DataAccess4.MySqlGateway.FillFilteredColumn(rows, SearchBox.Text)
+        _cachedValue = rows
+    End Sub
+
+    Friend Sub SetContextMenuStrip(ByVal menu As ContextMenuStrip)
+        _editContextMenu = menu
+    End Sub
+
+    Friend Shared Sub PruneDeadReferences(ByVal list As Object)
+        DirectCast(list, List(Of WeakReference)).RemoveAll(Function(r) Not r.IsAlive)
+    End Sub
+
+    Friend Shared Sub SetLoadingValue(ByVal host As Object, ByVal value As Long)
+        DirectCast(host, Utilities2.ProgressIndicator).Value = value
+    End Sub
+
+    Friend Shared Sub SetLoadingText(ByVal host As Object, ByVal text As String)
+        DirectCast(host, Utilities2.ProgressIndicator).ProgressText = text
+    End Sub
+
+    Friend Shared Sub SetLoadingState(ByVal host As Object, ByVal visible As Boolean)
+        DirectCast(host, Control).Visible = visible
+    End Sub
+
+    Friend Shared Sub SetStatusValue(ByVal host As Object, ByVal value As Long)
+        DirectCast(host, Utilities2.ProgressIndicator).Value = value
+    End Sub
+
+    Friend Shared Sub SetStatusText(ByVal host As Object, ByVal text As String)
+        DirectCast(host, Utilities2.ProgressIndicator).ProgressText = text
+    End Sub
+
+    Friend Shared Sub SetStatusVisible(ByVal host As Object, ByVal visible As Boolean)
+        DirectCast(host, Control).Visible = visible
+    End Sub
+
+    Friend Shared Sub ReleaseDocumentItem(ByVal host As Object)
+        DirectCast(host, Utilities2.ProgressIndicator).InitProgress(DirectCast(host, Control).FindForm())
+    End Sub
+
+    Friend Shared Sub AddDocumentItem(ByVal host As Object, ByVal owner As Form)
+        DirectCast(host, Utilities2.ProgressIndicator).InitProgress(owner)
+    End Sub
+
+    Friend Shared Sub ProcessPendingEvents()
+        Application.DoEvents()
+    End Sub
+
+    Friend Shared Sub TrySetFocus(ByVal target As Object)
+        DirectCast(target, Control).Focus()
+    End Sub
+
+    Friend Shared Function ShowFormDialog(ByVal dialog As Object) As DialogResult
+        Return DirectCast(dialog, Form).ShowDialog()
+    End Function
+
+    Friend Shared Function ShowCommonDialog(ByVal dialog As Object) As DialogResult
+        Return DirectCast(dialog, CommonDialog).ShowDialog()
+    End Function
+
+    Friend Shared Sub SetFileFilter(ByVal dialog As Object, ByVal filter As String)
+        DirectCast(dialog, FileDialog).Filter = filter
+    End Sub
+
+    Friend Shared Sub SetFileFilterIndex(ByVal dialog As Object, ByVal index As Integer)
+        DirectCast(dialog, FileDialog).FilterIndex = index
+    End Sub
+
+    Friend Shared Sub SetRestoreDirectory(ByVal dialog As Object, ByVal restore As Boolean)
+        DirectCast(dialog, FileDialog).RestoreDirectory = restore
+    End Sub
+
+    Friend Shared Function GetSelectedFileName(ByVal dialog As Object) As String
+        Return DirectCast(dialog, FileDialog).FileName
+    End Function
+
+    Friend Shared Sub SetWorkerReportsProgress(ByVal worker As Object, ByVal value As Boolean)
+        DirectCast(worker, System.ComponentModel.BackgroundWorker).WorkerReportsProgress = value
+    End Sub
+
+    Friend Shared Sub SetWorkerSupportsCancellation(ByVal worker As Object, ByVal value As Boolean)
+        DirectCast(worker, System.ComponentModel.BackgroundWorker).WorkerSupportsCancellation = value
+    End Sub
+
+    Friend Shared Function IsWorkerBusy(ByVal worker As Object) As Boolean
+        Return DirectCast(worker, System.ComponentModel.BackgroundWorker).IsBusy
+    End Function
+
+    Friend Shared Sub StartWorker(ByVal worker As Object)
+        DirectCast(worker, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
+    End Sub
+
+    Friend Shared Sub SetControlText(ByVal target As Object, ByVal text As String)
+        DirectCast(target, Control).Text = text
+    End Sub
+
+    Friend Shared Function IntToText(ByVal value As Integer) As String
+        Return CStr(value)
+    End Function
+
+    Friend Shared Function DoubleToText(ByVal value As Double) As String
+        Return CStr(value)
+    End Function
+
+    Friend Shared Function ToStringValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Shared Function ParseValue(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Shared Function ConcatStringArray(ByVal parts As String()) As String
+        Return String.Concat(parts)
+    End Function
+
+    Friend Shared Function CompareStrings(ByVal first As String, ByVal second As String, ByVal ignoreCase As Boolean) As Integer
+        Return String.Compare(first, second, ignoreCase)
+    End Function
+
+    Friend Shared Function GetGridRowCount(ByVal grid As Object) As Integer
+        Return DirectCast(grid, DataGridView).Rows.Count
+    End Function
+
+    Friend Shared Function GetGridColumnCount(ByVal grid As Object) As Integer
+        Return DirectCast(grid, DataGridView).Columns.Count
+    End Function
+
+    Friend Shared Function GetGridColumns(ByVal grid As Object) As DataGridViewColumnCollection
+        Return DirectCast(grid, DataGridView).Columns
+    End Function
+
+    Friend Shared Function GetColumnAt(ByVal columns As Object, ByVal index As Integer) As DataGridViewColumn
+        Return DirectCast(columns, DataGridViewColumnCollection)(index)
+    End Function
+
+    Friend Shared Function GetColumnHeaderText(ByVal column As Object) As String
+        Return DirectCast(column, DataGridViewColumn).HeaderText
+    End Function
+
+    Friend Shared Function GetGridRows(ByVal grid As Object) As DataGridViewRowCollection
+        Return DirectCast(grid, DataGridView).Rows
+    End Function
+
+    Friend Shared Function GetRowAt(ByVal rows As Object, ByVal index As Integer) As DataGridViewRow
+        Return DirectCast(rows, DataGridViewRowCollection)(index)
+    End Function
+
+    Friend Shared Function GetRowCells(ByVal row As Object) As DataGridViewCellCollection
+        Return DirectCast(row, DataGridViewRow).Cells
+    End Function
+
+    Friend Shared Function GetCellAt(ByVal cells As Object, ByVal index As Integer) As DataGridViewCell
+        Return DirectCast(cells, DataGridViewCellCollection)(index)
+    End Function
+
+    Friend Shared Function GetCellValue(ByVal cell As Object) As Object
+        Return DirectCast(cell, DataGridViewCell).Value
+    End Function
+
+    Friend Shared Sub SetCellValue(ByVal cell As Object, ByVal value As Object)
+        DirectCast(cell, DataGridViewCell).Value = value
+    End Sub
+
+    Friend Shared Function GetDragData(ByVal e As Object) As IDataObject
+        Return DirectCast(e, DragEventArgs).Data
+    End Function
+
+    Friend Shared Function HasDragDataFormat(ByVal data As Object, ByVal format As String) As Boolean
+        Return DirectCast(data, IDataObject).GetDataPresent(format)
+    End Function
+
+    Friend Shared Function GetDragDataValue(ByVal data As Object, ByVal format As String, ByVal autoConvert As Boolean) As Object
+        Return DirectCast(data, IDataObject).GetData(format, autoConvert)
+    End Function
+
+    Friend Shared Sub SetDragEffect(ByVal e As Object, ByVal effect As DragDropEffects)
+        DirectCast(e, DragEventArgs).Effect = effect
+    End Sub
+
+    Friend Shared Sub SendKeysText(ByVal keys As String)
+        SendKeys.Send(keys)
     End Sub
 End Class
 End Namespace
