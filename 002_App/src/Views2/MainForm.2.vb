@@ -90,7 +90,7 @@ Namespace Views2
             ' ValidateInputValue runs on the worker thread, and only OnTableChanged runs on the UI
             ' thread through Invoke.
             If Trim(CStr(_currentKey)) <> "" Then
-                Me.Invoke(New EventHandler(AddressOf OnTableChanged), New Object() {ValidateInputValue(_currentKey)})
+                Me.Invoke(New EventHandler(AddressOf OnTableChanged), New Object() {ValidateInputValue(_currentKey), EventArgs.Empty})
             End If
         End Sub
 
@@ -112,7 +112,7 @@ Namespace Views2
         End Sub
 
         Private Sub StartAsyncLoad(sender As Object, e As DoWorkEventArgs)
-            Me.Invoke(New EventHandler(AddressOf OnTableRowChanged), New Object() {NormalizeValue(CaptionBox.Text)})
+            Me.Invoke(New EventHandler(AddressOf OnTableRowChanged), New Object() {NormalizeValue(CaptionBox.Text), EventArgs.Empty})
         End Sub
 
         Private Sub ShowIdleStatus(sender As Object, e As RunWorkerCompletedEventArgs)
