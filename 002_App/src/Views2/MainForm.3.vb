@@ -7,8 +7,6 @@ Namespace Views2
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private lastCaption As Object
-
     Private Sub SaveRecord2(ByVal sender As Object, ByVal e As EventArgs)
         Dim editor As EditorForms.MainForm
         Dim rows As String()
@@ -56,7 +54,7 @@ Partial Friend Class MainForm
 
             ' The caption is stored before the refresh starts, so the refresh sees the caption
             ' that was just saved.
-            lastCaption = record.Caption
+            _currentKey = record.Caption
             SetWorkerReportsProgress(BuildRowSource(Me), True)
             SetWorkerSupportsCancellation(BuildRowSource(Me), True)
             ' The refresh is started only when the worker is idle, so a refresh already in
