@@ -123,8 +123,9 @@ Partial Class 快递出账易综合版
         _firstValue = New Global.App.Ui4.MainForm()
         _lastValue = New Global.Wizard.WizardForm()
         _displayValue = New Global.Shell.MainForm()
+        _sourceItem = New Global.PanelShell.MainForm()
         _extraValue = New Global.Cashier.MainForm()
-        For Each strip As Form In New Form() {_pendingItem, _leftItem, _firstValue, _lastValue, _displayValue, _extraValue, New Global.Banner.MainForm()}
+        For Each strip As Form In New Form() {_pendingItem, _leftItem, _firstValue, _lastValue, _displayValue, _sourceItem, _extraValue, New Global.Banner.MainForm()}
             TabControl1.Pages.AddPage(strip)
         Next
         TabControl1.SelectedIndex = 0
