@@ -142,5 +142,20 @@ Partial Class ReportForm
             GetFormOwnedValue(Me).RunWorkerAsync()
         End If
     End Sub
+
+    Private Sub ReadRangeKeys(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+        _hasPendingRows = False
+        _hasPendingRows = Global.Database.DatabaseHelper.ReadRecordValues(_items, _activeFilter, _sortOrder)
+    End Sub
+
+    Private Sub ReadAllKeys(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+        _hasPendingRows = False
+        _hasPendingRows = Global.Database.DatabaseHelper.ReadStringRows(_items)
+    End Sub
+
+    Private Sub SearchKeys(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+        _hasPendingRows = False
+        _hasPendingRows = Global.Database.DatabaseHelper.FetchRecordValues(Trim(TextBox2.Text), _items, _activeFilter, _sortOrder)
+    End Sub
 End Class
 End Namespace

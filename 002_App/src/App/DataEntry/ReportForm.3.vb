@@ -82,15 +82,15 @@ Namespace App.DataEntry
         Private Sub WireUpHandlers(e As Object, o As DoWorkEventArgs)
             If _isDirty Then
                 If CompareStrings(_cachedRecords, "", False) = 0 Then
-                    InvokeOnControl(Me, New EventHandler(AddressOf OnRowDeleted), New Object() {LoadDataSet()})
+                    InvokeOnControl(Me, New EventHandler(AddressOf HandleDataTableLoaded), New Object() {LoadDataSet()})
                 Else
-                    InvokeOnControl(Me, New EventHandler(AddressOf OnRowDeleting), New Object() {QueryRecords(_cachedRecords)})
+                    InvokeOnControl(Me, New EventHandler(AddressOf HandleDataTableLoaded), New Object() {QueryRecords(_cachedRecords)})
                 End If
             Else
                 If CompareStrings(_cachedRecords, "", False) = 0 Then
-                    InvokeOnControl(Me, New EventHandler(AddressOf OnColumnChanged), New Object() {QueryData(_activeFilter, _sortOrder)})
+                    InvokeOnControl(Me, New EventHandler(AddressOf HandleDataTableLoaded), New Object() {QueryData(_activeFilter, _sortOrder)})
                 Else
-                    InvokeOnControl(Me, New EventHandler(AddressOf OnColumnChanging), New Object() {QueryRecordsWith(_cachedRecords, _activeFilter, _sortOrder)})
+                    InvokeOnControl(Me, New EventHandler(AddressOf HandleDataTableLoaded), New Object() {QueryRecordsWith(_cachedRecords, _activeFilter, _sortOrder)})
                 End If
             End If
         End Sub
@@ -348,9 +348,9 @@ Namespace App.DataEntry
         End Sub
 
         Private Sub BeginFetch(e As Object, o As DoWorkEventArgs)
-            ' The Summary is read on the worker thread, and the result reaches OnTableCleared on
+            ' The Summary is read on the worker thread, and the result reaches HandleDataTableLoaded on
             ' the form's thread.
-            InvokeOnControl(Me, New EventHandler(AddressOf OnTableCleared), New Object() {GetHelperResult(DirectCast(_currentRecord, TimestampRecord).Summary)})
+            InvokeOnControl(Me, New EventHandler(AddressOf HandleDataTableLoaded), New Object() {GetHelperResult(DirectCast(_currentRecord, TimestampRecord).Summary)})
         End Sub
 
         Private Sub OnFetchCompleted(e As Object, o As RunWorkerCompletedEventArgs)
@@ -383,5 +383,315 @@ Namespace App.DataEntry
         Private Sub OnActionFourClick(e As Object, o As EventArgs)
             SendKeystrokes(ResolveResource(23768))
         End Sub
+
+        Friend Shared Function ResolveResource(id As Integer) As String
+            Return Localization3.ResourceLookup.GetString(id)
+        End Function
+        Friend Shared Function GetSharedDataSource() As Object
+            Return My.Forms
+        End Function
+        Friend Shared Function GetBillingItem(forms As Object) As Object
+            Return forms.快递出账易综合版
+        End Function
+        Friend Shared Sub AttachChangeListener(hub As Global.Events.EventHub, handler As Global.Events.EventHub.ProgressHandler)
+            hub.emn(handler)
+        End Sub
+        Friend Shared Sub DetachChangeListener(hub As Global.Events.EventHub, handler As Global.Events.EventHub.ProgressHandler)
+            hub.emo(handler)
+        End Sub
+        Friend Shared Sub AttachErrorListener(hub As Global.Events.EventHub, handler As Global.Events.EventHub.StringEventHandler)
+            hub.emk(handler)
+        End Sub
+        Friend Shared Sub DetachErrorListener(hub As Global.Events.EventHub, handler As Global.Events.EventHub.StringEventHandler)
+            hub.eml(handler)
+        End Sub
+        Friend Shared Sub RefreshFormData(f As ReportForm)
+            f.ClearPendingState()
+        End Sub
+        Friend Shared Sub ResetFormState(f As ReportForm)
+            f.ReleaseResources()
+        End Sub
+        Friend Shared Sub RefreshView(f As ReportForm)
+            f.CollectRecordFromControls()
+        End Sub
+        Friend Shared Function GetRecordByIndex(f As ReportForm, index As Long) As TimestampRecord
+            Return f.ReadRecord(index)
+        End Function
+        Friend Shared Sub ApplyRecord(f As ReportForm, record As Object)
+            f.DisplayRecord(record)
+        End Sub
+        Friend Shared Function GetFormInternalValue(f As ReportForm) As BackgroundWorker
+            Return f.IndexWorker
+        End Function
+        Friend Shared Function GetFormOwnedValue(f As ReportForm) As BackgroundWorker
+            Return f.LoadWorker
+        End Function
+        Friend Shared Function GetFormCachedValue(f As ReportForm) As BackgroundWorker
+            Return f.SearchWorker
+        End Function
+        Friend Shared Function ReadDesignerValue(f As ReportForm) As BackgroundWorker
+            Return f.SaveWorker
+        End Function
+        Friend Shared Function GetInternalValue(f As ReportForm) As BackgroundWorker
+            Return f.ScanWorker
+        End Function
+        Friend Shared Sub SetWorkerReportsProgress(w As BackgroundWorker, value As Boolean)
+            w.WorkerReportsProgress = value
+        End Sub
+        Friend Shared Sub SetWorkerSupportsCancellation(w As BackgroundWorker, value As Boolean)
+            w.WorkerSupportsCancellation = value
+        End Sub
+        Friend Shared Function IsWorkerBusy(w As BackgroundWorker) As Boolean
+            Return w.IsBusy
+        End Function
+        Friend Shared Sub StartWorkerAsync(w As BackgroundWorker)
+            w.RunWorkerAsync()
+        End Sub
+        Friend Shared Sub InvokeSinkValue(p As Utilities2.ProgressIndicator, value As Long)
+            p.Value = value
+        End Sub
+        Friend Shared Sub InvokeSinkMessage(p As Utilities2.ProgressIndicator, text As String)
+            p.ProgressText = text
+        End Sub
+        Friend Shared Sub StartSink(p As Utilities2.ProgressIndicator)
+            p.InitProgress(p.FindForm())
+        End Sub
+        Friend Shared Function GetMyProgress1(f As ReportForm) As Utilities2.ProgressIndicator
+            Return f.MyProgress1
+        End Function
+        Friend Shared Sub SetControlVisible(c As Control, value As Boolean)
+            c.Visible = value
+        End Sub
+        Friend Shared Sub InvokeOnControl(c As Control, handler As EventHandler, args As Object())
+            c.Invoke(handler, New Object() {args(0), EventArgs.Empty})
+        End Sub
+        Friend Shared Function ShowFormDialog(f As Form) As DialogResult
+            Return f.ShowDialog()
+        End Function
+        Friend Shared Sub SendKeystrokes(keys As Object)
+            SendKeys.Send(CStr(keys))
+        End Sub
+        Friend Shared Sub ProcessPendingEvents()
+            Application.DoEvents()
+        End Sub
+        Friend Shared Function CompareStrings(a As Object, b As Object, textCompare As Boolean) As Integer
+            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(a), CStr(b), textCompare)
+        End Function
+        Friend Shared Function TrimText(value As Object) As String
+            Return Trim(CStr(value))
+        End Function
+        Friend Shared Function ToStringValue(value As Object) As String
+            Return CStr(value)
+        End Function
+        Friend Shared Function ToLongValue(value As Object) As Long
+            Return CLng(value)
+        End Function
+        Friend Shared Function ToDoubleValue(value As Object) As Double
+            Return CDbl(value)
+        End Function
+        Friend Shared Function ValToDouble(value As Object) As Double
+            Return Val(value)
+        End Function
+        Friend Shared Function ParseStringNumber(value As String) As Double
+            Return Val(value)
+        End Function
+        Friend Shared Function ToDateValue(value As Object) As Date
+            Return CDate(value)
+        End Function
+        Friend Shared Function ParseDate(value As String) As Date
+            Return CDate(value)
+        End Function
+        Friend Shared Function FormatText(value As Object, style As String) As String
+            Return Format(value, style)
+        End Function
+        Friend Shared Function GetNow() As Date
+            Return Now
+        End Function
+        Friend Shared Function DoubleToText(value As Double) As String
+            Return CStr(value)
+        End Function
+        Friend Shared Function GetArrayUpperBound(a As Object, rank As Integer) As Long
+            Return UBound(a, rank)
+        End Function
+        Friend Shared Function GetListView1(f As ReportForm) As ListView
+            Return f.ListView1
+        End Function
+        Friend Shared Function GetListViewItems(lv As ListView) As ListView.ListViewItemCollection
+            Return lv.Items
+        End Function
+        Friend Shared Sub ClearListViewItems(items As ListView.ListViewItemCollection)
+            items.Clear()
+        End Sub
+        Friend Shared Sub AddListViewItem(items As ListView.ListViewItemCollection, item As ListViewItem)
+            items.Add(item)
+        End Sub
+        Friend Shared Function GetListViewItemSubItems(item As ListViewItem) As ListViewItem.ListViewSubItemCollection
+            Return item.SubItems
+        End Function
+        Friend Shared Sub AddSubItemText(subItems As ListViewItem.ListViewSubItemCollection, text As String)
+            subItems.Add(text)
+        End Sub
+        Friend Shared Function GetListViewSelectedItems(lv As ListView) As ListView.SelectedListViewItemCollection
+            Return lv.SelectedItems
+        End Function
+        Friend Shared Function GetSelectedItemCount(items As ListView.SelectedListViewItemCollection) As Integer
+            Return items.Count
+        End Function
+        Friend Shared Function GetSelectedItemAt(items As ListView.SelectedListViewItemCollection, index As Integer) As ListViewItem
+            Return items(index)
+        End Function
+        Friend Shared Function GetSubItemAt(subItems As ListViewItem.ListViewSubItemCollection, index As Integer) As ListViewItem.ListViewSubItem
+            Return subItems(index)
+        End Function
+        Friend Shared Function GetSubItemText(subItem As ListViewItem.ListViewSubItem) As String
+            Return subItem.Text
+        End Function
+        Friend Shared Sub SetLabelText(l As Label, text As String)
+            l.Text = text
+        End Sub
+        Friend Shared Function GetLabel3(f As ReportForm) As Label
+            Return f.Label3
+        End Function
+        Friend Shared Function GetLabel5(f As ReportForm) As Label
+            Return f.Label5
+        End Function
+        Friend Shared Function GetLabel7(f As ReportForm) As Label
+            Return f.Label7
+        End Function
+        Friend Shared Function GetLabel10(f As ReportForm) As Label
+            Return f.Label10
+        End Function
+        Friend Shared Function GetDataGridView1(f As ReportForm) As DataGridView
+            Return f.DataGridView1
+        End Function
+        Friend Shared Function GetGridRows(g As DataGridView) As DataGridViewRowCollection
+            Return g.Rows
+        End Function
+        Friend Shared Function GetRowAt(rows As DataGridViewRowCollection, index As Integer) As DataGridViewRow
+            Return rows(index)
+        End Function
+        Friend Shared Function GetRowCells(row As DataGridViewRow) As DataGridViewCellCollection
+            Return row.Cells
+        End Function
+        Friend Shared Function GetCellAt(cells As DataGridViewCellCollection, index As Integer) As DataGridViewCell
+            Return cells(index)
+        End Function
+        Friend Shared Function GetCellValue(cell As DataGridViewCell) As Object
+            Return cell.Value
+        End Function
+        Friend Shared Function GetGridColumns(g As DataGridView) As DataGridViewColumnCollection
+            Return g.Columns
+        End Function
+        Friend Shared Function GetGridColumnAt(columns As DataGridViewColumnCollection, index As Integer) As DataGridViewColumn
+            Return columns(index)
+        End Function
+        Friend Shared Sub SetGridColumnWidth(column As DataGridViewColumn, width As Integer)
+            column.Width = width
+        End Sub
+        Friend Shared Sub ClearGridSelection(g As DataGridView)
+            g.ClearSelection()
+        End Sub
+        Friend Shared Function GetGridCurrentRow(g As DataGridView) As DataGridViewRow
+            Return g.CurrentRow
+        End Function
+        Friend Shared Sub SetRowSelected(row As DataGridViewRow, value As Boolean)
+            row.Selected = value
+        End Sub
+        Friend Shared Function GetCurrentCell(g As DataGridView) As DataGridViewCell
+            Return g.CurrentCell
+        End Function
+        Friend Shared Sub SetCurrentCell(g As DataGridView, cell As DataGridViewCell)
+            g.CurrentCell = cell
+        End Sub
+        Friend Shared Function GetCellRowIndex(cell As DataGridViewCell) As Integer
+            Return cell.RowIndex
+        End Function
+        Friend Shared Function GetMouseButton(e As MouseEventArgs) As MouseButtons
+            Return e.Button
+        End Function
+        Friend Shared Function GetCellMouseRowIndex(e As DataGridViewCellMouseEventArgs) As Integer
+            Return e.RowIndex
+        End Function
+        Friend Shared Function GetCellMouseColumnIndex(e As DataGridViewCellMouseEventArgs) As Integer
+            Return e.ColumnIndex
+        End Function
+        Friend Shared Function GetTextBoxText(t As TextBox) As String
+            Return t.Text
+        End Function
+        Friend Shared Sub SetTextBoxText(t As TextBox, value As Object)
+            t.Text = CStr(value)
+        End Sub
+        Friend Shared Function GetDateTimePickerValue(p As DateTimePicker) As Date
+            Return p.Value
+        End Function
+        Friend Shared Sub SetDateTimePickerValue(p As DateTimePicker, value As Date)
+            p.Value = value
+        End Sub
+        Friend Shared Function GetDateTimePicker1(f As ReportForm) As DateTimePicker
+            Return f.DateTimePicker1
+        End Function
+        Friend Shared Function GetDateTimePicker4(f As ReportForm) As DateTimePicker
+            Return f.DateTimePicker4
+        End Function
+        Friend Shared Function GetTextBox1(f As ReportForm) As TextBox
+            Return f.TextBox1
+        End Function
+        Friend Shared Function GetTextBox3(f As ReportForm) As TextBox
+            Return f.TextBox3
+        End Function
+        Friend Shared Function GetTextBox4(f As ReportForm) As TextBox
+            Return f.TextBox4
+        End Function
+        Friend Shared Function GetTextBox5(f As ReportForm) As TextBox
+            Return f.TextBox5
+        End Function
+        Friend Shared Function GetTextBox6(f As ReportForm) As TextBox
+            Return f.TextBox6
+        End Function
+        Friend Shared Function GetTextBox7(f As ReportForm) As TextBox
+            Return f.TextBox7
+        End Function
+        Friend Shared Function GetTextBox8(f As ReportForm) As TextBox
+            Return f.TextBox8
+        End Function
+        Friend Shared Function GetTextBox9(f As ReportForm) As TextBox
+            Return f.TextBox9
+        End Function
+        Friend Shared Function GetTextBox10(f As ReportForm) As TextBox
+            Return f.TextBox10
+        End Function
+        Friend Shared Function GetTextBox11(f As ReportForm) As TextBox
+            Return f.TextBox11
+        End Function
+        Friend Shared Function GetTextBox12(f As ReportForm) As TextBox
+            Return f.TextBox12
+        End Function
+        Friend Shared Function GetTextBox13(f As ReportForm) As TextBox
+            Return f.TextBox13
+        End Function
+        Friend Shared Function ExecuteQueryWithArgs(key As Object, startPicker As Object, endPicker As Object) As Vector3
+            Return Global.Database.DatabaseHelper.FindRecordByFilters(key, startPicker, endPicker)
+        End Function
+        Friend Shared Function LoadDataSetFor(key As Object) As Vector3
+            Return Global.Database.DatabaseHelper.FindRecordByKey(key)
+        End Function
+        Friend Shared Function LoadDataSet() As DataTable
+            Return Global.Database.DatabaseHelper.LoadAllTable()
+        End Function
+        Friend Shared Function QueryRecords(key As Object) As DataTable
+            Return Global.Database.DatabaseHelper.QueryTableByKey(key)
+        End Function
+        Friend Shared Function QueryData(startPicker As Object, endPicker As Object) As DataTable
+            Return Global.Database.DatabaseHelper.LoadTable(startPicker, endPicker)
+        End Function
+        Friend Shared Function QueryRecordsWith(key As Object, startPicker As Object, endPicker As Object) As DataTable
+            Return Global.Database.DatabaseHelper.LoadFilteredTable(key, startPicker, endPicker)
+        End Function
+        Friend Shared Function GetHelperResult(key As Object) As DataTable
+            Return Global.Database.DatabaseHelper.QueryTable(key)
+        End Function
+        Friend Shared Function ValidateInput(record As Object) As Boolean
+            Return Global.Database.DatabaseHelper.SaveRecord(record)
+        End Function
     End Class
 End Namespace
