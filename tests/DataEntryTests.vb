@@ -1,0 +1,82 @@
+Imports System.Reflection
+Imports System.Runtime.Serialization
+Imports System.Windows.Forms
+Imports App.DataEntry
+
+Public Class DataEntryTests
+
+    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+
+    ''' <summary>The form past its record field, whose initializer ends at the hidden date format: the Form part and InitializeComponent only.</summary>
+    Private Shared Function Made() As ReportForm
+        Dim form = CType(FormatterServices.GetUninitializedObject(GetType(ReportForm)), ReportForm)
+        GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(form, Nothing)
+        GetType(ReportForm).GetMethod("InitializeComponent", Flags).Invoke(form, Nothing)
+        Return form
+    End Function
+
+    Private Shared Sub Run(ByVal target As Object, ByVal name As String, ByVal ParamArray args As Object())
+        GetType(ReportForm).GetMethod(name, Flags).Invoke(target, args)
+    End Sub
+
+    <Fact>
+    Public Sub OpeningTheTotalsReportEndsAtTheHiddenDateFormatOfItsRecord()
+        Dim thrown = Assert.Throws(Of InvalidCastException)(Sub() Call New ReportForm())
+        Assert.Contains("16046", thrown.Message)
+    End Sub
+
+    <Fact>
+    Public Sub PerKeyTotalsListEveryKeyAndEndAtTheHiddenSql()
+        Using connection = TestDatabase.Open(), form = Made()
+            GetType(ReportForm).GetField("_hasPendingRows", Flags).SetValue(form, True)
+            GetType(ReportForm).GetField("_items", Flags).SetValue(form, New String() {"A1", "B2"})
+            Run(form, "PopulateListView", form, Nothing)
+            Assert.Equal(2, form.ListView1.Items.Count)
+            Assert.Equal("B2", form.ListView1.Items(1).Text)
+            Assert.Equal("0", form.ListView1.Items(1).SubItems(4).Text)
+            Assert.Equal("0", form.Label10.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClickingAGridRowPutsTheRecordIntoTheEditFields()
+        Using form = Made()
+            Dim table As New DataTable()
+            For i = 0 To 17
+                table.Columns.Add("c" & i)
+            Next
+            table.Rows.Add("7", "K1", "2.5", "1", "3", "note")
+            form.Show()
+            form.DataGridView1.DataSource = table
+            GetType(ReportForm).GetField("_isCanceled", Flags).SetValue(form, True)
+            Run(form, "SelectGridCell", form.DataGridView1, New DataGridViewCellMouseEventArgs(1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+            Assert.Equal("K1", form.TextBox1.Text)
+            Assert.Equal("2.5", form.TextBox3.Text)
+            Assert.Equal("note", form.TextBox7.Text)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NumberFieldsTakeDigitsAndBackspaceOnly()
+        Using form = Made()
+            For Each key In {"a"c, "-"c, "5"c, ChrW(8)}
+                Dim e As New KeyPressEventArgs(key)
+                Run(form, "FilterListKeyPress", form.TextBox3, e)
+                Assert.Equal(Not (Char.IsDigit(key) OrElse key = ChrW(8)), e.Handled)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchStartsNothingOnABlankKey()
+        Using form = Made()
+            form.TextBox2.Text = "  "
+            Dim e As New KeyPressEventArgs(ChrW(13))
+            Run(form, "FilterTextKeyPress", form.TextBox2, e)
+            Assert.True(e.Handled)
+            Assert.True(form.TextBox2.Enabled)
+            Assert.False(form.ScanWorker.IsBusy)
+        End Using
+    End Sub
+End Class
