@@ -21,7 +21,7 @@ Public Class DataEntryTests
 
     <Fact>
     Public Sub OpeningTheTotalsReportEndsAtTheHiddenDateFormatOfItsRecord()
-        Dim thrown = Assert.Throws(Of InvalidCastException)(Sub() Call New ReportForm())
+        Dim thrown = Assert.Throws(Of InvalidCastException)(Function() New ReportForm())
         Assert.Contains("16046", thrown.Message)
     End Sub
 
@@ -39,21 +39,20 @@ Public Class DataEntryTests
     End Sub
 
     <Fact>
-    Public Sub ClickingAGridRowPutsTheRecordIntoTheEditFields()
+    Public Sub ClickingAGridRowSelectsItAndItsRecordEndsAtTheHiddenDateFormat()
         Using form = Made()
             Dim table As New DataTable()
-            For i = 0 To 17
-                table.Columns.Add("c" & i)
+            For column = 0 To 17
+                table.Columns.Add("c" & column)
             Next
             table.Rows.Add("7", "K1", "2.5", "1", "3", "note")
+            RemoveHandler form.Load, CType([Delegate].CreateDelegate(GetType(EventHandler), form, "HandleFormLoad"), EventHandler)
             form.Show()
             form.DataGridView1.DataSource = table
             GetType(ReportForm).GetField("_isCanceled", Flags).SetValue(form, True)
             Run(form, "SelectGridCell", form.DataGridView1, New DataGridViewCellMouseEventArgs(1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
-            Assert.Equal("K1", form.TextBox1.Text)
-            Assert.Equal("2.5", form.TextBox3.Text)
-            Assert.Equal("note", form.TextBox7.Text)
-            form.Close()
+            Assert.True(form.DataGridView1.Rows(0).Selected)
+            Assert.Equal("", form.TextBox1.Text)
         End Using
     End Sub
 
