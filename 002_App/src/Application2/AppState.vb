@@ -100,8 +100,10 @@ Namespace Application2
             Return _savedCode
         End Function
 
+        '''<summary>Kept once the binding service answered with this machine's code: the copy is bound.</summary>
         Public Shared Sub SaveBindCode(ByVal code As String)
             _savedCode = code
+            _state = ResourceLookup.GetString(3298)
         End Sub
 
         Public Structure Script
@@ -159,6 +161,7 @@ Namespace Application2
             item.fbw = value
             au.StoreHelper.fcg(item)
         End Sub
+
         Public Structure ImportItem
             Public Label As Global.Models.ResizableLabel
             Public Kind As String
