@@ -111,4 +111,19 @@ Public Class ShellPagesTests
         Assert.IsType(Of DataTable)(form.DataGridView1.DataSource)
         form.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub PreviewTileAddsItsPageOnceAndSelectsItAgain()
+        Dim strip As New Shell.MainForm()
+        strip.RunPreview()
+        Dim page As i.DialogData = strip.PreviewResult
+        Dim pages As TabControl = page.Tab.Parent
+        pages.TabPages.Add(New TabPage())
+        Dim count As Integer = pages.TabCount
+        pages.SelectedIndex = count - 1
+        strip.RunPreview()
+        Assert.Equal(count, pages.TabCount)
+        Assert.Same(page.Tab, pages.SelectedTab)
+        pages.FindForm().Dispose()
+    End Sub
 End Class

@@ -85,9 +85,17 @@ Partial Class MainForm
     End Sub
 
     ''' <summary>
-    ''' The sales report page that this tile opened is not part of the program: the tile does nothing.
+    ''' Same create-once pattern as LoadSettings, for the sales report page.
     ''' </summary>
     Public Sub SavePage()
+        Dim salesForm As SalesReports.SalesReportForm
+        If PageLoaded = False Then
+            salesForm = New SalesReports.SalesReportForm
+            PageData = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(salesForm)
+            PageLoaded = True
+        Else
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(PageData, i.DialogData))
+        End If
     End Sub
 
     Private Sub PngButtonLable2_StateChanged(sender As Object, e As EventArgs) Handles PngButtonLable2.StateChanged

@@ -126,8 +126,14 @@ Partial Class MainForm
     ''' <summary>
     ''' Uses the same open-once, then-select pattern as RunExport, keyed on PreviewDone.
     ''' </summary>
-    ' The page that this tile opened is not part of the program: the tile does nothing.
     Public Sub RunPreview()
+        If PreviewDone = False Then
+            Dim RKSLFORM As New Reports3.ReportForm()
+            PreviewResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            PreviewDone = True
+        Else
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(PreviewResult, i.DialogData))
+        End If
     End Sub
 
     Private Sub PngButtonLable2_StateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PngButtonLable2.StateChanged
@@ -148,16 +154,28 @@ Partial Class MainForm
         RunSave()
     End Sub
 
-    ' The page that this tile opened is not part of the program: the tile does nothing.
     Public Sub RunReport()
+        If ReportDone = False Then
+            Dim RKSLFORM As New QueryReports.ReportForm()
+            ReportResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            ReportDone = True
+        Else
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(ReportResult, i.DialogData))
+        End If
     End Sub
 
     Private Sub PngButtonLable4_StateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PngButtonLable4.StateChanged
         RunReport()
     End Sub
 
-    ' The page that this tile opened is not part of the program: the tile does nothing.
     Public Sub RunMail()
+        If MailDone = False Then
+            Dim RKSLFORM As New Reports.ReportForm()
+            MailResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            MailDone = True
+        Else
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(MailResult, i.DialogData))
+        End If
     End Sub
 
     Private Sub PngButtonLable5_StateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PngButtonLable5.StateChanged
@@ -178,8 +196,14 @@ Partial Class MainForm
         RunViewer()
     End Sub
 
-    ' The page that this tile opened is not part of the program: the tile does nothing.
     Public Sub RunPdfExport()
+        If PdfDone = False Then
+            Dim RKSLFORM As New Billing.ReportForm()
+            PdfResult = My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(RKSLFORM)
+            PdfDone = True
+        Else
+            My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(CType(PdfResult, i.DialogData))
+        End If
     End Sub
 
     Private Sub PngButtonLable7_StateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PngButtonLable7.StateChanged

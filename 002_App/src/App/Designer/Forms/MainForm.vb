@@ -61,8 +61,15 @@ Friend Class MainForm
         CreateFirstTab()
     End Sub
 
-    ' The page that this tile opened is not part of the program: the tile does nothing.
     Public Sub CreateThirdTab()
+        Dim page As Global.Courier.Billing.Ui.BillingMainForm
+        If Not _thirdTabBound Then
+            page = New Global.Courier.Billing.Ui.BillingMainForm
+            _thirdTabBinding = Global.My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(page)
+            _thirdTabBound = True
+        Else
+            Global.My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(_thirdTabBinding)
+        End If
     End Sub
 
     Private Sub PngButtonLable3_StateChanged(sender As Object, e As EventArgs) Handles PngButtonLable3.StateChanged
@@ -84,8 +91,16 @@ Friend Class MainForm
         CreateSecondTab()
     End Sub
 
-    ' The page that this tile opened is not part of the program: the tile does nothing.
     Public Sub CreateFourthTab()
+        ' Shares the third tab's fields, so this and CreateThirdTab reach the same single page.
+        Dim page As Global.Courier.Billing.Ui.BillingMainForm
+        If Not _thirdTabBound Then
+            page = New Global.Courier.Billing.Ui.BillingMainForm
+            _thirdTabBinding = Global.My.Forms.快递出账易综合版.TabControl2.Pages.AddPage(page)
+            _thirdTabBound = True
+        Else
+            Global.My.Forms.快递出账易综合版.TabControl2.Pages.SelectPage(_thirdTabBinding)
+        End If
     End Sub
 
 End Class
