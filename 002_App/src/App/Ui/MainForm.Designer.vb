@@ -26,6 +26,10 @@ Partial Class 快递出账易综合版
         Me.ContextMenuStrip1 = New ContextMenuStrip(Me._resource)
         Me.SimplifiedChineseMenuItem = New ToolStripMenuItem()
         Me.EnglishMenuItem = New ToolStripMenuItem()
+        Me.SetPasswordMenuItem = New ToolStripMenuItem()
+        Me.ChangePasswordMenuItem = New ToolStripMenuItem()
+        Me.TemplateDesignerMenuItem = New ToolStripMenuItem()
+        Me.FileNameMenuItem = New ToolStripMenuItem()
         Me.Timer2 = New System.Windows.Forms.Timer(Me._resource)
         Me.HelperComponent = New ToolTip(Me._resource)
         Me.PngButton1 = New Buttons.PngButton()
@@ -134,7 +138,7 @@ Partial Class 快递出账易综合版
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New ToolStripItem() {Me.SimplifiedChineseMenuItem, Me.EnglishMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New ToolStripItem() {Me.SimplifiedChineseMenuItem, Me.EnglishMenuItem, Me.SetPasswordMenuItem, Me.ChangePasswordMenuItem, Me.TemplateDesignerMenuItem, Me.FileNameMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New Size(125, 48)
         '
@@ -149,6 +153,30 @@ Partial Class 快递出账易综合版
         Me.EnglishMenuItem.Name = "EnglishMenuItem"
         Me.EnglishMenuItem.Size = New Size(124, 22)
         Me.EnglishMenuItem.Text = "EnglishMenuItem"
+        '
+        'SetPasswordMenuItem
+        '
+        Me.SetPasswordMenuItem.Name = "SetPasswordMenuItem"
+        Me.SetPasswordMenuItem.Size = New Size(124, 22)
+        Me.SetPasswordMenuItem.Text = Localization3.ResourceLookup.GetString(71872)
+        '
+        'ChangePasswordMenuItem
+        '
+        Me.ChangePasswordMenuItem.Name = "ChangePasswordMenuItem"
+        Me.ChangePasswordMenuItem.Size = New Size(124, 22)
+        Me.ChangePasswordMenuItem.Text = Localization3.ResourceLookup.GetString(71798)
+        '
+        'TemplateDesignerMenuItem
+        '
+        Me.TemplateDesignerMenuItem.Name = "TemplateDesignerMenuItem"
+        Me.TemplateDesignerMenuItem.Size = New Size(124, 22)
+        Me.TemplateDesignerMenuItem.Text = Localization3.ResourceLookup.GetString(61782)
+        '
+        'FileNameMenuItem
+        '
+        Me.FileNameMenuItem.Name = "FileNameMenuItem"
+        Me.FileNameMenuItem.Size = New Size(124, 22)
+        Me.FileNameMenuItem.Text = Localization3.ResourceLookup.GetString(23368)
         '
         'LanguageMenu
         '

@@ -37,6 +37,10 @@ Partial Class 快递出账易综合版
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents SimplifiedChineseMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EnglishMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetPasswordMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChangePasswordMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TemplateDesignerMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileNameMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Friend WithEvents HelperComponent As System.Windows.Forms.ToolTip
     Friend WithEvents TabControl1 As Global.g.PageHost
@@ -146,6 +150,26 @@ Partial Class 快递出账易综合版
 
     Private Sub EnglishMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EnglishMenuItem.Click
         Application2.AppState.LanguageStrings.Level = 2
+    End Sub
+
+    Private Sub SetPasswordMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SetPasswordMenuItem.Click
+        Dim dialog As New Global.App.Ui7.MainForm()
+        dialog.ShowDialog()
+    End Sub
+
+    Private Sub ChangePasswordMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChangePasswordMenuItem.Click
+        Dim dialog As New Global.App.Ui6.BorderlessForm()
+        dialog.ShowDialog()
+    End Sub
+
+    Private Sub TemplateDesignerMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TemplateDesignerMenuItem.Click
+        Dim dialog As New Global.App.Editor.MainForm()
+        dialog.ShowDialog()
+    End Sub
+
+    Private Sub FileNameMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FileNameMenuItem.Click
+        Dim dialog As New Global.App.Forms.InputDialog()
+        dialog.ShowDialog()
     End Sub
 
     Private Sub PngButton1_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PngButton1.MouseClick
