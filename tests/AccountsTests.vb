@@ -93,8 +93,7 @@ Public Class AccountsTests
         Dim key As String = ResourceLookup.GetString(6972)
         Try
             Application2.AppState.SaveStoredPassword(Application2.AppState.der("old", key))
-            Using dialog As New App.Ui6.BorderlessForm()
-                dialog.Show()
+            StartTests.FromMenu(Of App.Ui6.BorderlessForm)(Function(window) window.ChangePasswordMenuItem, Sub(dialog)
                 dialog.MyTextBox3.Text = "wrong"
                 dialog.MyTextBox1.Text = "new1"
                 dialog.MyTextBox2.Text = "new1"
@@ -104,7 +103,7 @@ Public Class AccountsTests
                 Assert.Equal(ResourceLookup.GetString(71832), MessageOf(AddressOf dialog.Button1.PerformClick))
                 dialog.MyTextBox2.Text = "new1"
                 Assert.Equal(ResourceLookup.GetString(71814), MessageOf(AddressOf dialog.Button1.PerformClick))
-            End Using
+            End Sub)
             Assert.Equal("new1", Application2.AppState.des(Application2.AppState.GetStoredPassword(), key))
         Finally
             IO.File.Delete(Application2.AppState.IniFilePath)

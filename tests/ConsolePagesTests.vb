@@ -7,6 +7,11 @@ Public Class ConsolePagesTests
         target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
     End Sub
 
+    ''' <summary>The template designer, opened from the main window's context menu.</summary>
+    Private Shared Sub Designer(ByVal act As Action(Of App.Editor.MainForm))
+        StartTests.FromMenu(Of App.Editor.MainForm)(Function(window) window.TemplateDesignerMenuItem, act)
+    End Sub
+
     <Fact>
     Public Sub FinanceBillPageOpensWithItsCaptionsAndLoader()
         Using page As New App.Ui3.MainForm()
@@ -22,8 +27,7 @@ Public Class ConsolePagesTests
     Public Sub TemplateWithThreeLabelsIsSavedWithTheMovedLabel()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "h13-template.dat")
         Dim message As String = Nothing
-        Using editor As New App.Editor.MainForm()
-            editor.Show()
+        Designer(Sub(editor)
             Run(editor, "OnAddItemClick", Nothing, EventArgs.Empty)
             Run(editor, "OnAddTextClick", Nothing, EventArgs.Empty)
             Run(editor, "OnResizeItemClick", Nothing, EventArgs.Empty)
@@ -37,7 +41,7 @@ Public Class ConsolePagesTests
             timer.Start()
             App.Editor.MainForm.InvokeOpenPath(editor, path)
             timer.Dispose()
-        End Using
+        End Sub)
         Assert.Equal("59762", message)
         Dim data As New SideSingleTemplate.MDImportData()
         Assert.True(data.InPutData(path))
@@ -50,19 +54,17 @@ Public Class ConsolePagesTests
 
     <Fact>
     Public Sub ClickingALabelShowsItInThePropertyGrid()
-        Using editor As New App.Editor.MainForm()
-            editor.Show()
+        Designer(Sub(editor)
             Run(editor, "OnAddItemClick", Nothing, EventArgs.Empty)
             Dim label = editor.Panel4.Controls(0)
             Run(label, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
             Assert.Same(label, editor.PropertyGrid1.SelectedObject)
-        End Using
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub LineModeAddsASegmentOnTwoPressesAndRightPressCancels()
-        Using editor As New App.Editor.MainForm()
-            editor.Show()
+        Designer(Sub(editor)
             Run(editor, "RefreshLayout", Nothing, EventArgs.Empty)
             Run(editor, "UpdatePoints", editor.Panel4, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
             Run(editor, "UpdatePoints", editor.Panel4, New MouseEventArgs(MouseButtons.Right, 1, 30, 30, 0))
@@ -73,6 +75,6 @@ Public Class ConsolePagesTests
             Assert.Equal(1, UBound(model.Items))
             Assert.Equal(New Drawing.Point(10, 10), model.Items(1).StartPoint)
             Assert.Equal(New Drawing.Point(50, 20), model.Items(1).EndPoint)
-        End Using
+        End Sub)
     End Sub
 End Class

@@ -19,6 +19,31 @@ Public Class StartTests
         Return forms.GetType().GetProperty(name).GetValue(forms)
     End Function
 
+    ''' <summary>Clicks the main window's context-menu item, runs act inside the modal dialog of type T that it opens, and closes that.</summary>
+    Friend Shared Sub FromMenu(Of T As Form)(ByVal item As Func(Of App.Ui.快递出账易综合版, ToolStripMenuItem), ByVal act As Action(Of T))
+        Dim failure As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing, opened As Boolean
+        Dim timer As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                   If dialog Is Nothing OrElse Not dialog.Visible Then Return
+                                   timer.Stop()
+                                   opened = True
+                                   Try
+                                       act(dialog)
+                                   Catch ex As Exception
+                                       failure = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                                   End Try
+                                   dialog.Close()
+                               End Sub
+        Using window As New App.Ui.快递出账易综合版()
+            timer.Start()
+            item(window).PerformClick()
+        End Using
+        timer.Dispose()
+        If failure IsNot Nothing Then failure.Throw()
+        Assert.True(opened)
+    End Sub
+
     <Theory>
     <InlineData("", "28626", "ab12", 28514)>
     <InlineData("28612", "", "ab12", 28534)>
