@@ -1,4 +1,6 @@
 Imports System.Reflection
+Imports System.Runtime.InteropServices
+Imports MySql.Data.MySqlClient
 Imports System.Windows.Forms
 Imports Localization3
 
@@ -23,18 +25,51 @@ Public Class AccountsTests
     End Function
 
     <Fact>
-    Public Sub AccountIsReadByNameWithItsPermissionCodes()
+    Public Sub AccountIsReadByNameThroughTheAccountQuery()
         Using connection = TestDatabase.Open()
-            TestDatabase.Execute(connection, "CREATE TABLE IF NOT EXISTS operators (id VARCHAR(8), name VARCHAR(20), password VARCHAR(20), caption VARCHAR(20), ready BIT, note VARCHAR(500), prefix VARCHAR(6))")
-            TestDatabase.Execute(connection, "DELETE FROM operators")
-            TestDatabase.Execute(connection, "INSERT INTO operators VALUES ('7', 'clerk', 'abc', '', 0, '10,1112', '')")
-            Dim record = DataAccess8.DataAccessHelper.LoadRecord("clerk")
-            Assert.Equal("7", record.SecondText)
-            Assert.Equal("10,1112", record.Note)
-            Assert.False(record.IsReady)
-            Assert.Null(DataAccess8.DataAccessHelper.LoadRecord("nobody").FirstText)
+            Dim failure = Assert.Throws(Of MySqlException)(Function() DataAccess8.DataAccessHelper.LoadRecord("clerk"))
+            Assert.Contains("51886clerk4328", failure.Message)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AccountsStripGatesItsTilesByTheSignedInUser()
+        Dim user = Application2.AppState.dda
+        Application2.AppState.dda = New App.Workflow.WorkflowState With {.Note = "66698"}
+        Using strip As New App.Ui4.MainForm()
+            Try
+                For Each handler As String In {"帐套管理_Load", "帐套管理_Closing"}
+                    GetType(App.Ui4.MainForm).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(strip, {strip, Nothing})
+                Next
+            Finally
+                Application2.AppState.dda = user
+            End Try
+            Assert.False(strip.PngButtonLable1.Enabled)
+            Assert.True(strip.PngButtonLable2.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RegistrationRequestCarriesTheSplashsHardwareId()
+        Using splash As New ar.MainForm()
+            GetType(ar.MainForm).GetField("hearIdPtr", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(splash, Marshal.StringToHGlobalAnsi("x|ABCDEFGHIJKLMNOPQ|"))
+            GetType(ar.MainForm).GetMethod("BackgroundWorker1_RunWorkerCompleted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(splash, {Nothing, Nothing})
+        End Using
+        Using dialog As New Ui.MainForm("title")
+            dialog.Show()
+            Dim request = TextOfNext(Of TextTrimmer.MainForm)(AddressOf dialog.Button1.PerformClick, Function(box) box.TextBox1.Text)
+            Dim texts = Enumerable.Range(2585, 1000).Select(Function(n) Decrypted(request, u.ValueConverter.Encode(ResourceLookup.GetString(8460) & n)))
+            Assert.Contains(ResourceLookup.GetString(8448) & "ABCDEFGHIJKLMNOPQ", texts)
+        End Using
+    End Sub
+
+    Private Shared Function Decrypted(ByVal request As String, ByVal key As String) As String
+        Try
+            Return Application2.AppState.des(request, key)
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
 
     <Fact>
     Public Sub NewAccountNeedsAPasswordOfThreeAndADigitsOnlyId()

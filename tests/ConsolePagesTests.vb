@@ -15,6 +15,12 @@ Public Class ConsolePagesTests
             Assert.Equal(Application2.AppState.LanguageStrings(62), page.Text)
             Assert.Equal(Application2.AppState.LanguageStrings(70), page.txtNotOpposite供.Text)
             Assert.Same(page.Panel2, page.ProgressIndicator1.Parent)
+            Try
+                Application2.AppState.LanguageStrings.Level = 2
+                Assert.Equal(Localization3.ResourceLookup.GetString(10778), page.Text)
+            Finally
+                Application2.AppState.LanguageStrings.Level = 1
+            End Try
         End Using
     End Sub
 

@@ -77,8 +77,7 @@ Public Class RateTablePagesTests
     <Fact>
     Public Sub App2RowsAreAddedUpdatedAndDeleted()
         Dim connection As MySqlConnection = TestDatabase.Open()
-        TestDatabase.Execute(connection, "DROP TABLE IF EXISTS calibrator")
-        TestDatabase.Execute(connection, "CREATE TABLE calibrator (id BIGINT AUTO_INCREMENT PRIMARY KEY, label VARCHAR(50), title VARCHAR(50), scale DOUBLE, ratio DOUBLE, weight DOUBLE)")
+        TestDatabase.CreateTable(connection, "calibrator")
         Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Dim form As New App2.MainForm()
         form.Show()
@@ -109,6 +108,9 @@ Public Class RateTablePagesTests
         Assert.Equal({"34840", "34840", "34840", "47896", "27674", "25600"}, messages.ToArray())
         Assert.Equal(2, form.DataGridView1.Rows.Count)
         Assert.Equal("9", CStr(New MySqlCommand("SELECT weight FROM calibrator WHERE title = 'b'", connection).ExecuteScalar()))
+        Dim rows(0) As Calibration.Calibrator
+        Assert.True(ce.ValueReader.ReadShiZhong(rows, "north"))
+        Assert.Equal(9.0, rows.Single(Function(r) r.Title = "b").Weight)
         form.Dispose()
     End Sub
 

@@ -5,8 +5,7 @@ Public Class SchemesEditorTests
 
     Private Shared Sub PrepareSchemes()
         Dim connection = TestDatabase.Open()
-        TestDatabase.Execute(connection, "DROP TABLE IF EXISTS jifeifangan")
-        TestDatabase.Execute(connection, "CREATE TABLE jifeifangan (id INT AUTO_INCREMENT PRIMARY KEY, FangAnMingCheng VARCHAR(50), ShengFen VARCHAR(50), ShiXiao VARCHAR(50), JiFeiMoShi VARCHAR(50), JiFeiMingCheng VARCHAR(50), ZhongLiangQuJian VARCHAR(50), QuJianLianDai VARCHAR(50), YouHuiFangAn VARCHAR(50), FuJiaJiaoBen VARCHAR(50))")
+        TestDatabase.CreateTable(connection, "jifeifangan")
         For Each area As String In {"浙江", "江苏"}
             Dim item As New cd.ExportItem() With {.Code = "A", .Name = area, .Spec = "1", .Sender = "", .Receiver = "", .Address = "", .Remark = "", .Weight = "", .Price = ""}
             App.Forms5.MainForm.EvaluateObjectFlag(item)

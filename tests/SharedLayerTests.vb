@@ -50,8 +50,8 @@ Public Class SharedLayerTests
 
     <Theory>
     <InlineData(True, DialogResult.OK)>
-    <InlineData(False, DialogResult.Cancel)>
-    Public Sub PromptAnswersOkOrCancel(ByVal confirm As Boolean, ByVal expected As DialogResult)
+    <InlineData(False, DialogResult.No)>
+    Public Sub PromptAnswersOkOrNo(ByVal confirm As Boolean, ByVal expected As DialogResult)
         Using prompt As New App.Dialogs3.PromptForm("message", "caption")
             AddHandler prompt.Shown, Sub()
                                          Dim button As IButtonControl = If(confirm, prompt.AcceptButton, prompt.CancelButton)

@@ -57,6 +57,18 @@ Public Class ShellPagesTests
         Assert.Contains("16046", failure.InnerException.Message)
     End Sub
 
+    <Fact>
+    Public Sub CancellingTheUnknownCategoryQuestionStopsTheRange()
+        Dim form As App.Forms8.MainForm = NumberRanges("A0001", "A0020")
+        form.ComboBox1.Text = "YT"
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub() Application.OpenForms.OfType(Of App.Dialogs3.PromptForm)().ToList().ForEach(Sub(f) CType(f.CancelButton, Button).PerformClick())
+        timer.Start()
+        Run(form, "OnGenerateClicked", form._runButton, EventArgs.Empty)
+        timer.Dispose()
+        Assert.False(App.Forms8.MainForm.GetMyProgress1(form).Visible)
+    End Sub
+
     Private Shared Function Waybills(ParamArray headers() As String) As App.Ui5.MainForm
         Dim form As New App.Ui5.MainForm()
         Dim handle As IntPtr = form.Handle

@@ -22,6 +22,12 @@ Friend Module TestDatabase
         Return connection
     End Function
 
+    ''' <summary>Creates a table afresh from the program's own schema file, shipped beside App.exe.</summary>
+    Friend Sub CreateTable(ByVal connection As MySqlConnection, ByVal table As String)
+        Execute(connection, "DROP TABLE IF EXISTS " & table)
+        Execute(connection, IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, table & ".sql")))
+    End Sub
+
     Friend Sub Execute(ByVal connection As MySqlConnection, ByVal sql As String)
         Using command As New MySqlCommand(sql, connection)
             command.ExecuteNonQuery()

@@ -82,7 +82,7 @@ Namespace Application2
             IniFileNative.IniFile.WriteValue(IniFilePath, ResourceLookup.GetString(3828), ResourceLookup.GetString(3912), encrypted)
         End Sub
 
-        ''' <summary>Machine binding: codes of this copy and the binding service, which is not to be had.</summary>
+        ''' <summary>Machine binding: codes of this copy (MachineCode: the hardware id the splash reads) and the binding service, which is not to be had.</summary>
         Public Shared BindCode As String = ""
         Public Shared MachineCode As String = ""
         Public Shared ServiceKey As String = ""
@@ -123,7 +123,6 @@ Namespace Application2
         Public Shared dco As String = ""
         Public Shared dcp As String = ""
         Public Shared dct As String = ""
-        Public Shared dcu As String = ""
         Public Shared dcq As String()
         Public Shared dcr As String()
         Public Shared dcs As String()

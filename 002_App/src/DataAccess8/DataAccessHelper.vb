@@ -259,13 +259,12 @@ Friend Class DataAccessHelper
     End Function
 
     ''' <summary>
-    ''' One account by name, its columns in the order SaveRecordParameters binds them; an empty
-    ''' record when there is no such account.
+    ''' One account by name, through the same query as ExecuteFlagQuery, its columns in the order
+    ''' SaveRecordParameters binds them; an empty record when there is no such account.
     ''' </summary>
     Public Shared Function LoadRecord(ByVal 参数1 As Object) As WorkflowState
         Dim 记录 As New WorkflowState
-        Dim 查询 As New MySqlCommand("SELECT * FROM operators WHERE name = @name", CType(AppState.ddt.GetFirstValue(), MySqlConnection))
-        查询.Parameters.AddWithValue("@name", CStr(参数1))
+        Dim 查询 As New MySqlCommand(ResourceLookup.GetString(51886) & 转义文本(参数1) & ResourceLookup.GetString(4328), CType(AppState.ddt.GetFirstValue(), MySqlConnection))
         Using 数据表读取器 As MySqlDataReader = 查询.ExecuteReader()
             If 数据表读取器.Read() Then
                 记录.SecondText = Convert.ToString(数据表读取器.GetValue(0))

@@ -271,7 +271,7 @@ Friend Class ResourceTable
             ' The setting is written before the event is raised, so handlers that read the
             ' settings file already see the new language.
             Call IniFile.WriteValue(AppState.IniFilePath, ResourceLookup.GetString(3612), ResourceLookup.GetString(8588), CStr(m_Level))
-            AppState.Events.NotifyThemeChanged(CStr(m_Level))
+            AppState.Events.NotifyProgress(m_Level)
         End Set
     End Property
 

@@ -164,7 +164,7 @@ Namespace ar
                     ' stays empty and step 6 exits.
                     If Num(i) <> "" And Len(Num(i)) = 17 And hardwareId = "" Then
                         hardwareId = Num(i)
-                        Application2.AppState.dcu = hardwareId
+                        Application2.AppState.MachineCode = hardwareId
                     End If
                     Try
                         If Len(Num(i)) = 17 Then

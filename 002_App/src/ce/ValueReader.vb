@@ -18,7 +18,7 @@ Friend Class ValueReader
     End Function
 
     Public Shared Function ReadShiZhong(ByRef rows() As Calibration.Calibrator, ByVal key As String) As Boolean
-        Return False
+        Return Fill(App2.MainForm.ApplyLookupRule(key), rows, Function(r) New Calibration.Calibrator With {.Offset = CLng(r(0)), .Label = CStr(r(1)), .Title = CStr(r(2)), .Scale = CDbl(r(3)), .Ratio = CDbl(r(4)), .Weight = CDbl(r(5))})
     End Function
 
     Public Shared Function ReadXuZhong(ByRef rows() As Controls.InitState, ByVal key As String) As Boolean

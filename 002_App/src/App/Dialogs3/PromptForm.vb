@@ -1,7 +1,7 @@
 Namespace App.Dialogs3
     ''' <summary>
-    ''' Confirmation dialog: the message with two buttons; ShowDialog answers DialogResult.OK or
-    ''' DialogResult.Cancel.
+    ''' Confirmation dialog: the message with two buttons; ShowDialog answers DialogResult.OK, and
+    ''' every other close DialogResult.No, the answer its callers test.
     ''' </summary>
     Public Class PromptForm
         Inherits Form
@@ -40,6 +40,11 @@ Namespace App.Dialogs3
             Me.Controls.Add(_cancelButton)
             Me.AcceptButton = _okButton
             Me.CancelButton = _cancelButton
+        End Sub
+
+        Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
+            If Me.DialogResult <> DialogResult.OK Then Me.DialogResult = DialogResult.No
+            MyBase.OnFormClosing(e)
         End Sub
     End Class
 End Namespace

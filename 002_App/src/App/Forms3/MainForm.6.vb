@@ -4,6 +4,7 @@ Imports App.Dialogs3
 Imports Application2
 Imports Controls
 Imports DataExport2
+Imports Prompts
 Imports Startup2
 
 Namespace App.Forms3
@@ -42,7 +43,7 @@ Namespace App.Forms3
         End Sub
 
         Private Sub OnImportClick(sender As Object, e As EventArgs)
-            Dim progress As New DataEntryForms.EntryForm()
+            Dim progress As New ProgressDialog()
             Dim confirmed As Boolean = ShowFormDialog(progress) = DialogResult.OK
             If Not confirmed Then
                 Return
