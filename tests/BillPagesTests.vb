@@ -53,6 +53,25 @@ Public Class BillPagesTests
     End Sub
 
     <Fact>
+    Public Sub BillQuerySearchShowsTheWorkersTableCount()
+        TestDatabase.Open()
+        Using form As New App.Billing.MainForm()
+            form.Show()
+            form.TextBox1.Text = "ZD"
+            Dim timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+            timer.Start()
+            form.Button2.PerformClick()
+            Dim limit As Date = Now.AddSeconds(10)
+            While (form.BackgroundWorker2.IsBusy OrElse form.MyProgress1.Visible) AndAlso Now < limit
+                Application.DoEvents()
+            End While
+            timer.Dispose()
+            Assert.Equal("0", form.Label4.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BillQueryIgnoresABlankSearch()
         Using form As New App.Billing.MainForm()
             form.TextBox1.Text = "  "

@@ -38,7 +38,7 @@ Namespace App.Billing
             ' OnTableColumnChanged casts its sender to DataTable, so the value built here must be
             ' a DataTable by the time it arrives there, or that cast throws.
             args(0) = SaveData(GetTextBoxText(GetTextBox1(Me)))
-            InvokeOnControl(target, handler, args)
+            InvokeOnControl(target, handler, New Object() {args(0), EventArgs.Empty})
         End Sub
 
         Private Sub OnWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)

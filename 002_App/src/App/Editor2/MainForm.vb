@@ -240,9 +240,9 @@ Namespace App.Editor2
         End Sub
 
         Private Sub StartBackgroundLoad(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-            ' DoWork runs off the UI thread; the ExecuteNjXnz result is passed as the single
-            ' argument to HandleTableEventTwo through InvokeOnControl.
-            InvokeOnControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {ExecuteNjXnz(GetTextBoxText(GetTextBox1(Me)))})
+            ' DoWork runs off the UI thread; the ExecuteNjXnz result is passed as the
+            ' sender to OnDataTableChanged through InvokeOnControl.
+            InvokeOnControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {ExecuteNjXnz(GetTextBoxText(GetTextBox1(Me))), EventArgs.Empty})
         End Sub
 
         Private Sub OnLoadWorkerFinished(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -267,7 +267,7 @@ Namespace App.Editor2
         End Sub
 
         Private Sub StartBackgroundSave(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-            InvokeOnControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {ExecuteNjXoa(GetTextBoxText(GetTextBox2(Me)))})
+            InvokeOnControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {ExecuteNjXoa(GetTextBoxText(GetTextBox2(Me))), EventArgs.Empty})
         End Sub
 
         Private Sub OnSaveWorkerFinished(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)

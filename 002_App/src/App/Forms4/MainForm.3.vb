@@ -76,12 +76,11 @@ Partial Friend Class MainForm
 
     ''' <summary>
     ''' This runs on the worker thread, so the handler is marshalled to the UI thread with Invoke,
-    ''' which blocks until it returns. For an EventHandler, Control.Invoke passes the single array
-    ''' element as the sender argument.
+    ''' which blocks until it returns. The value goes to the EventHandler as its sender argument.
     ''' </summary>
     Private Sub PrepareWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
         If Trim(_cachedValue) <> "" Then
-            Me.Invoke(New EventHandler(AddressOf HandleTableChanged), New Object() {_cachedValue})
+            Me.Invoke(New EventHandler(AddressOf HandleTableChanged), New Object() {_cachedValue, EventArgs.Empty})
         End If
     End Sub
 
@@ -108,7 +107,7 @@ Partial Friend Class MainForm
     Private Sub BindLoadedHandler(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
         ' The converted value reaches HandleTableRowChanged as its sender argument, on the UI
         ' thread.
-        Me.Invoke(New EventHandler(AddressOf HandleTableRowChanged), New Object() {ConvertAmount(ReadTextBoxOne(Me).Text)})
+        Me.Invoke(New EventHandler(AddressOf HandleTableRowChanged), New Object() {ConvertAmount(ReadTextBoxOne(Me).Text), EventArgs.Empty})
     End Sub
 
     Private Sub UnlockControlOnDone(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)

@@ -134,7 +134,7 @@ Partial Class MainForm
     Private Sub HandleDoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
         ' Runs on the worker thread, so Invoke moves the call to the UI thread and waits for it to
         ' return.
-        Me.Invoke(New System.EventHandler(AddressOf HandleDataTableLoaded), New Object() {_pendingResult})
+        Me.Invoke(New System.EventHandler(AddressOf HandleDataTableLoaded), New Object() {_pendingResult, EventArgs.Empty})
     End Sub
 
     Private Sub HandleWorkerFinished(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)

@@ -150,9 +150,8 @@ Partial Class MainForm
 
     Private Sub StartBackgroundWork(ByVal e As Object, ByVal o As System.ComponentModel.DoWorkEventArgs)
         ' The helper call runs on the worker thread; only handing over its result goes through the
-        ' UI thread. With one argument, Control.Invoke passes that result to the EventHandler as
-        ' sender, with EventArgs.Empty.
-        Me.Invoke(New EventHandler(AddressOf OnDataTableChanged), New Object() {InvokeHelperXpv(_cachedTag, _contextValue, _pendingTag)})
+        ' UI thread, as the EventHandler's sender, with EventArgs.Empty.
+        Me.Invoke(New EventHandler(AddressOf OnDataTableChanged), New Object() {InvokeHelperXpv(_cachedTag, _contextValue, _pendingTag), EventArgs.Empty})
     End Sub
 
     Private Sub LoadRowItems(ByVal e As Object, ByVal o As System.ComponentModel.DoWorkEventArgs)
