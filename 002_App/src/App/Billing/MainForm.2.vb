@@ -38,7 +38,7 @@ Namespace App.Billing
             ' OnTableColumnChanged casts its sender to DataTable, so the value built here must be
             ' a DataTable by the time it arrives there, or that cast throws.
             args(0) = SaveData(GetTextBoxText(GetTextBox1(Me)))
-            InvokeOnControl(target, handler, New Object() {args(0), EventArgs.Empty})
+            InvokeOnControl(target, handler, args)
         End Sub
 
         Private Sub OnWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -852,7 +852,7 @@ Namespace App.Billing
             Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(a, b, textCompare)
         End Function
         Friend Shared Sub InvokeOnControl(e As Object, o As [Delegate], args As Object())
-            DirectCast(e, Control).Invoke(o, args)
+            DirectCast(e, Control).Invoke(o, args(0), EventArgs.Empty)
         End Sub
         Friend Shared Sub ShowModalDialog(e As Object)
             DirectCast(e, Form).ShowDialog()

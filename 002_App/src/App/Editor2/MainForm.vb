@@ -242,7 +242,7 @@ Namespace App.Editor2
         Private Sub StartBackgroundLoad(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
             ' DoWork runs off the UI thread; the ExecuteNjXnz result is passed as the
             ' sender to OnDataTableChanged through InvokeOnControl.
-            InvokeOnControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {ExecuteNjXnz(GetTextBoxText(GetTextBox1(Me))), EventArgs.Empty})
+            InvokeOnControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {ExecuteNjXnz(GetTextBoxText(GetTextBox1(Me)))})
         End Sub
 
         Private Sub OnLoadWorkerFinished(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -267,7 +267,7 @@ Namespace App.Editor2
         End Sub
 
         Private Sub StartBackgroundSave(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-            InvokeOnControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {ExecuteNjXoa(GetTextBoxText(GetTextBox2(Me))), EventArgs.Empty})
+            InvokeOnControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {ExecuteNjXoa(GetTextBoxText(GetTextBox2(Me)))})
         End Sub
 
         Private Sub OnSaveWorkerFinished(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -541,7 +541,7 @@ Namespace App.Editor2
             DirectCast(e, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
         End Sub
         Friend Shared Sub InvokeOnControl(e As Object, o As [Delegate], args As Object())
-            DirectCast(e, Control).Invoke(o, args)
+            DirectCast(e, Control).Invoke(o, args(0), EventArgs.Empty)
         End Sub
         Friend Shared Sub ShowFormDialog(e As Object)
             DirectCast(e, Form).ShowDialog()

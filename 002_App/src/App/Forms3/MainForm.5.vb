@@ -107,7 +107,7 @@ Namespace App.Forms3
             ' The job reads _currentValue when it runs, so every caller assigns it before starting
             ' the job.
             args(0) = ConvertObjectValue(_currentValue)
-            InvokeOnControl(Me, New EventHandler(AddressOf OnTableRowChanged), New Object() {args(0), EventArgs.Empty})
+            InvokeOnControl(Me, New EventHandler(AddressOf OnTableRowChanged), args)
         End Sub
 
         Private Sub OnWorkFinished(e As Object, o As RunWorkerCompletedEventArgs)
@@ -136,7 +136,7 @@ Namespace App.Forms3
             Dim args(0) As Object
             ' The key is taken from TextBox1 when the job runs, not when it is started.
             args(0) = NormalizeObjectValue(GetTextBoxText(GetTextBox1(Me)))
-            InvokeOnControl(Me, New EventHandler(AddressOf OnTableRowDeleted), New Object() {args(0), EventArgs.Empty})
+            InvokeOnControl(Me, New EventHandler(AddressOf OnTableRowDeleted), args)
         End Sub
 
         Private Sub OnRecordFetchCompleted(e As Object, o As RunWorkerCompletedEventArgs)

@@ -585,7 +585,7 @@ Namespace App.Forms3
             Return item.Text
         End Function
         Friend Shared Sub InvokeOnControl(c As Control, handler As [Delegate], args As Object())
-            c.Invoke(handler, args)
+            c.Invoke(handler, args(0), EventArgs.Empty)
         End Sub
         Friend Shared Function ShowFormDialog(f As Form) As DialogResult
             Return f.ShowDialog()
