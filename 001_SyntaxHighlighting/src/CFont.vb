@@ -85,22 +85,22 @@ Public Class CFont
     End Function
     Public Function getHtmlTail() As String
         If strike Then
-            getHtmlTail = getHtmlTail + "</STRIKE>"
+            getHtmlTail = "</STRIKE>" + getHtmlTail
         End If
         If underline Then
-            getHtmlTail = getHtmlTail + "</U>"
+            getHtmlTail = "</U>" + getHtmlTail
         End If
         If italic Then
-            getHtmlTail = getHtmlTail + "</I>"
+            getHtmlTail = "</I>" + getHtmlTail
         End If
         If bold Then
-            getHtmlTail = getHtmlTail + "</B>"
+            getHtmlTail = "</B>" + getHtmlTail
         End If
         If bForecolor Then
-            getHtmlTail = getHtmlTail + "</FONT>"
+            getHtmlTail = "</FONT>" + getHtmlTail
         End If
         If bBackcolor Then
-            getHtmlTail = getHtmlTail & "</span>"
+            getHtmlTail = "</span>" & getHtmlTail
         End If
     End Function
     ''UBB
