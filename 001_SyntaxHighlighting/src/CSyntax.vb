@@ -508,6 +508,7 @@ Private Sub HighLightCtrl(ByRef ctrl As RichTextBox)
         sContext(Index) = Replace(sContext(Index), vbTab, " " & vbTab & " ")
         sContext(Index) = Replace(sContext(Index), vbTab, " " & vbTab & " ")
 
+        If lLast <> -1 AndAlso Right(sContext(Index), 1) = vbLf Then sContext(Index) = Left(sContext(Index), Len(sContext(Index)) - 1)
         sVbCrLf = Split(sContext(Index), vbLf)
         For i = 0 To UBound(sVbCrLf)
             ' HighLightLine rewrites the line in place; the padding is removed afterwards so the
@@ -591,7 +592,7 @@ Private Function TreatComment(ByRef sWord As String, ByVal bLast As Boolean) As 
             End If
             'LineComment的作用域和QuotChar的作用域相同
             If Not m_sLnCommFlag2 = "" Then
-                If InStr(1, sWord, m_sLnCommFlag2) = 1 Then
+                If InStr(1, sWord, m_sLnCommFlag2) = 1 AndAlso (Len(sWord) = Len(m_sLnCommFlag2) OrElse Not (Char.IsLetterOrDigit(sWord.Chars(Len(m_sLnCommFlag2))) OrElse sWord.Chars(Len(m_sLnCommFlag2)) = "_"c)) Then
                     m_iCommState = 2
                     sWord = m_sCommRtfHead & sWord
                     TreatComment = True
