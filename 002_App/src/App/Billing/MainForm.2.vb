@@ -42,9 +42,12 @@ Namespace App.Billing
         End Sub
 
         Private Sub OnWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
-            ' Hides the indicator on every completion; the result, error and cancel state in e are
-            ' not looked at.
+            ' Hides the indicator on every completion; an error in e is shown to the user, while
+            ' the result and cancel state are not looked at.
             SetVisible(GetMyProgress1(Me), False)
+            If e.Error IsNot Nothing Then
+                MessageBox.Show(Me, e.Error.Message)
+            End If
         End Sub
 
         ''' <summary>
