@@ -123,12 +123,12 @@ Partial Friend Class SuggestComboBox
     ''' 获得焦点
     ''' </summary>
     Private Sub comboBox_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
-        ' The hint is cleared on focus only while OK is False, that is, while the box shows the
-        ' hint rather than entered text.
+        ' The hint is cleared on focus only while OK is False and the box still shows the hint
+        ' rather than entered text.
         If bTipText Then
             If EnteringText Then
                 If Not OK Then
-                    Me.Text = ""
+                    If Me.Text = pTipText Then Me.Text = ""
                     Me.ForeColor = Color.Black
                 End If
             End If
@@ -222,7 +222,7 @@ Partial Friend Class SuggestComboBox
                 End If
             Case TextKind.vbIpAddress 'IP地址
                 Dim ipText As String = Me.Text
-                ipText = ipText & e.KeyChar.ToString()
+                ipText = ipText.Remove(Me.SelectionStart, Me.SelectionLength).Insert(Me.SelectionStart, e.KeyChar.ToString())
                 If Not CheckIsVaildIpAddress(ipText) Then
                     If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) Then
                         e.Handled = True
