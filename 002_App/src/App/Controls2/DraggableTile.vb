@@ -87,11 +87,12 @@ Partial Class DraggableTile
 
     Private Sub Tile_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, Label1.MouseDown
         Me.BackgroundImage = Me.HoverImage
-        ' The offset is the screen position of the pressed control's top-left corner: cursor at
+        ' The offset is the screen position of the tile's top-left corner: cursor at
         ' (500, 300) with e at (20, 10) gives (480, 290). When the label raised the event, e is
-        ' relative to the label, not the tile.
-        _dragOffset.X = Cursor.Position.X - e.X
-        _dragOffset.Y = Cursor.Position.Y - e.Y
+        ' first converted from label coordinates to tile coordinates.
+        Dim pt As Point = Me.PointToClient(CType(sender, Control).PointToScreen(e.Location))
+        _dragOffset.X = Cursor.Position.X - pt.X
+        _dragOffset.Y = Cursor.Position.Y - pt.Y
     End Sub
 
     Private Sub Tile_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.MouseEnter, Label1.MouseEnter
