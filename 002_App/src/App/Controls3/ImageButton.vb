@@ -127,9 +127,8 @@ Namespace App.Controls3
             Panel1.BackgroundImage = ClickedImage
             ' Records the screen position of the pressed control's top-left corner. A cursor at
             ' screen (500, 300) with e at (10, 20) stores (490, 280). e is relative to sender, so
-            ' a press on Label1 records the label's corner.
-            pointadded.X = Cursor.Position.X - e.X
-            pointadded.Y = Cursor.Position.Y - e.Y
+            ' a press on Label1 would give the label's corner; the control's own corner is taken instead.
+            pointadded = Me.PointToScreen(Point.Empty)
         End Sub
         Private Sub Panel1_MouseEnter1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter, Panel1.MouseEnter, Label1.MouseEnter
             Me.BackgroundImage = HoverImage
