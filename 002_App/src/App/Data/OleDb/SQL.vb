@@ -27,6 +27,9 @@ Class OleDbConnector
     Public Function TryOpen() As Boolean
         ' Each call creates a new connection object and puts it in Connection in place of the
         ' previous one.
+        If Not Connection Is Nothing Then
+            Connection.Dispose()
+        End If
         Connection = New OleDbConnection(SQLmdb)
         Try
             Connection.Open()
@@ -44,6 +47,9 @@ Class OleDbConnector
         ' BuildConnectionString is left unchanged. Only Connection is replaced.
         Dim SQLmdb As String = ""
         SQLmdb = "provider=microsoft.Jet.Oledb.4.0;datasource=" & FilePath & ";Jet OLEDB:Database Password=" & Pwds & Localization3.ResourceLookup.GetString(4328)
+        If Not Connection Is Nothing Then
+            Connection.Dispose()
+        End If
         Connection = New OleDbConnection(SQLmdb)
         Try
             Connection.Open()
@@ -106,7 +112,7 @@ Class MySqlConnector
         SQLpassword = password
         SQLdatabase = database
         SQLport = port
-        SQLmdb = String.Format(Localization3.ResourceLookup.GetString(7250) & SQLhost & Localization3.ResourceLookup.GetString(7268) & SQLport & Localization3.ResourceLookup.GetString(7292) & SQLuser & Localization3.ResourceLookup.GetString(7308) & SQLpassword & Localization3.ResourceLookup.GetString(7322) & SQLdatabase & "")
+        SQLmdb = Localization3.ResourceLookup.GetString(7250) & SQLhost & Localization3.ResourceLookup.GetString(7268) & SQLport & Localization3.ResourceLookup.GetString(7292) & SQLuser & Localization3.ResourceLookup.GetString(7308) & SQLpassword & Localization3.ResourceLookup.GetString(7322) & SQLdatabase & ""
     End Sub
     Public Function TryOpenConnection() As Boolean
         Try
@@ -173,6 +179,9 @@ Class SqlServerConnector
     End Sub
     Public Function TryOpen() As Boolean
         ' As with Access, every call replaces Connection with a new object.
+        If Not Connection Is Nothing Then
+            Connection.Dispose()
+        End If
         Connection = New SqlConnection(SQLmdb)
         Try
             Connection.Open()
