@@ -133,6 +133,9 @@ Namespace App.DataImport
 
                 SetControlVisible(GetTaskProgress(Me), False)
 
+                Dim errorMessage As New DraggableForm(ex.Message, CStr(LoadResourceById(3332)))
+                ShowModalForm(errorMessage)
+
             End Try
 
         End Sub
