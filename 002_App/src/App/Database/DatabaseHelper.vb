@@ -33,7 +33,12 @@ Class DatabaseHelper
                     ' give length 1, and three rows give values(0..2). Any existing content is cut
                     ' to the row count.
                     ReDim Preserve values(index)
-                    values(index) = CStr(reader.GetValue(0))
+                    Try
+                        values(index) = CStr(reader.GetValue(0))
+                    Catch
+                        reader.Close()
+                        Throw
+                    End Try
                     Continue Do
                 Else
                     ' The reader is closed before returning on both paths. The connection comes
@@ -71,7 +76,12 @@ Class DatabaseHelper
                 If reader.Read Then
                     index += 1
                     ReDim Preserve values(index)
-                    values(index) = CStr(reader.GetValue(0))
+                    Try
+                        values(index) = CStr(reader.GetValue(0))
+                    Catch
+                        reader.Close()
+                        Throw
+                    End Try
                     Continue Do
                 Else
                     reader.Close()
@@ -172,7 +182,12 @@ Class DatabaseHelper
 
         ' The first column of the first row, or "" when there is no row.
         If reader.Read Then
-            result = CStr(reader.GetValue(0))
+            Try
+                result = CStr(reader.GetValue(0))
+            Catch
+                reader.Close()
+                Throw
+            End Try
             reader.Close()
         Else
             result = ""
