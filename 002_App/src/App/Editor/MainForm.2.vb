@@ -134,8 +134,12 @@ Namespace App.Editor
             SetGridSelection(GetPropertyGrid(Me), label)
         End Sub
 
+        Private _segmentBuffer As Bitmap
+
         Private Sub DrawSegments(ByVal location As Point)
-            Dim canvas As Graphics
+            Dim canvas As Graphics = Nothing
+            Dim blackPen As Pen = Nothing
+            Dim redPen As Pen = Nothing
             Dim upperBound As Long
             Dim startX, startY, endX, endY, pointX, pointY, distance As Double
             Try
@@ -143,6 +147,8 @@ Namespace App.Editor
                 Dim buffer As Bitmap = New Bitmap(GetControlWidth(GetContentPanel(Me)), GetControlHeight(GetContentPanel(Me)))
                 ''create graphics
                 canvas = CType(Graphics.FromImage(buffer), Graphics)
+                blackPen = New Pen(GetBlackColor())
+                redPen = New Pen(GetRedColor())
 
                 ''draw line on canvas 开始作画
                 upperBound = GetArrayUpperBound(_documentModel.Items, 1)
@@ -152,13 +158,13 @@ Namespace App.Editor
                     ' Must match the Kind string set when the segment is added, or the segment is
                     ' skipped.
                     If _documentModel.Items(CInt(i)).IsActive And _documentModel.Items(CInt(i)).Kind = CStr(FetchResource(61926)) Then
-                        DrawLineSegment(canvas, New Pen(GetBlackColor()), _documentModel.Items(CInt(i)).StartPoint, _documentModel.Items(CInt(i)).EndPoint)
+                        DrawLineSegment(canvas, blackPen, _documentModel.Items(CInt(i)).StartPoint, _documentModel.Items(CInt(i)).EndPoint)
                     End If
                 Next
 
                 ' Preview line from the pending anchor to the current mouse position.
                 If _dragging Then
-                    DrawLineSegment(canvas, New Pen(GetBlackColor()), _anchor, location)
+                    DrawLineSegment(canvas, blackPen, _anchor, location)
                 End If
 
                 ''highlight the line near the mouse
@@ -179,14 +185,28 @@ Namespace App.Editor
                         ' Within 2 pixels on either side of the line. Exit For then highlights
                         ' only the lowest-index match.
                         If AbsoluteValue(distance) <= 2 Then
-                            DrawLineSegment(canvas, New Pen(GetRedColor()), _documentModel.Items(CInt(i)).StartPoint, _documentModel.Items(CInt(i)).EndPoint)
+                            DrawLineSegment(canvas, redPen, _documentModel.Items(CInt(i)).StartPoint, _documentModel.Items(CInt(i)).EndPoint)
                             Exit For
                         End If
                     End If
                 Next
 
                 SetBackgroundImage(GetContentPanel(Me), buffer)
+                If _segmentBuffer IsNot Nothing Then
+                    _segmentBuffer.Dispose()
+                End If
+                _segmentBuffer = buffer
             Catch ex As Exception
+            Finally
+                If canvas IsNot Nothing Then
+                    canvas.Dispose()
+                End If
+                If blackPen IsNot Nothing Then
+                    blackPen.Dispose()
+                End If
+                If redPen IsNot Nothing Then
+                    redPen.Dispose()
+                End If
             End Try
         End Sub
 
