@@ -102,13 +102,14 @@ Namespace App.Editor
         End Function
 
         Private Sub ShowEditDialog()
-            Dim dialog As New Dialogs3.PromptForm(CStr(FetchResource(61934)), CStr(FetchResource(16034)))
+            Using dialog As New Dialogs3.PromptForm(CStr(FetchResource(61934)), CStr(FetchResource(16034)))
             ' The layout is closed and the surface reset only when the prompt returns OK; any
             ' other result leaves everything as it was.
             If ShowFormDialog(dialog) = System.Windows.Forms.DialogResult.OK Then
                 InvokeClosePhase(Me)
                 InvokeSurfaceReset(Me)
             End If
+            End Using
         End Sub
 
         ''' <summary>
