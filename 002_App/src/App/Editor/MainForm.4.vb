@@ -22,12 +22,15 @@ Partial Class MainForm
         If Not isOk Then
             Exit Sub
         End If
+        isOk = CheckConfiguration(CStr(GetDialogFileName(dialog)))
+        If Not isOk Then
+            Exit Sub
+        End If
         _currentPath = GetDialogFileName(dialog)
         SetToolStripItemText(GetStatusStripLabel(Me), _currentPath)
-        ' Runs before the configuration check, so it happens even when the file fails that check.
-        ' The path and status text above are also already changed by then.
+        ' Runs only after the file has passed the configuration check.
+        ' The path and status text above are changed only then as well.
         InvokeClosePhase(Me)
-        isOk = CheckConfiguration(_currentPath)
         If isOk Then
             LoadImportData(_importData)
             InputImportData(_importData, _currentPath)
