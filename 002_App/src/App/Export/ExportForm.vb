@@ -106,6 +106,7 @@ Class ExportForm
             End If
 
         End If
+        Sfd.Dispose()
 
     End Sub
     Dim Export_JI As New Export_JiJiaFangAn
@@ -148,6 +149,7 @@ Class ExportForm
         Me.Hide()
         Dim msgform As New Global.App.Dialogs.DraggableForm("", "")
         msgform.ShowDialog()
+        msgform.Dispose()
         Me.Close()
     End Sub
     Private Sub ImportZhongLiangQuJian(ByVal zhongliang As String)
