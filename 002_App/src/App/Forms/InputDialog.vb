@@ -68,17 +68,19 @@ Partial Class InputDialog
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
             Else
-                Dim prompt As New App.Dialogs3.PromptForm("确定要保存这{0}个文件名下的配置么？", "保存确认")
+                Using prompt As New App.Dialogs3.PromptForm("确定要保存这{0}个文件名下的配置么？", "保存确认")
                 ' If the prompt is declined, this dialog stays open with the entry intact.
                 If prompt.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                     Me.DialogResult = System.Windows.Forms.DialogResult.OK
                     Me.Close()
                 End If
+                End Using
             End If
         Else
             ' The error window is modal; this dialog stays open afterwards.
-            Dim errorForm As New App.Dialogs.DraggableForm("保存失败！摘要’文件名““", "错误日志")
+            Using errorForm As New App.Dialogs.DraggableForm("保存失败！摘要’文件名““", "错误日志")
             errorForm.ShowDialog()
+            End Using
         End If
     End Sub
 
