@@ -91,8 +91,9 @@ Namespace App.Forms2
                 ' Compares year, month and day only, so the time of day is ignored and any span
                 ' covering more than one calendar day is refused before the worker starts.
                 If startDate.Year <> EndDatePicker.Value.Year Or StartDatePicker.Value.Month <> EndDatePicker.Value.Month Or StartDatePicker.Value.Day <> EndDatePicker.Value.Day Then
-                    Dim dialog As New App.Dialogs.DraggableForm(LookUpResource(26152), LookUpResource(3332))
-                    dialog.ShowDialog()
+                    Using dialog As New App.Dialogs.DraggableForm(LookUpResource(26152), LookUpResource(3332))
+                        dialog.ShowDialog()
+                    End Using
                     Exit Sub
                 End If
             End If
