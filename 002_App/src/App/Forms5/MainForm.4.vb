@@ -7,7 +7,7 @@ Partial Class MainForm
     ''' the background.
     ''' </summary>
     Private Sub OpenFileAndImport(sender As Object, e As EventArgs)
-        Dim dialog As New OpenFileDialog()
+        Using dialog As New OpenFileDialog()
         dialog.Filter = CStr(Localization3.ResourceLookup.GetString(51382))
         ' FilterIndex is 1-based, so this preselects the second filter pair in the filter string.
         dialog.FilterIndex = 2
@@ -26,6 +26,7 @@ Partial Class MainForm
             ' ShowDialog blocks until the import window closes, so the background refresh starts
             ' only after the review is done.
             importForm.ShowDialog()
+            importForm.Dispose()
             ' Both flags must be set before RunWorkerAsync: ReportProgress throws unless
             ' WorkerReportsProgress is True, and CancelAsync throws unless
             ' WorkerSupportsCancellation is True.
@@ -38,6 +39,7 @@ Partial Class MainForm
                 CType(GetHiddenValue(Me), System.ComponentModel.BackgroundWorker).RunWorkerAsync()
             End If
         End If
+        End Using
     End Sub
 
     Private components As System.ComponentModel.IContainer
