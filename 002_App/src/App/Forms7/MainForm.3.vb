@@ -5,10 +5,16 @@ Namespace App.Forms7
         Private _isFiltering As Boolean
 
         ''' <summary>
-        ''' The completion arguments are never read, so the list is rebuilt whether the background
-        ''' work ended normally, with an error or after being cancelled.
+        ''' The list is rebuilt only when the background work ended without an error. After an
+        ''' error the user is told, and the previous rows are kept.
         ''' </summary>
         Private Sub OnWorkerCompleted2(e As Object, o As System.ComponentModel.RunWorkerCompletedEventArgs)
+            If o.Error IsNot Nothing Then
+                SetControlVisible(GetMyProgress1(Me), False)
+                SetControlEnabled(GetTextBox3(Me), True)
+                MessageBox.Show(Me, o.Error.Message)
+                Exit Sub
+            End If
             ' The list is emptied before anything else, so when _isFiltering is False the list
             ' ends up empty rather than keeping the previous rows.
             ClearListItems(GetListItems(GetListView1(Me)))
