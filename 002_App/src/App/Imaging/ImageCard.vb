@@ -131,10 +131,9 @@ Friend Class ImageCard
     Private Sub ImageCard_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, TableLayoutPanel1.MouseDown, Panel1.MouseDown, Label1.MouseDown, Panel2.MouseDown
         ' The third image is the pressed background.
         BackgroundImage = GetThirdImage()
-        ' e.X and e.Y are relative to the part that got the press, so this stores that part's
-        ' screen origin. Cursor at (500, 300) with e at (20, 10) gives (480, 290).
-        offsetPoint.X = Cursor.Position.X - e.X
-        offsetPoint.Y = Cursor.Position.Y - e.Y
+        ' e.X and e.Y are relative to the part that got the press, so this stores the card's own
+        ' screen origin instead, whichever part got the press.
+        offsetPoint = Me.PointToScreen(Point.Empty)
         RaiseEvent Enter(sender, e)
     End Sub
 
@@ -172,9 +171,9 @@ Friend Class ImageCard
 
     Private Function OnControl() As Boolean
         Dim ptSpot As Point = Cursor.Position
-        ' The cursor is measured from the origin of the part that got the press, against this
-        ' card's own width and height, with both edges inclusive.
-        Return (ptSpot.X - offsetPoint.X >= 0 And ptSpot.X - offsetPoint.X <= Me.Width) AndAlso (ptSpot.Y - offsetPoint.Y >= 0 And ptSpot.Y - offsetPoint.Y <= Me.Height)
+        ' The cursor is measured from this card's origin, against this card's own width and
+        ' height; the right and bottom edges are outside.
+        Return (ptSpot.X - offsetPoint.X >= 0 And ptSpot.X - offsetPoint.X < Me.Width) AndAlso (ptSpot.Y - offsetPoint.Y >= 0 And ptSpot.Y - offsetPoint.Y < Me.Height)
     End Function
 
     Private Sub dmbutton_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
