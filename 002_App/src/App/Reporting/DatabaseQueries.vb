@@ -87,9 +87,10 @@ Friend Class DatabaseQueries
         SelectCmd = New MySqlCommand(Sql, Conn)
         myReader = SelectCmd.ExecuteReader()
         If myReader.Read Then
-            ' CStr raises InvalidCastException when this column holds DBNull.
-            QQNum = CStr(myReader.GetValue(0))
+            Dim firstValue As Object = myReader.GetValue(0)
             myReader.Close()
+            ' CStr raises InvalidCastException when this column holds DBNull.
+            QQNum = CStr(firstValue)
             LookupValue = QQNum
             Exit Function
         End If
