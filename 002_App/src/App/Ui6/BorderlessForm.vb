@@ -51,20 +51,24 @@ Partial Class BorderlessForm
                     AppState.SaveStoredPassword(AppState.der(Me.MyTextBox1.Text.Trim, ResourceLookup.GetString(6972)))
                     Dim msg As New DraggableForm(CStr(ResourceLookup.GetString(71814)), CStr(ResourceLookup.GetString(3332)))
                     msg.ShowDialog()
+                    msg.Dispose()
                     ' The dialog closes only after a successful save; on any error message it
                     ' stays open for another try.
                     Me.Close()
                 Else
                     Dim msg As New DraggableForm(CStr(ResourceLookup.GetString(71832)), CStr(ResourceLookup.GetString(3332)))
                     msg.ShowDialog()
+                    msg.Dispose()
                 End If
             Else
                 Dim msg As New DraggableForm(CStr(ResourceLookup.GetString(71852)), CStr(ResourceLookup.GetString(3332)))
                 msg.ShowDialog()
+                msg.Dispose()
             End If
         Else
             Dim msg22 As New DraggableForm(CStr(ResourceLookup.GetString(28534)), CStr(ResourceLookup.GetString(3332)))
             msg22.ShowDialog()
+            msg22.Dispose()
         End If
     End Sub
 
