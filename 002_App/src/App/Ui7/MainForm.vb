@@ -33,15 +33,18 @@ Partial Class MainForm
                 AppState.SaveStoredPassword(AppState.der(MyTextBox1.Text.Trim, ResourceLookup.GetString(6972)))
                 Dim 提示 As New DraggableForm(CStr(ResourceLookup.GetString(71912)), CStr(ResourceLookup.GetString(3332)))
                 提示.ShowDialog()
+                提示.Dispose()
                 ' The dialog closes only on success; otherwise it stays open for another try.
                 Me.Close()
             Else
                 Dim 提示 As New DraggableForm(CStr(ResourceLookup.GetString(71832)), CStr(ResourceLookup.GetString(3332)))
                 提示.ShowDialog()
+                提示.Dispose()
             End If
         Else
             Dim 提示 As New DraggableForm(CStr(ResourceLookup.GetString(28534)), CStr(ResourceLookup.GetString(3332)))
             提示.ShowDialog()
+            提示.Dispose()
         End If
     End Sub
     Private Sub 取消(ByVal 发送者 As Object, ByVal e As System.EventArgs) Handles Button2.Click
