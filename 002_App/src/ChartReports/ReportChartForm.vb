@@ -85,6 +85,7 @@ Partial Class ReportChartForm
     Private Sub Label6_Click(sender As Object, e As EventArgs) Handles Label6.Click
         Dim editor As New Editor.MainForm()
         editor.ShowDialog()
+        editor.Dispose()
     End Sub
 
     Private Sub Label9_Click(sender As Object, e As EventArgs) Handles Label9.Click
@@ -122,9 +123,9 @@ Partial Class ReportChartForm
         Dim dayPicker As New DateTimePicker
         dayPicker.Value = CType(BegTime, DateTimePicker).Value.AddDays(-14 + tick - 9)
         '将值添加到图表
-        Chart2.Series(CStr(ResourceLookup.GetString(12418))).Points.Add(CType(workData, z.ChartDataRecord).CurrentValue)
-        Chart2.Series(CStr(ResourceLookup.GetString(24396))).Points.Add(CType(workData, z.ChartDataRecord).PreviousValue)
-        Chart2.Series(CStr(ResourceLookup.GetString(70686))).Points.Add(CType(workData, z.ChartDataRecord).AverageValue)
+        Chart2.Series(CStr(ResourceLookup.GetString(12418))).Points.Add(CType(workData, z.ChartDataRecord).CurrentValue).IsEmpty = e.Error IsNot Nothing
+        Chart2.Series(CStr(ResourceLookup.GetString(24396))).Points.Add(CType(workData, z.ChartDataRecord).PreviousValue).IsEmpty = e.Error IsNot Nothing
+        Chart2.Series(CStr(ResourceLookup.GetString(70686))).Points.Add(CType(workData, z.ChartDataRecord).AverageValue).IsEmpty = e.Error IsNot Nothing
         ' Only the first series gets axis labels. The day number uses the same offset as the query
         ' in DoWork, so each label and its data refer to the same day.
         Chart2.Series(CStr(ResourceLookup.GetString(12418))).Points(Chart2.Series(CStr(ResourceLookup.GetString(12418))).Points.Count - 1).AxisLabel = dayPicker.Value.Day.ToString() & CStr(ResourceLookup.GetString(70966))

@@ -39,6 +39,7 @@ Public Class DataPoint
     Friend Owner As DataPointCollection
     Private _axisLabel As String = ""
     Public Property YValue As Double
+    Public Property IsEmpty As Boolean
 
     Public Property AxisLabel As String
         Get
@@ -176,10 +177,12 @@ Public Class Chart
                     points(i) = New PointF(PointX(plot, i, count), CSng(plot.Bottom - s.Points(i).YValue / top * plot.Height))
                 Next
                 Using linePen As New Pen(Palette(n Mod Palette.Length), s.BorderWidth)
-                    If points.Length > 1 Then g.DrawLines(linePen, points)
+                    For i As Integer = 1 To points.Length - 1
+                        If Not s.Points(i - 1).IsEmpty AndAlso Not s.Points(i).IsEmpty Then g.DrawLine(linePen, points(i - 1), points(i))
+                    Next
                     If s.IsValueShownAsLabel Then
                         For i As Integer = 0 To points.Length - 1
-                            g.DrawString(s.Points(i).YValue.ToString(), labelFont, textBrush, points(i).X, points(i).Y - labelFont.Height - 2)
+                            If Not s.Points(i).IsEmpty Then g.DrawString(s.Points(i).YValue.ToString(), labelFont, textBrush, points(i).X, points(i).Y - labelFont.Height - 2)
                         Next
                     End If
                     g.FillRectangle(linePen.Brush, Width - legendWidth - 10, 14 + n * 18, 16, 8)
