@@ -40,6 +40,7 @@ Partial Friend Class BevelPanel
         End Get
         Set(ByVal newval As BevelStyle)
             Me._colorState = newval
+            Me.Invalidate()
         End Set
     End Property
 
@@ -150,13 +151,15 @@ Partial Friend Class BevelPanel
         Dim y As Integer = CInt((Height - 11) / 2 + 1)
 
         If _colorState = BevelStyle.DropDown Then
-            e.Graphics.FillRectangle(New SolidBrush(ForeColor), x, y, 11, 2)
-            path.AddPolygon(arrowPoints)
-            ' The bar covers rows y and y+1; starting the arrow at y+3 leaves a one-row gap
-            ' between them.
-            matrix.Translate(x, y + 3)
-            path.Transform(matrix)
-            e.Graphics.FillPolygon(New SolidBrush(ForeColor), path.PathPoints)
+            Using brush As New SolidBrush(ForeColor)
+                e.Graphics.FillRectangle(brush, x, y, 11, 2)
+                path.AddPolygon(arrowPoints)
+                ' The bar covers rows y and y+1; starting the arrow at y+3 leaves a one-row gap
+                ' between them.
+                matrix.Translate(x, y + 3)
+                path.Transform(matrix)
+                e.Graphics.FillPolygon(brush, path.PathPoints)
+            End Using
         Else
             ' Any Style other than DropDown draws the cross.
             path.AddPolygon(crossPoints)
@@ -164,8 +167,10 @@ Partial Friend Class BevelPanel
             path.Transform(matrix)
             ' Drawing the outline before the fill adds the edge pixels a fill alone leaves out, so
             ' the thin cross keeps its full shape.
-            e.Graphics.DrawPolygon(New Pen(ForeColor), path.PathPoints)
-            e.Graphics.FillPolygon(New SolidBrush(ForeColor), path.PathPoints)
+            Using pen As New Pen(ForeColor), brush As New SolidBrush(ForeColor)
+                e.Graphics.DrawPolygon(pen, path.PathPoints)
+                e.Graphics.FillPolygon(brush, path.PathPoints)
+            End Using
         End If
 
         path.Dispose()
