@@ -40,11 +40,11 @@ Public Class DataLayerTests
             Assert.True(DataAccess15.MySqlDataHelper.ExistsInDatabase("A1"))
             Assert.False(DataAccess15.MySqlDataHelper.ExistsInDatabase("A1"))
 
-            ' Bracketed names are not MariaDB syntax: the server refuses the update.
+            ' The table name is quoted in MariaDB's own syntax: the update runs and changes no row.
             TestDatabase.Execute(connection, "DROP TABLE IF EXISTS kdrq")
             TestDatabase.Execute(connection, "CREATE TABLE kdrq (times VARCHAR(20), timee VARCHAR(20), regtime DATETIME)")
             Dim record As New Records5.TimestampedRecord()
-            Assert.Throws(Of MySqlException)(Function() Data2.MySqlDataAccess.SaveRecord(record))
+            Assert.False(Data2.MySqlDataAccess.SaveRecord(record))
         End Using
     End Sub
 

@@ -13,7 +13,7 @@ Class MySqlDataAccess
         Dim sqlConnection As MySqlConnection
         Dim sqlCommand As MySqlCommand
         Dim par() As MySqlParameter
-        sqlString = "update [kdrq] set times=@times,timee=@timee where regtime=@regtime"
+        sqlString = "update `kdrq` set times=@times,timee=@timee where regtime=@regtime"
         Dim myparameters(2) As MySqlParameter
         myparameters(0) = New MySqlParameter("@regtime", MySqlDbType.DateTime)
         myparameters(1) = New MySqlParameter("@times", MySqlDbType.VarChar)
@@ -45,7 +45,7 @@ Class MySqlDataAccess
         Dim tx As DateTime
         tx = Now
         sqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
-        sqlString = "select * from [site.example] where id=@id"
+        sqlString = "select * from `site.example` where id=@id"
         sqlCommand = New MySqlCommand(sqlString, sqlConnection)
         sqlCommand.Parameters.AddWithValue("@id", id)
         dr = sqlCommand.ExecuteReader()
