@@ -65,14 +65,17 @@ Partial Friend Class DbQueries
         hasrows = Reader.HasRows
 
         If hasrows Then
-            Do While Reader.Read
-                count += 1
-                ' ReDim Preserve copies the array on every row, so the cost grows with the square
-                ' of the row count.
-                ReDim Preserve net(count)
-                net(count) = CStr(Reader.GetValue(0))
-            Loop
-            Reader.Close()
+            Try
+                Do While Reader.Read
+                    count += 1
+                    ' ReDim Preserve copies the array on every row, so the cost grows with the square
+                    ' of the row count.
+                    ReDim Preserve net(count)
+                    net(count) = CStr(Reader.GetValue(0))
+                Loop
+            Finally
+                Reader.Close()
+            End Try
             out = True
         Else
             Reader.Close()
@@ -132,14 +135,17 @@ Partial Friend Class DbQueries
         hasrows = Reader.HasRows
 
         If hasrows Then
-            Do While Reader.Read
-                count += 1
-                ' Row values go in one at a time, so the array length always equals the number of
-                ' rows read.
-                ReDim Preserve 快遞出賬狀態單號(count)
-                快遞出賬狀態單號(count) = CStr(Reader.GetValue(0))
-            Loop
-            Reader.Close()
+            Try
+                Do While Reader.Read
+                    count += 1
+                    ' Row values go in one at a time, so the array length always equals the number of
+                    ' rows read.
+                    ReDim Preserve 快遞出賬狀態單號(count)
+                    快遞出賬狀態單號(count) = CStr(Reader.GetValue(0))
+                Loop
+            Finally
+                Reader.Close()
+            End Try
             out = True
         Else
             Reader.Close()
@@ -540,6 +546,7 @@ Partial Friend Class DbQueries
 
         dr = command.ExecuteReader
 
+        Try
         If dr.Read Then
             ' CDate and CStr throw on DBNull, so every selected column must be non-null for a row
             ' to load.
@@ -573,6 +580,9 @@ Partial Friend Class DbQueries
         Else
             dr.Close()
         End If
+        Finally
+            dr.Close()
+        End Try
 
         Return out
 
