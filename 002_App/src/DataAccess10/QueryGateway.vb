@@ -34,14 +34,17 @@ Friend Class QueryGateway
         ' has bounds 0 to 2.
         i = -1
         If dr.HasRows Then
-            While dr.Read
-                i = i + 1
-                ' The array grows by one element per row while keeping earlier values, so its
-                ' final length always equals the row count.
-                ReDim Preserve arrinfo(i)
-                arrinfo(i) = dr.GetValue(0)
-            End While
-            dr.Close()
+            Try
+                While dr.Read
+                    i = i + 1
+                    ' The array grows by one element per row while keeping earlier values, so its
+                    ' final length always equals the row count.
+                    ReDim Preserve arrinfo(i)
+                    arrinfo(i) = dr.GetValue(0)
+                End While
+            Finally
+                dr.Close()
+            End Try
             TryReadDateRangeA = True
         Else
             dr.Close()
@@ -378,7 +381,7 @@ Friend Class QueryGateway
     ''' </summary>
     Public Shared Function GetServerTime(ByVal strKey As Object) As DateTime
         Dim cmd As MySql.Data.MySqlClient.MySqlCommand
-        Dim dr As MySql.Data.MySqlClient.MySqlDataReader
+        Dim dr As MySql.Data.MySqlClient.MySqlDataReader = Nothing
         Dim strsql As String
         Try
             Dim mycon As MySql.Data.MySqlClient.MySqlConnection = Application2.AppState.ddt.GetFirstValue()
@@ -395,6 +398,7 @@ Friend Class QueryGateway
                 GetServerTime = CDate(Format(Now, ResourceLookup.GetString(16046)))
             End If
         Catch ex As Exception
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             GetServerTime = CDate(Format(Now, ResourceLookup.GetString(16046)))
         End Try
     End Function
