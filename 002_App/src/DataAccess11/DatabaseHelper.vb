@@ -54,7 +54,7 @@ Namespace DataAccess11
             conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(6) {}
             parts(0) = Localization3.ResourceLookup.GetString(31706)
-            parts(1) = keyword
+            parts(1) = MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(keyword))
             parts(2) = Localization3.ResourceLookup.GetString(63648)
             parts(3) = Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046))
             parts(4) = Localization3.ResourceLookup.GetString(16446)
@@ -128,7 +128,7 @@ Namespace DataAccess11
             conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(6) {}
             parts(0) = Localization3.ResourceLookup.GetString(62270)
-            parts(1) = keyword
+            parts(1) = MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(keyword))
             parts(2) = Localization3.ResourceLookup.GetString(63810)
             parts(3) = Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046))
             parts(4) = Localization3.ResourceLookup.GetString(16446)
@@ -166,7 +166,7 @@ Namespace DataAccess11
             conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(6) {}
             parts(0) = Localization3.ResourceLookup.GetString(62362)
-            parts(1) = keyword
+            parts(1) = MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(keyword))
             parts(2) = Localization3.ResourceLookup.GetString(63648)
             parts(3) = Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046))
             parts(4) = Localization3.ResourceLookup.GetString(16446)
@@ -219,7 +219,7 @@ Namespace DataAccess11
             conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(6) {}
             parts(0) = Localization3.ResourceLookup.GetString(32184)
-            parts(1) = keyword
+            parts(1) = MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(keyword))
             parts(2) = Localization3.ResourceLookup.GetString(64190)
             parts(3) = Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046))
             parts(4) = Localization3.ResourceLookup.GetString(16446)
@@ -239,7 +239,7 @@ Namespace DataAccess11
             conn = Application2.AppState.ddt.GetFirstValue()
             parts = New String(6) {}
             parts(0) = Localization3.ResourceLookup.GetString(32540)
-            parts(1) = keyword
+            parts(1) = MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(keyword))
             parts(2) = Localization3.ResourceLookup.GetString(64240)
             parts(3) = Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046))
             parts(4) = Localization3.ResourceLookup.GetString(16446)
@@ -256,7 +256,7 @@ Namespace DataAccess11
             Dim dt As DataTable
             Dim tableName, sql As String
             conn = Application2.AppState.ddt.GetFirstValue()
-            sql = Localization3.ResourceLookup.GetString(62560) & key & Localization3.ResourceLookup.GetString(63586)
+            sql = Localization3.ResourceLookup.GetString(62560) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(key)) & Localization3.ResourceLookup.GetString(63586)
             tableName = Localization3.ResourceLookup.GetString(14102)
             dt = FillDataTable(sql, tableName, conn)
             Return dt
@@ -267,7 +267,7 @@ Namespace DataAccess11
             Dim dt As DataTable
             Dim tableName, sql As String
             conn = Application2.AppState.ddt.GetFirstValue()
-            sql = Localization3.ResourceLookup.GetString(62872) & key & Localization3.ResourceLookup.GetString(63586)
+            sql = Localization3.ResourceLookup.GetString(62872) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(key)) & Localization3.ResourceLookup.GetString(63586)
             tableName = Localization3.ResourceLookup.GetString(14102)
             dt = FillDataTable(sql, tableName, conn)
             Return dt
@@ -353,7 +353,7 @@ Namespace DataAccess11
             record.CreatedAt = QueryLatestDate(key)
             Try
                 conn = Application2.AppState.ddt.GetFirstValue()
-                sql = Localization3.ResourceLookup.GetString(63244) & key & Localization3.ResourceLookup.GetString(63586)
+                sql = Localization3.ResourceLookup.GetString(63244) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(key)) & Localization3.ResourceLookup.GetString(63586)
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader
                 If reader.Read() Then
@@ -380,7 +380,7 @@ Namespace DataAccess11
             Dim result As DateTime
             Try
                 conn = Application2.AppState.ddt.GetFirstValue()
-                sql = Localization3.ResourceLookup.GetString(64618) & key & Localization3.ResourceLookup.GetString(4328)
+                sql = Localization3.ResourceLookup.GetString(64618) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(key)) & Localization3.ResourceLookup.GetString(4328)
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader
                 found = reader.Read
@@ -407,7 +407,7 @@ Namespace DataAccess11
             parts(2) = Localization3.ResourceLookup.GetString(16446)
             parts(3) = Format(CType(endPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046))
             parts(4) = Localization3.ResourceLookup.GetString(18108)
-            parts(5) = key
+            parts(5) = MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(key))
             parts(6) = Localization3.ResourceLookup.GetString(63586)
             sql = String.Concat(parts)
             parameters = New MySql.Data.MySqlClient.MySqlParameter(1) {}
@@ -434,7 +434,7 @@ Namespace DataAccess11
             Dim conn As MySql.Data.MySqlClient.MySqlConnection, cmd As MySql.Data.MySqlClient.MySqlCommand
             Dim sql As String, values As MySql.Data.MySqlClient.MySqlParameter(), parameters As MySql.Data.MySqlClient.MySqlParameter()
             Dim result, hasParameters As Boolean
-            sql = Localization3.ResourceLookup.GetString(64828) & key & Localization3.ResourceLookup.GetString(63586)
+            sql = Localization3.ResourceLookup.GetString(64828) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(key)) & Localization3.ResourceLookup.GetString(63586)
             parameters = New MySql.Data.MySqlClient.MySqlParameter(1) {}
             parameters(0) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19640), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             parameters(1) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19676), MySql.Data.MySqlClient.MySqlDbType.VarChar)
@@ -459,7 +459,7 @@ Namespace DataAccess11
             Dim conn As MySql.Data.MySqlClient.MySqlConnection, cmd As MySql.Data.MySqlClient.MySqlCommand
             Dim sql As String, values As MySql.Data.MySqlClient.MySqlParameter(), parameters As MySql.Data.MySqlClient.MySqlParameter()
             Dim result, hasParameters As Boolean
-            sql = Localization3.ResourceLookup.GetString(64940) & key & Localization3.ResourceLookup.GetString(63586)
+            sql = Localization3.ResourceLookup.GetString(64940) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(key)) & Localization3.ResourceLookup.GetString(63586)
             parameters = New MySql.Data.MySqlClient.MySqlParameter(1) {}
             parameters(0) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19640), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             parameters(1) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19676), MySql.Data.MySqlClient.MySqlDbType.VarChar)
@@ -485,7 +485,7 @@ Namespace DataAccess11
             Dim sql As String, parameters() As MySql.Data.MySqlClient.MySqlParameter, values As MySql.Data.MySqlClient.MySqlParameter()
             Dim hasParameters As Boolean
             With CType(sender, App.Models.TimingState)
-                sql = Localization3.ResourceLookup.GetString(19778) & .Caption & Localization3.ResourceLookup.GetString(4328)
+                sql = Localization3.ResourceLookup.GetString(19778) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(.Caption)) & Localization3.ResourceLookup.GetString(4328)
                 parameters = New MySql.Data.MySqlClient.MySqlParameter(24) {}
                 parameters(0) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19396), MySql.Data.MySqlClient.MySqlDbType.DateTime)
                 parameters(1) = New MySql.Data.MySqlClient.MySqlParameter(Localization3.ResourceLookup.GetString(19410), MySql.Data.MySqlClient.MySqlDbType.DateTime)
