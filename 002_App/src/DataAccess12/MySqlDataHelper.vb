@@ -35,22 +35,25 @@ Friend Class MySqlDataHelper
         ' With no rows, rows is returned exactly as the caller passed it and the result is False.
         ' Callers should not read rows after a False result.
         If hasRow Then
-            hasRow = reader.Read
-            Do While hasRow
-                rowIndex += 1
-                ' The array grows by one slot per row, so on return its length is exactly the row
-                ' count. For example, three rows leave an upper bound of 2. Earlier contents past
-                ' the new bound are discarded, not appended to.
-                ReDim Preserve rows(CInt(rowIndex))
-                ' CStr on a DBNull value throws, so the first column must not be NULL for any row
-                ' in the range.
-                rows(CInt(rowIndex)) = CStr(reader.GetValue(0))
+            Try
                 hasRow = reader.Read
-            Loop
-            ' The reader is closed on both paths because a Connector/NET connection allows only
-            ' one open reader at a time. A later command on the same connection would fail while
-            ' this one is still open.
-            reader.Close()
+                Do While hasRow
+                    rowIndex += 1
+                    ' The array grows by one slot per row, so on return its length is exactly the row
+                    ' count. For example, three rows leave an upper bound of 2. Earlier contents past
+                    ' the new bound are discarded, not appended to.
+                    ReDim Preserve rows(CInt(rowIndex))
+                    ' CStr on a DBNull value throws, so the first column must not be NULL for any row
+                    ' in the range.
+                    rows(CInt(rowIndex)) = CStr(reader.GetValue(0))
+                    hasRow = reader.Read
+                Loop
+            Finally
+                ' The reader is closed on both paths because a Connector/NET connection allows only
+                ' one open reader at a time. A later command on the same connection would fail while
+                ' this one is still open.
+                reader.Close()
+            End Try
             result = True
         Else
             reader.Close()
@@ -457,6 +460,11 @@ Friend Class MySqlDataHelper
                 result = CDate(Format(Now, Localization3.ResourceLookup.GetString(16046)))
             End If
         Catch ex As Exception
+            Try
+                If reader IsNot Nothing Then reader.Close()
+            Catch ex1 As Exception
+
+            End Try
             result = CDate(Format(Now, Localization3.ResourceLookup.GetString(16046)))
         End Try
         Return result
