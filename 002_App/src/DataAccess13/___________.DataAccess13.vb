@@ -28,6 +28,7 @@ Friend Class DatabaseHelper
         loadSQL = GetResourceString(65172) & Format(DirectCast(startPicker, DateTimePicker).Value, GetResourceString(16046)) & GetResourceString(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetResourceString(16046)) & GetResourceString(65280)
         myCommand = New MySqlCommand(loadSQL, myConne)
         myDataReader = myCommand.ExecuteReader()
+        Try
         ' The index starts at -1 so the first row lands at index 0. ReDim Preserve then grows the
         ' array by one per row and keeps the earlier values.
         arrayLong = -1
@@ -43,6 +44,9 @@ Friend Class DatabaseHelper
             myDataReader.Close()
             bLoad = False
         End If
+        Finally
+            myDataReader.Close()
+        End Try
         Return bLoad
     End Function
 
@@ -62,6 +66,7 @@ Friend Class DatabaseHelper
         loadSQL = GetResourceString(31706) & MySqlHelper.EscapeString(DirectCast(condition, String) & "") & GetResourceString(16574) & Format(DirectCast(startPicker, DateTimePicker).Value, GetResourceString(16046)) & GetResourceString(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetResourceString(16046)) & GetResourceString(65280)
         myCommand = New MySqlCommand(loadSQL, myConne)
         myDataReader = myCommand.ExecuteReader()
+        Try
         arrayLong = -1
         If myDataReader.HasRows = True Then
             Do While myDataReader.Read()
@@ -75,6 +80,9 @@ Friend Class DatabaseHelper
             myDataReader.Close()
             bLoad = False
         End If
+        Finally
+            myDataReader.Close()
+        End Try
         Return bLoad
     End Function
 
