@@ -7,7 +7,7 @@ Class TableLoader
         Dim sqlx As String
         Dim tableName As String
         conn = Application2.AppState.ddt.GetFirstValue()
-        sqlx = Localization3.ResourceLookup.GetString(66754) & CStr(s) & Localization3.ResourceLookup.GetString(4328)
+        sqlx = Localization3.ResourceLookup.GetString(66754) & MySqlHelper.EscapeString(CStr(s)) & Localization3.ResourceLookup.GetString(4328)
         tableName = Localization3.ResourceLookup.GetString(14102)
         Return FillTable(sqlx, tableName, conn)
     End Function
