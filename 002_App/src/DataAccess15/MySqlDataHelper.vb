@@ -95,7 +95,7 @@ Namespace DataAccess15
         Public Shared Function SaveRecord(record As Object) As Boolean
             Dim cmd As MySqlCommand
             Dim ss As MySqlParameter()
-            Dim sql As String = "Update 用户参数 set 客户快递=?,客户工号=?　where 读单编号=?"
+            Dim sql As String = "Update 用户参数 set 客户工号=?,客户快递=? where 读单编号=?"
             ss = {New MySqlParameter("客户工号", MySqlDbType.DateTime), New MySqlParameter("客户快递", MySqlDbType.VarChar), New MySqlParameter("读单编号", MySqlDbType.VarChar)}
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             cmd = New MySqlCommand(sql, conn)
