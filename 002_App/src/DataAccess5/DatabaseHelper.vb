@@ -37,7 +37,7 @@ Namespace DataAccess5
             Dim myConn As MySqlConnection, strSQL As String, myCmd As MySqlCommand, myReader As MySqlDataReader
             Dim n As Long, bHasRows As Boolean
             myConn = Application2.AppState.ddt.GetFirstValue()
-            strSQL = GetResourceString(41772) & CStr(condition) & GetResourceString(37556)
+            strSQL = GetResourceString(41772) & MySqlHelper.EscapeString(CStr(condition)) & GetResourceString(37556)
             myCmd = New MySqlCommand(strSQL, myConn)
             myReader = myCmd.ExecuteReader
             n = -1
@@ -60,7 +60,7 @@ Namespace DataAccess5
         Public Shared Function GetDataTable(condition As Object) As DataTable
             Dim myConn As MySqlConnection, strSQL As String, tableName As String
             myConn = Application2.AppState.ddt.GetFirstValue()
-            strSQL = GetResourceString(41880) & CStr(condition) & GetResourceString(4328)
+            strSQL = GetResourceString(41880) & MySqlHelper.EscapeString(CStr(condition)) & GetResourceString(4328)
             tableName = GetResourceString(14102)
             Return FillDataTable(strSQL, tableName, myConn)
         End Function
@@ -68,7 +68,7 @@ Namespace DataAccess5
         Public Shared Function LoadDataTable(condition As Object) As DataTable
             Dim myConn As MySqlConnection, strSQL As String, tableName As String
             myConn = Application2.AppState.ddt.GetFirstValue()
-            strSQL = GetResourceString(42030) & CStr(condition) & GetResourceString(37556)
+            strSQL = GetResourceString(42030) & MySqlHelper.EscapeString(CStr(condition)) & GetResourceString(37556)
             tableName = GetResourceString(14102)
             Return FillDataTable(strSQL, tableName, myConn)
         End Function
@@ -113,7 +113,7 @@ Namespace DataAccess5
             Dim myConn As MySqlConnection, strSQL As String, myCmd As MySqlCommand, myReader As MySqlDataReader
             Dim bHasRows As Boolean
             myConn = Application2.AppState.ddt.GetFirstValue()
-            strSQL = GetResourceString(42256) & CStr(key) & GetResourceString(4328)
+            strSQL = GetResourceString(42256) & MySqlHelper.EscapeString(CStr(key)) & GetResourceString(4328)
             myCmd = New MySqlCommand(strSQL, myConn)
             myReader = myCmd.ExecuteReader
             bHasRows = myReader.Read
@@ -129,7 +129,7 @@ Namespace DataAccess5
             Dim myConn As MySqlConnection, strSQL As String, myCmd As MySqlCommand, myReader As MySqlDataReader
             Dim bHasRows As Boolean
             myConn = Application2.AppState.ddt.GetFirstValue()
-            strSQL = GetResourceString(42328) & CStr(keyValue) & GetResourceString(20810) & CStr(textValue) & GetResourceString(4328)
+            strSQL = GetResourceString(42328) & MySqlHelper.EscapeString(CStr(keyValue)) & GetResourceString(20810) & MySqlHelper.EscapeString(CStr(textValue)) & GetResourceString(4328)
             myCmd = New MySqlCommand(strSQL, myConn)
             myReader = myCmd.ExecuteReader
             bHasRows = myReader.Read
@@ -148,7 +148,7 @@ Namespace DataAccess5
             Dim bHasRows As Boolean
             record = New Controls.InitState
             myConn = Application2.AppState.ddt.GetFirstValue()
-            strSQL = GetResourceString(42406) & CStr(key) & GetResourceString(4328)
+            strSQL = GetResourceString(42406) & MySqlHelper.EscapeString(CStr(key)) & GetResourceString(4328)
             myCmd = New MySqlCommand(strSQL, myConn)
             myReader = myCmd.ExecuteReader
             bHasRows = myReader.Read
@@ -243,7 +243,7 @@ Namespace DataAccess5
             Dim myCmd As MySqlCommand, myConn As MySqlConnection, strSQL As String
             Dim item As Controls.InitState
             item = CType(recordObject, Controls.InitState)
-            strSQL = GetResourceString(43096) & CStr(item.Label) & GetResourceString(20810) & CStr(item.Title) & GetResourceString(4328)
+            strSQL = GetResourceString(43096) & MySqlHelper.EscapeString(CStr(item.Label)) & GetResourceString(20810) & MySqlHelper.EscapeString(CStr(item.Title)) & GetResourceString(4328)
             Dim myParameters() As MySqlParameter = {
                 New MySqlParameter(GetResourceString(40068), MySqlDbType.VarString),
                 New MySqlParameter(GetResourceString(38288), MySqlDbType.VarString),
@@ -291,7 +291,7 @@ Namespace DataAccess5
 #Region "执行方法"
         Public Shared Function RunStoredQuery(firstValue As Object, secondValue As Object) As Boolean
             Dim myCmd As MySqlCommand, myConn As MySqlConnection, strSQL As String
-            strSQL = GetResourceString(43396) & CStr(firstValue) & GetResourceString(20810) & CStr(secondValue) & GetResourceString(4328)
+            strSQL = GetResourceString(43396) & MySqlHelper.EscapeString(CStr(firstValue)) & GetResourceString(20810) & MySqlHelper.EscapeString(CStr(secondValue)) & GetResourceString(4328)
             myConn = Application2.AppState.ddt.GetFirstValue()
             myCmd = New MySqlCommand(strSQL, myConn)
             If myCmd.ExecuteNonQuery() > 0 Then
@@ -303,7 +303,7 @@ Namespace DataAccess5
 
         Public Shared Function RunCommand(value As Object) As Boolean
             Dim myCmd As MySqlCommand, myConn As MySqlConnection, strSQL As String
-            strSQL = GetResourceString(43396) & CStr(value) & GetResourceString(4328)
+            strSQL = GetResourceString(43396) & MySqlHelper.EscapeString(CStr(value)) & GetResourceString(4328)
             myConn = Application2.AppState.ddt.GetFirstValue()
             myCmd = New MySqlCommand(strSQL, myConn)
             If myCmd.ExecuteNonQuery() > 0 Then
