@@ -1,4 +1,5 @@
 Imports MySql.Data.MySqlClient
+Imports System.Globalization
 Imports Localization3
 Imports Telemetry
 
@@ -163,7 +164,7 @@ Class DatabaseGateway
 
         ' The two Doubles are written into the SQL as text, while key and note are escaped because
         ' they sit inside string literals.
-        sql = ResourceLookup.GetString(43902) & MySqlHelper.EscapeString(Convert.ToString(key)) & ResourceLookup.GetString(43974) & value1 & ResourceLookup.GetString(44000) & value2 & ResourceLookup.GetString(44024) & MySqlHelper.EscapeString(Convert.ToString(note)) & ResourceLookup.GetString(4328)
+        sql = ResourceLookup.GetString(43902) & MySqlHelper.EscapeString(Convert.ToString(key)) & ResourceLookup.GetString(43974) & value1.ToString(CultureInfo.InvariantCulture) & ResourceLookup.GetString(44000) & value2.ToString(CultureInfo.InvariantCulture) & ResourceLookup.GetString(44024) & MySqlHelper.EscapeString(Convert.ToString(note)) & ResourceLookup.GetString(4328)
         mycmd = New MySqlCommand(sql, con)
         myrader = mycmd.ExecuteReader
         If myrader.Read Then
@@ -189,6 +190,7 @@ Class DatabaseGateway
         sql = ResourceLookup.GetString(44050) & id
         mycmd = New MySqlCommand(sql, con)
         myrader = mycmd.ExecuteReader
+        Try
         If myrader.Read Then
             record.Ticks = CLng(myrader.GetValue(0))
             record.Label = CStr(myrader.GetValue(1))
@@ -203,6 +205,9 @@ Class DatabaseGateway
             myrader.Close()
             LoadRecord = record
         End If
+        Finally
+            myrader.Close()
+        End Try
     End Function
     Public Shared Function UpdateRecord(record As Object) As Boolean
         Dim mycmd As MySqlCommand
@@ -246,7 +251,7 @@ Class DatabaseGateway
         Dim con As MySqlConnection
         Dim sql As String
 
-        sql = ResourceLookup.GetString(44414) & MySqlHelper.EscapeString(Convert.ToString(CType(record, SampleState).Label)) & ResourceLookup.GetString(43974) & CType(record, SampleState).Ratio & ResourceLookup.GetString(44000) & CType(record, SampleState).Offset & ResourceLookup.GetString(44024) & MySqlHelper.EscapeString(Convert.ToString(CType(record, SampleState).Title)) & ResourceLookup.GetString(4328)
+        sql = ResourceLookup.GetString(44414) & MySqlHelper.EscapeString(Convert.ToString(CType(record, SampleState).Label)) & ResourceLookup.GetString(43974) & CType(record, SampleState).Ratio.ToString(CultureInfo.InvariantCulture) & ResourceLookup.GetString(44000) & CType(record, SampleState).Offset.ToString(CultureInfo.InvariantCulture) & ResourceLookup.GetString(44024) & MySqlHelper.EscapeString(Convert.ToString(CType(record, SampleState).Title)) & ResourceLookup.GetString(4328)
         Dim parameters As MySqlParameter() = {
             New MySqlParameter(ResourceLookup.GetString(38274), MySqlDbType.VarChar),
             New MySqlParameter(ResourceLookup.GetString(44358), MySqlDbType.Decimal),
@@ -326,7 +331,7 @@ Class DatabaseGateway
         Dim con As MySqlConnection
         Dim sql As String
 
-        sql = ResourceLookup.GetString(44862) & MySqlHelper.EscapeString(Convert.ToString(key)) & ResourceLookup.GetString(43974) & value1 & ResourceLookup.GetString(44000) & value2 & ResourceLookup.GetString(44024) & MySqlHelper.EscapeString(Convert.ToString(note)) & ResourceLookup.GetString(4328)
+        sql = ResourceLookup.GetString(44862) & MySqlHelper.EscapeString(Convert.ToString(key)) & ResourceLookup.GetString(43974) & value1.ToString(CultureInfo.InvariantCulture) & ResourceLookup.GetString(44000) & value2.ToString(CultureInfo.InvariantCulture) & ResourceLookup.GetString(44024) & MySqlHelper.EscapeString(Convert.ToString(note)) & ResourceLookup.GetString(4328)
         con = Application2.AppState.ddt.GetFirstValue()
         mycmd = New MySqlCommand(sql, con)
         If mycmd.ExecuteNonQuery > 0 Then
