@@ -29,6 +29,7 @@ Friend Class DataAccessHelper
         查询字符串 = ResourceLookup.GetString(51442)
         查询 = New MySqlCommand(查询字符串, 数据库连接器)
         数据表读取器 = 查询.ExecuteReader()
+        Try
         ' Starting at -1 makes the first row land at index 0.
         i = -1
         ' With no rows, the caller's array keeps whatever it held before and the result is False.
@@ -46,6 +47,9 @@ Friend Class DataAccessHelper
             数据表读取器.Close()
             返回结果 = False
         End If
+        Finally
+            数据表读取器.Close()
+        End Try
         Return 返回结果
     End Function
 
