@@ -89,6 +89,7 @@ Namespace DataExport2
             Next
 
             ' 写数据
+            Try
             For i As Integer = 0 To CType(e, DataTable).Rows.Count - 1
                 ' Data rows start at sheet row 1 because row 0 holds the headers; an .xls sheet
                 ' holds at most 65536 rows, so at most 65535 table rows fit.
@@ -99,6 +100,10 @@ Namespace DataExport2
                     row.CreateCell(j).SetCellValue(CType(e, DataTable).Rows(i)(j).ToString())
                 Next
             Next
+            Catch ex As Exception
+                workbook = Nothing
+                Return False
+            End Try
 
             ms = New MemoryStream()
             workbook.Write(ms)
@@ -234,7 +239,10 @@ Namespace DataExport2
             Try
                 ' The message passed here is an expression, so whatever ReadExcelToTable writes
                 ' back into it is discarded.
-                CType(e, DataGridView).DataSource = ReadExcelToTable(o, loaded, CStr(ResourceLookup.GetString(3540)))
+                Dim table As DataTable = ReadExcelToTable(o, loaded, CStr(ResourceLookup.GetString(3540)))
+                If loaded Then
+                    CType(e, DataGridView).DataSource = table
+                End If
                 result = loaded
             Catch ex As Exception
                 ' ReadExcelToTable catches its own read errors, so this runs only when the call or
