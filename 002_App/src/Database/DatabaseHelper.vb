@@ -17,7 +17,7 @@ Namespace Database
             parts(4) = CStr(ResourceLookup.GetString(4328))
             Dim sql As String = String.Concat(parts)
             Dim command As New MySqlCommand(sql, conn)
-            Dim reader As MySqlDataReader = command.ExecuteReader()
+            Using reader As MySqlDataReader = command.ExecuteReader()
             Dim count As Long = -1
             If reader.HasRows Then
                 While reader.Read()
@@ -31,13 +31,14 @@ Namespace Database
                 reader.Close()
                 Return False
             End If
+            End Using
         End Function
 
         Public Shared Function FetchRecordValues(ByVal key As Object, ByRef values As String(), ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
             Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim parts As String() = New String(6) {}
             parts(0) = CStr(ResourceLookup.GetString(28752))
-            parts(1) = DirectCast(key, String)
+            parts(1) = MySqlHelper.EscapeString(DirectCast(key, String))
             parts(2) = CStr(ResourceLookup.GetString(28854))
             parts(3) = Format(CType(startPicker, DateTimePicker).Value, CStr(ResourceLookup.GetString(16046)))
             parts(4) = CStr(ResourceLookup.GetString(16446))
@@ -45,7 +46,7 @@ Namespace Database
             parts(6) = CStr(ResourceLookup.GetString(4328))
             Dim sql As String = String.Concat(parts)
             Dim command As New MySqlCommand(sql, conn)
-            Dim reader As MySqlDataReader = command.ExecuteReader()
+            Using reader As MySqlDataReader = command.ExecuteReader()
             Dim count As Long = -1
             If reader.HasRows Then
                 While reader.Read()
@@ -59,13 +60,14 @@ Namespace Database
                 reader.Close()
                 Return False
             End If
+            End Using
         End Function
 
         Public Shared Function ReadStringRows(ByRef values As String()) As Boolean
             Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim sql As String = CStr(ResourceLookup.GetString(28904))
             Dim command As New MySqlCommand(sql, conn)
-            Dim reader As MySqlDataReader = command.ExecuteReader()
+            Using reader As MySqlDataReader = command.ExecuteReader()
             Dim count As Long = -1
             If reader.HasRows Then
                 While reader.Read()
@@ -79,11 +81,12 @@ Namespace Database
                 reader.Close()
                 Return False
             End If
+            End Using
         End Function
 
         Public Shared Function QueryTable(ByVal key As Object) As DataTable
             Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
-            Dim sql As String = CStr(ResourceLookup.GetString(28968)) & DirectCast(key, String) & CStr(ResourceLookup.GetString(4328))
+            Dim sql As String = CStr(ResourceLookup.GetString(28968)) & MySqlHelper.EscapeString(DirectCast(key, String)) & CStr(ResourceLookup.GetString(4328))
             Dim name As String = CStr(ResourceLookup.GetString(14102))
             Dim dt As DataTable = FillDataTable(sql, name, conn)
             Return dt
@@ -113,7 +116,7 @@ Namespace Database
 
         Public Shared Function QueryTableByKey(ByVal key As Object) As DataTable
             Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
-            Dim sql As String = CStr(ResourceLookup.GetString(29876)) & DirectCast(key, String) & CStr(ResourceLookup.GetString(29562))
+            Dim sql As String = CStr(ResourceLookup.GetString(29876)) & MySqlHelper.EscapeString(DirectCast(key, String)) & CStr(ResourceLookup.GetString(29562))
             Dim name As String = CStr(ResourceLookup.GetString(14102))
             Dim dt As DataTable = FillDataTable(sql, name, conn)
             Return dt
@@ -123,7 +126,7 @@ Namespace Database
             Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim parts As String() = New String(6) {}
             parts(0) = CStr(ResourceLookup.GetString(29876))
-            parts(1) = DirectCast(key, String)
+            parts(1) = MySqlHelper.EscapeString(DirectCast(key, String))
             parts(2) = CStr(ResourceLookup.GetString(30138))
             parts(3) = Format(CType(startPicker, DateTimePicker).Value, CStr(ResourceLookup.GetString(16046)))
             parts(4) = CStr(ResourceLookup.GetString(16446))
@@ -139,7 +142,7 @@ Namespace Database
             Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
             Dim parts As String() = New String(6) {}
             parts(0) = CStr(ResourceLookup.GetString(30186))
-            parts(1) = DirectCast(key, String)
+            parts(1) = MySqlHelper.EscapeString(DirectCast(key, String))
             parts(2) = CStr(ResourceLookup.GetString(28854))
             parts(3) = Format(CType(startPicker, DateTimePicker).Value, CStr(ResourceLookup.GetString(16046)))
             parts(4) = CStr(ResourceLookup.GetString(16446))
@@ -181,7 +184,7 @@ Namespace Database
                 parts(2) = CStr(ResourceLookup.GetString(16446))
                 parts(3) = Format(CType(endPicker, DateTimePicker).Value, CStr(ResourceLookup.GetString(16046)))
                 parts(4) = CStr(ResourceLookup.GetString(18108))
-                parts(5) = DirectCast(key, String)
+                parts(5) = MySqlHelper.EscapeString(DirectCast(key, String))
                 parts(6) = CStr(ResourceLookup.GetString(4328))
                 Dim sql As String = String.Concat(parts)
                 Dim command As New MySqlCommand(sql, conn)
@@ -209,7 +212,7 @@ Namespace Database
             Dim result As New Vector3()
             Try
                 Dim conn As MySqlConnection = CType(AppState.ddt.GetFirstValue(), MySqlConnection)
-                Dim sql As String = CStr(ResourceLookup.GetString(30644)) & DirectCast(key, String) & CStr(ResourceLookup.GetString(4328))
+                Dim sql As String = CStr(ResourceLookup.GetString(30644)) & MySqlHelper.EscapeString(DirectCast(key, String)) & CStr(ResourceLookup.GetString(4328))
                 Dim command As New MySqlCommand(sql, conn)
                 reader = command.ExecuteReader()
                 If reader.Read() Then
