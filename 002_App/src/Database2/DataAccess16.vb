@@ -29,6 +29,7 @@ Namespace Database2
             sql = String.Concat(parts)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
+            Try
             index = -1
             If reader.HasRows Then
                 While reader.Read()
@@ -42,6 +43,9 @@ Namespace Database2
                 reader.Close()
                 result = False
             End If
+            Finally
+                reader.Close()
+            End Try
             Return result
         End Function
 
@@ -277,6 +281,7 @@ Namespace Database2
             sql = CStr(GetResourceString(33302)) & CStr(key) & CStr(GetResourceString(4328))
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
+            Try
             If reader.Read() Then
                 record.Ticks = CLng(reader.GetValue(0))
                 record.Label = CStr(reader.GetValue(1))
@@ -302,6 +307,9 @@ Namespace Database2
                 reader.Close()
                 result = record
             End If
+            Finally
+                reader.Close()
+            End Try
             Return result
         End Function
 
