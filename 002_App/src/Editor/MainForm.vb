@@ -26,15 +26,15 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub btnCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCut.Click
-        SendKeys.Send("{ins}")
+        SendKeys.Send("^x")
     End Sub
 
     Private Sub btnCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopy.Click
-        SendKeys.Send("{del}")
+        SendKeys.Send("^c")
     End Sub
 
     Private Sub btnPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPaste.Click
-        SendKeys.Send("{del}")
+        SendKeys.Send("^v")
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
@@ -53,15 +53,15 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub 复制ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 复制ToolStripMenuItem.Click
-        SendKeys.Send("{del}")
+        SendKeys.Send("^c")
     End Sub
 
     Private Sub 粘贴ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 粘贴ToolStripMenuItem.Click
-        SendKeys.Send("{del}")
+        SendKeys.Send("^v")
     End Sub
 
     Private Sub 剪贴ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 剪贴ToolStripMenuItem.Click
-        SendKeys.Send("{ins}")
+        SendKeys.Send("^x")
     End Sub
 
     Private Sub 删除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除ToolStripMenuItem.Click
@@ -82,6 +82,7 @@ Partial Friend Class MainForm
         ' Replacing Rtf resets the caret, so the saved position is restored below; the selection
         ' length is not kept.
         RichTextBox1.Rtf = box.Rtf
+        box.Dispose()
         RichTextBox1.SelectionStart = CInt(selStart)
     End Sub
 
@@ -107,7 +108,7 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub btnSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAll.Click
-        SendKeys.Send("+A")
+        SendKeys.Send("^a")
     End Sub
 
     ''' <summary>
@@ -128,7 +129,7 @@ Partial Friend Class MainForm
             Try
                 tf = File.Exists(uc)
                 If tf Then
-                    a = New FileStream(uc, FileMode.Open)
+                    a = New FileStream(uc, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                     ' Uses the system ANSI code page unless the file begins with a byte order
                     ' mark, which StreamReader detects.
                     b = New StreamReader(a, Encoding.Default)
