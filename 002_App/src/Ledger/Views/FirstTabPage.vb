@@ -228,6 +228,12 @@ Partial Friend Class FirstTabPage
                 ImportCheckedNodes()
             End If
         Catch ex As Exception
+            _currentRecord = New WorkflowState()
+            Label6.Text = ""
+            Label7.Text = ""
+            ClearNodeChecks()
+            Dim loadTip As New DraggableForm(ex.Message, ResourceLookup.GetString(3332))
+            loadTip.ShowDialog()
         End Try
     End Sub
 
@@ -237,7 +243,7 @@ Partial Friend Class FirstTabPage
 
         ' Clearing first keeps checks from the previously selected account from carrying over.
         ClearNodeChecks()
-        codes = _currentRecord.Note.Split(","c)
+        codes = If(_currentRecord.Note, "").Split(","c)
 
         Try
             If codes.Length > 0 Then
