@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports MySql.Data.MySqlClient
 Imports App.State
 Imports Localization3
@@ -128,9 +129,9 @@ Friend Class MySqlDataHelper
         Dim sql As String
         Dim hasData As Boolean
         connection = Application2.AppState.ddt.GetFirstValue()
-        ' The two Double values are turned into text by Visual Basic conversion, which follows the
-        ' current culture; only the key goes through EscapeString.
-        sql = ResourceLookup.GetString(45292) & MySqlHelper.EscapeString(CStr(key)) & ResourceLookup.GetString(43974) & firstValue & ResourceLookup.GetString(44000) & secondValue
+        ' The two Double values are turned into text with the invariant culture; only the key
+        ' goes through EscapeString.
+        sql = ResourceLookup.GetString(45292) & MySqlHelper.EscapeString(CStr(key)) & ResourceLookup.GetString(43974) & firstValue.ToString(CultureInfo.InvariantCulture) & ResourceLookup.GetString(44000) & secondValue.ToString(CultureInfo.InvariantCulture)
         command = New MySqlCommand(sql, connection)
         reader = command.ExecuteReader()
         ' A single Read is enough: True when at least one row matches the key and both weights.
@@ -176,7 +177,7 @@ Friend Class MySqlDataHelper
         Dim hasData As Boolean
         record = New SessionState
         connection = Application2.AppState.ddt.GetFirstValue()
-        sql = ResourceLookup.GetString(21484) & MySqlHelper.EscapeString(CStr(key)) & ResourceLookup.GetString(43974) & firstValue & ResourceLookup.GetString(44000) & secondValue
+        sql = ResourceLookup.GetString(21484) & MySqlHelper.EscapeString(CStr(key)) & ResourceLookup.GetString(43974) & firstValue.ToString(CultureInfo.InvariantCulture) & ResourceLookup.GetString(44000) & secondValue.ToString(CultureInfo.InvariantCulture)
         command = New MySqlCommand(sql, connection)
         reader = command.ExecuteReader()
         hasData = reader.Read()
@@ -236,7 +237,7 @@ Friend Class MySqlDataHelper
         Dim sql As String
         ' The row is chosen by the record's current Label, Ratio and Scale written into the
         ' statement text. The same three values are also sent as parameters.
-        sql = ResourceLookup.GetString(45612) & MySqlHelper.EscapeString(CStr(CType(record, SessionState).Label)) & ResourceLookup.GetString(43974) & CType(record, SessionState).Ratio & ResourceLookup.GetString(44000) & CType(record, SessionState).Scale
+        sql = ResourceLookup.GetString(45612) & MySqlHelper.EscapeString(CStr(CType(record, SessionState).Label)) & ResourceLookup.GetString(43974) & CType(record, SessionState).Ratio.ToString(CultureInfo.InvariantCulture) & ResourceLookup.GetString(44000) & CType(record, SessionState).Scale.ToString(CultureInfo.InvariantCulture)
         parameters = New MySqlParameter() {
             New MySqlParameter(ResourceLookup.GetString(38274), MySqlDbType.VarChar),
             New MySqlParameter(ResourceLookup.GetString(44358), MySqlDbType.Decimal),
@@ -293,7 +294,7 @@ Friend Class MySqlDataHelper
         Dim command As MySqlCommand
         Dim connection As MySqlConnection
         Dim sql As String
-        sql = ResourceLookup.GetString(45970) & MySqlHelper.EscapeString(CStr(key)) & ResourceLookup.GetString(43974) & firstValue & ResourceLookup.GetString(44000) & secondValue
+        sql = ResourceLookup.GetString(45970) & MySqlHelper.EscapeString(CStr(key)) & ResourceLookup.GetString(43974) & firstValue.ToString(CultureInfo.InvariantCulture) & ResourceLookup.GetString(44000) & secondValue.ToString(CultureInfo.InvariantCulture)
         connection = Application2.AppState.ddt.GetFirstValue()
         command = New MySqlCommand(sql, connection)
         ' True means the statement affected at least one row, not that a row was read.
