@@ -209,8 +209,9 @@ Namespace PanelShell
         ''' until the dialog closes.
         ''' </summary>
         Private Sub PngButtonLable7_StateChanged(sender As Object, e As EventArgs) Handles PngButtonLable7.StateChanged
-            Dim dialog As Editor.MainForm = New Editor.MainForm()
-            dialog.ShowDialog()
+            Using dialog As Editor.MainForm = New Editor.MainForm()
+                dialog.ShowDialog()
+            End Using
         End Sub
 
         ''' <summary>
