@@ -62,6 +62,9 @@ Partial Class QueryGridForm
         ' This runs whether the load finished or threw, so the overlay is always hidden
         ' afterwards.
         Me.MyProgress1.Visible = False
+        If e.Error IsNot Nothing AndAlso Not Me.IsDisposed Then
+            MessageBox.Show(Me, e.Error.Message)
+        End If
     End Sub
     Private Sub addInfo(ByVal dt As DataTable, ByVal e As System.EventArgs)
         DataGridView1.DataSource = dt
