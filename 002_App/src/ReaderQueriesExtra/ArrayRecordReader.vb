@@ -10,6 +10,7 @@ Friend Class ArrayRecordReader
         SQL = ResourceLookup.GetString(21634) & Format(DirectCast(BeginPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(16446) & Format(DirectCast(EndPicker, DateTimePicker).Value, ResourceLookup.GetString(16046)) & ResourceLookup.GetString(16464)
         Dim cmd As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(SQL, MySqlConn)
         Dim myReader As MySql.Data.MySqlClient.MySqlDataReader = cmd.ExecuteReader
+        Try
         Dim Index As Long = -1
         ReDim MuArray(0)
         If myReader.HasRows Then
@@ -24,6 +25,9 @@ Friend Class ArrayRecordReader
             myReader.Close()
             Return False
         End If
+        Finally
+            myReader.Close()
+        End Try
     End Function
 
     Public Shared Function LoadRecord(AddCode As Object, BeginPicker As Object, EndPicker As Object) As SampleStats
