@@ -40,11 +40,15 @@ Partial Class FirstRunForm
         Try
             ' If either image fails to load, its field stays Nothing. RotateImages then throws on
             ' every tick and its empty Catch swallows that, so startup goes on without the logo.
-            outerImage = New Bitmap(Image.FromFile(Application.StartupPath & ResourceLookup.GetString(12792)))
+            Using sourceImage As Image = Image.FromFile(Application.StartupPath & ResourceLookup.GetString(12792))
+                outerImage = New Bitmap(sourceImage)
+            End Using
         Catch ex As Exception
         End Try
         Try
-            innerImage = New Bitmap(Image.FromFile(Application.StartupPath & ResourceLookup.GetString(12830)))
+            Using sourceImage As Image = Image.FromFile(Application.StartupPath & ResourceLookup.GetString(12830))
+                innerImage = New Bitmap(sourceImage)
+            End Using
         Catch ex As Exception
         End Try
         ' This Graphics lives as long as the form, so its transform adds up from one call to the
@@ -242,16 +246,20 @@ Partial Class FirstRunForm
         If rootKey Is Nothing Then
             rootKey = subKey.CreateSubKey(ResourceLookup.GetString(13252))
         End If
+        subKey.Close()
         subKey = rootKey.OpenSubKey(ResourceLookup.GetString(13266), True)
         If subKey Is Nothing Then
             subKey = rootKey.CreateSubKey(ResourceLookup.GetString(13266))
         End If
+        rootKey.Close()
         rootKey = subKey.OpenSubKey(ResourceLookup.GetString(13278), True)
         If rootKey Is Nothing Then
             rootKey = subKey.CreateSubKey(ResourceLookup.GetString(13278))
         End If
+        subKey.Close()
         command = Application.StartupPath & ResourceLookup.GetString(13296)
         rootKey.SetValue("", command, RegistryValueKind.String)
+        rootKey.Close()
         rootKey = My.Computer.Registry.ClassesRoot
         subKey = rootKey.OpenSubKey(ResourceLookup.GetString(13328), True)
         If subKey Is Nothing Then
@@ -259,6 +267,7 @@ Partial Class FirstRunForm
         End If
         ' Points the key 13328 at the class key 13226 built above.
         subKey.SetValue("", ResourceLookup.GetString(13226), RegistryValueKind.String)
+        subKey.Close()
     End Sub
 
 End Class
