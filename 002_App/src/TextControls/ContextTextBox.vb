@@ -128,7 +128,7 @@ Partial Friend Class ContextTextBox
         ' therefore be set before that, or the hint appears only after the first LostFocus.
         If _showHint = True Then
 
-            If Len(_hintText) > 0 Then
+            If Len(_hintText) > 0 And (Len(Me.Text) = 0 Or (_hasText = False And Me.Text = _hintText)) Then
 
                 Me.Text = _hintText
                 Me.ForeColor = Color.Silver
@@ -139,6 +139,7 @@ Partial Friend Class ContextTextBox
 
                 Me.Text = Me.Text
                 Me.ForeColor = Color.Black
+                _hasText = Len(Me.Text) > 0
 
             End If
 
