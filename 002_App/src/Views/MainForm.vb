@@ -136,7 +136,16 @@ Partial Class 登录
         Next
         codeStream = New MemoryStream()
         codeImage.Save(codeStream, ImageFormat.Jpeg)
+        codeStream.Dispose()
+        g.Dispose()
+        codeFont.Dispose()
+        blackBrush.Dispose()
+        redBrush.Dispose()
+        Dim oldImage As Image = Me.pictureBox2.Image
         Me.pictureBox2.Image = codeImage
+        If oldImage IsNot Nothing Then
+            oldImage.Dispose()
+        End If
     End Sub
 
     Private Sub pictureBox2_Click(sender As Object, e As EventArgs) Handles pictureBox2.Click
@@ -293,6 +302,7 @@ Partial Class 登录
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
