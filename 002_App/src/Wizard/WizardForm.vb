@@ -109,8 +109,9 @@ Namespace Wizard
         Private Sub PngButtonLable2_StateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PngButtonLable2.StateChanged
             ' Unlike the other tiles, each activation creates a new entry dialog and blocks until
             ' it closes.
-            Dim oFm As New EntryForm()
-            oFm.ShowDialog()
+            Using oFm As New EntryForm()
+                oFm.ShowDialog()
+            End Using
         End Sub
 
         Private Sub PngButtonLable3_StateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PngButtonLable3.StateChanged
