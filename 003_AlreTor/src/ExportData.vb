@@ -21,7 +21,7 @@ Public Class ExportData
         datalist.data(i + 1).xian = xian
     End Sub
     Public Function OutData(ByVal savepath As String) As Boolean
-        Dim tempf As IO.FileStream
+        Dim tempf As IO.FileStream = Nothing
         Dim y() As Byte
         ' Any failure in serializing or writing returns False instead of throwing.
         Try
@@ -31,6 +31,12 @@ Public Class ExportData
             tempf.Close()
             Return True
         Catch ex As Exception
+            If tempf IsNot Nothing Then
+                Try
+                    tempf.Close()
+                Catch
+                End Try
+            End If
             Return False
         End Try
     End Function
