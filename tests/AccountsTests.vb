@@ -29,6 +29,14 @@ Public Class AccountsTests
         Using connection = TestDatabase.Open()
             Dim failure = Assert.Throws(Of MySqlException)(Function() DataAccess8.DataAccessHelper.LoadRecord("clerk"))
             Assert.Contains("51886clerk4328", failure.Message)
+            Using page As New Ledger.Views.FirstTabPage()
+                page.Show()
+                page.ListView1.Items.Add("clerk").Selected = True
+                page.Label6.Text = "previous"
+                Dim click = GetType(Ledger.Views.FirstTabPage).GetMethod("ListView1_MouseClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Assert.Contains("51886clerk4328", MessageOf(Sub() click.Invoke(page, {page.ListView1, Nothing})))
+                Assert.Equal("", page.Label6.Text)
+            End Using
         End Using
     End Sub
 

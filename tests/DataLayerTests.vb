@@ -18,6 +18,8 @@ Public Class DataLayerTests
             Dim loader As New Configuration.SettingsLoader()
             Assert.True(loader.TryLoad())
             Assert.False(loader.IsReady())
+            IniFile.WriteValue(path, section, ResourceLookup.GetString(3912), Application2.AppState.der("te{st", key))
+            Assert.True(New Configuration.SettingsLoader().TryLoad())
         Finally
             IO.File.Delete(path)
         End Try
@@ -39,6 +41,16 @@ Public Class DataLayerTests
             TestDatabase.Execute(connection, "INSERT INTO 提货预录 VALUES ('A1')")
             Assert.True(DataAccess15.MySqlDataHelper.ExistsInDatabase("A1"))
             Assert.False(DataAccess15.MySqlDataHelper.ExistsInDatabase("A1"))
+
+            TestDatabase.Execute(connection, "DROP TABLE IF EXISTS 用户参数")
+            TestDatabase.Execute(connection, "CREATE TABLE 用户参数 (客户快递 VARCHAR(20), 客户工号 DATETIME, 读单编号 VARCHAR(20))")
+            TestDatabase.Execute(connection, "INSERT INTO 用户参数 (读单编号) VALUES ('A1')")
+            Dim tracker = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Timing.TimestampTracker)), Timing.TimestampTracker)
+            tracker.EndTime = New DateTime(2026, 12, 17) : tracker.StatusText = "north" : tracker.FirstText = "A1"
+            Assert.True(DataAccess15.MySqlDataHelper.SaveRecord(tracker))
+            Using check As New MySqlCommand("SELECT 客户快递 FROM 用户参数", connection)
+                Assert.Equal("north", check.ExecuteScalar())
+            End Using
 
             ' The table name is quoted in MariaDB's own syntax: the update runs and changes no row.
             TestDatabase.Execute(connection, "DROP TABLE IF EXISTS kdrq")

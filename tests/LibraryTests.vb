@@ -20,6 +20,11 @@ Public Class LibraryTests
             Assert.NotEqual(keyword.ToArgb(), box.SelectionColor.ToArgb())
             box.Select(box.Text.IndexOf("note"), 4)
             Assert.Equal(comment.ToArgb(), box.SelectionColor.ToArgb())
+
+            box.Text = "y = remainder + 1"
+            syntax.HighLightRichEdit(box)
+            box.Select(box.Text.IndexOf("+"), 1)
+            Assert.NotEqual(comment.ToArgb(), box.SelectionColor.ToArgb())
         End Using
     End Sub
 
