@@ -76,12 +76,15 @@ Friend Class QueryGateway
         dr = cmd.ExecuteReader
         i = -1
         If dr.HasRows Then
-            While dr.Read
-                i = i + 1
-                ReDim Preserve arrinfo(i)
-                arrinfo(i) = dr.GetValue(0)
-            End While
-            dr.Close()
+            Try
+                While dr.Read
+                    i = i + 1
+                    ReDim Preserve arrinfo(i)
+                    arrinfo(i) = dr.GetValue(0)
+                End While
+            Finally
+                dr.Close()
+            End Try
             TryReadDateRangeB = True
         Else
             dr.Close()
@@ -107,12 +110,15 @@ Friend Class QueryGateway
         dr = cmd.ExecuteReader
         i = -1
         If dr.HasRows Then
-            While dr.Read
-                i = i + 1
-                ReDim Preserve arrinfo(i)
-                arrinfo(i) = dr.GetValue(0)
-            End While
-            dr.Close()
+            Try
+                While dr.Read
+                    i = i + 1
+                    ReDim Preserve arrinfo(i)
+                    arrinfo(i) = dr.GetValue(0)
+                End While
+            Finally
+                dr.Close()
+            End Try
             TryReadDateRangeC = True
         Else
             dr.Close()
@@ -140,12 +146,15 @@ Friend Class QueryGateway
         dr = cmd.ExecuteReader
         i = -1
         If dr.HasRows Then
-            While dr.Read
-                i = i + 1
-                ReDim Preserve arrinfo(i)
-                arrinfo(i) = dr.GetValue(0)
-            End While
-            dr.Close()
+            Try
+                While dr.Read
+                    i = i + 1
+                    ReDim Preserve arrinfo(i)
+                    arrinfo(i) = dr.GetValue(0)
+                End While
+            Finally
+                dr.Close()
+            End Try
             TryReadDateRangeD = True
         Else
             dr.Close()
@@ -173,12 +182,15 @@ Friend Class QueryGateway
         dr = cmd.ExecuteReader
         i = -1
         If dr.HasRows Then
-            While dr.Read
-                i = i + 1
-                ReDim Preserve arrinfo(i)
-                arrinfo(i) = dr.GetValue(0)
-            End While
-            dr.Close()
+            Try
+                While dr.Read
+                    i = i + 1
+                    ReDim Preserve arrinfo(i)
+                    arrinfo(i) = dr.GetValue(0)
+                End While
+            Finally
+                dr.Close()
+            End Try
             TryReadDateRangeE = True
         Else
             dr.Close()
