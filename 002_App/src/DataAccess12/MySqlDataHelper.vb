@@ -87,14 +87,17 @@ Friend Class MySqlDataHelper
         rowIndex = -1
         hasRow = reader.HasRows
         If hasRow Then
-            hasRow = reader.Read
-            Do While hasRow
-                rowIndex += 1
-                ReDim Preserve rows(CInt(rowIndex))
-                rows(CInt(rowIndex)) = CStr(reader.GetValue(0))
+            Try
                 hasRow = reader.Read
-            Loop
-            reader.Close()
+                Do While hasRow
+                    rowIndex += 1
+                    ReDim Preserve rows(CInt(rowIndex))
+                    rows(CInt(rowIndex)) = CStr(reader.GetValue(0))
+                    hasRow = reader.Read
+                Loop
+            Finally
+                reader.Close()
+            End Try
             result = True
         Else
             reader.Close()
@@ -124,14 +127,17 @@ Friend Class MySqlDataHelper
         rowIndex = -1
         hasRow = reader.HasRows
         If hasRow Then
-            hasRow = reader.Read
-            Do While hasRow
-                rowIndex += 1
-                ReDim Preserve rows(CInt(rowIndex))
-                rows(CInt(rowIndex)) = CStr(reader.GetValue(0))
+            Try
                 hasRow = reader.Read
-            Loop
-            reader.Close()
+                Do While hasRow
+                    rowIndex += 1
+                    ReDim Preserve rows(CInt(rowIndex))
+                    rows(CInt(rowIndex)) = CStr(reader.GetValue(0))
+                    hasRow = reader.Read
+                Loop
+            Finally
+                reader.Close()
+            End Try
             result = True
         Else
             reader.Close()
@@ -163,14 +169,17 @@ Friend Class MySqlDataHelper
         rowIndex = -1
         hasRow = reader.HasRows
         If hasRow Then
-            hasRow = reader.Read
-            Do While hasRow
-                rowIndex += 1
-                ReDim Preserve rows(CInt(rowIndex))
-                rows(CInt(rowIndex)) = CStr(reader.GetValue(0))
+            Try
                 hasRow = reader.Read
-            Loop
-            reader.Close()
+                Do While hasRow
+                    rowIndex += 1
+                    ReDim Preserve rows(CInt(rowIndex))
+                    rows(CInt(rowIndex)) = CStr(reader.GetValue(0))
+                    hasRow = reader.Read
+                Loop
+            Finally
+                reader.Close()
+            End Try
             result = True
         Else
             reader.Close()
@@ -202,14 +211,17 @@ Friend Class MySqlDataHelper
         rowIndex = -1
         hasRow = reader.HasRows
         If hasRow Then
-            hasRow = reader.Read
-            Do While hasRow
-                rowIndex += 1
-                ReDim Preserve rows(CInt(rowIndex))
-                rows(CInt(rowIndex)) = CStr(reader.GetValue(0))
+            Try
                 hasRow = reader.Read
-            Loop
-            reader.Close()
+                Do While hasRow
+                    rowIndex += 1
+                    ReDim Preserve rows(CInt(rowIndex))
+                    rows(CInt(rowIndex)) = CStr(reader.GetValue(0))
+                    hasRow = reader.Read
+                Loop
+            Finally
+                reader.Close()
+            End Try
             result = True
         Else
             reader.Close()
