@@ -28,12 +28,15 @@ Namespace DataAccess11
             index = -1
             hasRows = reader.HasRows
             If hasRows Then
-                Do While reader.Read
-                    index = index + 1
-                    ReDim Preserve rows(index)
-                    rows(index) = CStr(reader.GetValue(0))
-                Loop
-                reader.Close()
+                Try
+                    Do While reader.Read
+                        index = index + 1
+                        ReDim Preserve rows(index)
+                        rows(index) = CStr(reader.GetValue(0))
+                    Loop
+                Finally
+                    reader.Close()
+                End Try
                 result = True
             Else
                 reader.Close()
@@ -66,12 +69,15 @@ Namespace DataAccess11
             index = -1
             hasRows = reader.HasRows
             If hasRows Then
-                Do While reader.Read
-                    index = index + 1
-                    ReDim Preserve rows(index)
-                    rows(index) = CStr(reader.GetValue(0))
-                Loop
-                reader.Close()
+                Try
+                    Do While reader.Read
+                        index = index + 1
+                        ReDim Preserve rows(index)
+                        rows(index) = CStr(reader.GetValue(0))
+                    Loop
+                Finally
+                    reader.Close()
+                End Try
                 result = True
             Else
                 reader.Close()
@@ -102,12 +108,15 @@ Namespace DataAccess11
             index = -1
             hasRows = reader.HasRows
             If hasRows Then
-                Do While reader.Read
-                    index = index + 1
-                    ReDim Preserve rows(index)
-                    rows(index) = CStr(reader.GetValue(0))
-                Loop
-                reader.Close()
+                Try
+                    Do While reader.Read
+                        index = index + 1
+                        ReDim Preserve rows(index)
+                        rows(index) = CStr(reader.GetValue(0))
+                    Loop
+                Finally
+                    reader.Close()
+                End Try
                 result = True
             Else
                 reader.Close()
@@ -140,12 +149,15 @@ Namespace DataAccess11
             index = -1
             hasRows = reader.HasRows
             If hasRows Then
-                Do While reader.Read
-                    index = index + 1
-                    ReDim Preserve rows(index)
-                    rows(index) = CStr(reader.GetValue(0))
-                Loop
-                reader.Close()
+                Try
+                    Do While reader.Read
+                        index = index + 1
+                        ReDim Preserve rows(index)
+                        rows(index) = CStr(reader.GetValue(0))
+                    Loop
+                Finally
+                    reader.Close()
+                End Try
                 result = True
             Else
                 reader.Close()
@@ -178,12 +190,15 @@ Namespace DataAccess11
             index = -1
             hasRows = reader.HasRows
             If hasRows Then
-                Do While reader.Read
-                    index = index + 1
-                    ReDim Preserve rows(index)
-                    rows(index) = CStr(reader.GetValue(0))
-                Loop
-                reader.Close()
+                Try
+                    Do While reader.Read
+                        index = index + 1
+                        ReDim Preserve rows(index)
+                        rows(index) = CStr(reader.GetValue(0))
+                    Loop
+                Finally
+                    reader.Close()
+                End Try
                 result = True
             Else
                 reader.Close()
@@ -304,7 +319,7 @@ Namespace DataAccess11
             Dim conn As MySql.Data.MySqlClient.MySqlConnection
             Dim sql As String
             conn = Application2.AppState.ddt.GetFirstValue()
-            sql = Localization3.ResourceLookup.GetString(64292) & key & Localization3.ResourceLookup.GetString(4328)
+            sql = Localization3.ResourceLookup.GetString(64292) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(key)) & Localization3.ResourceLookup.GetString(4328)
             cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
             reader = cmd.ExecuteReader
             found = reader.Read
@@ -325,7 +340,7 @@ Namespace DataAccess11
             Dim record As New z.ChartDataRecord
             Try
                 conn = Application2.AppState.ddt.GetFirstValue()
-                sql = String.Concat(New String() {Localization3.ResourceLookup.GetString(64412), Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046)), Localization3.ResourceLookup.GetString(16446), Format(CType(endPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046)), Localization3.ResourceLookup.GetString(18108), key, Localization3.ResourceLookup.GetString(64554)})
+                sql = String.Concat(New String() {Localization3.ResourceLookup.GetString(64412), Format(CType(startPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046)), Localization3.ResourceLookup.GetString(16446), Format(CType(endPicker, DateTimePicker).Value, Localization3.ResourceLookup.GetString(16046)), Localization3.ResourceLookup.GetString(18108), MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(key)), Localization3.ResourceLookup.GetString(64554)})
                 cmd = New MySql.Data.MySqlClient.MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader
                 If reader.Read Then
@@ -375,7 +390,7 @@ Namespace DataAccess11
         End Function
 
         Public Shared Function QueryLatestDate(ByVal key) As DateTime
-            Dim reader As MySql.Data.MySqlClient.MySqlDataReader, cmd As MySql.Data.MySqlClient.MySqlCommand, conn As MySql.Data.MySqlClient.MySqlConnection
+            Dim reader As MySql.Data.MySqlClient.MySqlDataReader = Nothing, cmd As MySql.Data.MySqlClient.MySqlCommand, conn As MySql.Data.MySqlClient.MySqlConnection
             Dim found As Boolean, sql As String
             Dim result As DateTime
             Try
@@ -392,6 +407,7 @@ Namespace DataAccess11
                     reader.Close()
                 End If
             Catch er As Exception
+                If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
                 result = CDate(Format(Now, Localization3.ResourceLookup.GetString(16046)))
             End Try
             Return result
