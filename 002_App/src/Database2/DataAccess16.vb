@@ -61,7 +61,7 @@ Namespace Database2
             connection = CType(GetConnection(Application2.AppState.ddt), MySqlConnection)
             parts = New String(6) {}
             parts(0) = CStr(GetResourceString(31706))
-            parts(1) = CStr(keyText)
+            parts(1) = MySqlHelper.EscapeString(CStr(keyText))
             parts(2) = CStr(GetResourceString(31810))
             parts(3) = Format(CType(fromPicker, DateTimePicker).Value, CStr(GetResourceString(16046)))
             parts(4) = CStr(GetResourceString(16446))
@@ -70,6 +70,7 @@ Namespace Database2
             sql = String.Concat(parts)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
+            Try
             index = -1
             If reader.HasRows Then
                 While reader.Read()
@@ -83,6 +84,9 @@ Namespace Database2
                 reader.Close()
                 result = False
             End If
+            Finally
+                reader.Close()
+            End Try
             Return result
         End Function
 
@@ -116,7 +120,7 @@ Namespace Database2
             connection = CType(GetConnection(Application2.AppState.ddt), MySqlConnection)
             parts = New String(6) {}
             parts(0) = CStr(GetResourceString(32184))
-            parts(1) = CStr(fieldText)
+            parts(1) = MySqlHelper.EscapeString(CStr(fieldText))
             parts(2) = CStr(GetResourceString(32496))
             parts(3) = Format(CType(fromPicker, DateTimePicker).Value, CStr(GetResourceString(16046)))
             parts(4) = CStr(GetResourceString(16446))
@@ -138,7 +142,7 @@ Namespace Database2
             connection = CType(GetConnection(Application2.AppState.ddt), MySqlConnection)
             parts = New String(6) {}
             parts(0) = CStr(GetResourceString(32540))
-            parts(1) = CStr(fieldText)
+            parts(1) = MySqlHelper.EscapeString(CStr(fieldText))
             parts(2) = CStr(GetResourceString(31810))
             parts(3) = Format(CType(fromPicker, DateTimePicker).Value, CStr(GetResourceString(16046)))
             parts(4) = CStr(GetResourceString(16446))
@@ -188,7 +192,7 @@ Namespace Database2
                 parts(2) = CStr(GetResourceString(16446))
                 parts(3) = Format(CType(toPicker, DateTimePicker).Value, CStr(GetResourceString(16046)))
                 parts(4) = CStr(GetResourceString(18108))
-                parts(5) = CStr(keyText)
+                parts(5) = MySqlHelper.EscapeString(CStr(keyText))
                 parts(6) = CStr(GetResourceString(33002))
                 sql = String.Concat(parts)
                 command = New MySqlCommand(sql, connection)
@@ -221,7 +225,7 @@ Namespace Database2
 
             parts = New String(6) {}
             parts(0) = CStr(GetResourceString(33096))
-            parts(1) = CStr(keyText)
+            parts(1) = MySqlHelper.EscapeString(CStr(keyText))
             parts(2) = CStr(GetResourceString(32496))
             parts(3) = Format(CType(fromPicker, DateTimePicker).Value, CStr(GetResourceString(16046)))
             parts(4) = CStr(GetResourceString(16446))
@@ -256,7 +260,7 @@ Namespace Database2
             Dim sql As String
 
             connection = CType(GetConnection(Application2.AppState.ddt), MySqlConnection)
-            sql = CStr(GetResourceString(33240)) & CStr(key) & CStr(GetResourceString(4328))
+            sql = CStr(GetResourceString(33240)) & MySqlHelper.EscapeString(CStr(key)) & CStr(GetResourceString(4328))
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
             If reader.Read() Then
@@ -278,7 +282,7 @@ Namespace Database2
 
             record = New TimestampRecord
             connection = CType(GetConnection(Application2.AppState.ddt), MySqlConnection)
-            sql = CStr(GetResourceString(33302)) & CStr(key) & CStr(GetResourceString(4328))
+            sql = CStr(GetResourceString(33302)) & MySqlHelper.EscapeString(CStr(key)) & CStr(GetResourceString(4328))
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
             Try
@@ -432,7 +436,7 @@ Namespace Database2
             Dim connection As MySqlConnection
             Dim sql As String
 
-            sql = CStr(GetResourceString(34504)) & CStr(key) & CStr(GetResourceString(4328))
+            sql = CStr(GetResourceString(34504)) & MySqlHelper.EscapeString(CStr(key)) & CStr(GetResourceString(4328))
             connection = CType(GetConnection(Application2.AppState.ddt), MySqlConnection)
             command = New MySqlCommand(sql, connection)
             If command.ExecuteNonQuery() > 0 Then
