@@ -31,16 +31,19 @@ Namespace DataAccess9
                 Exit Function
             End If
 
-            hasData = reader.Read()
-            Do While hasData = True
-                index = index + 1
-                ReDim Preserve firstValues(index)
-                ReDim Preserve secondValues(index)
-                firstValues(index) = reader.GetValue(0)
-                secondValues(index) = reader.GetValue(1)
+            Try
                 hasData = reader.Read()
-            Loop
-            reader.Close()
+                Do While hasData = True
+                    index = index + 1
+                    ReDim Preserve firstValues(index)
+                    ReDim Preserve secondValues(index)
+                    firstValues(index) = reader.GetValue(0)
+                    secondValues(index) = reader.GetValue(1)
+                    hasData = reader.Read()
+                Loop
+            Finally
+                reader.Close()
+            End Try
 
             ReadColumnPairs = True
         End Function
@@ -66,14 +69,17 @@ Namespace DataAccess9
                 Exit Function
             End If
 
-            hasData = reader.Read()
-            Do While hasData = True
-                index = index + 1
-                ReDim Preserve values(index)
-                values(index) = reader.GetValue(0)
+            Try
                 hasData = reader.Read()
-            Loop
-            reader.Close()
+                Do While hasData = True
+                    index = index + 1
+                    ReDim Preserve values(index)
+                    values(index) = reader.GetValue(0)
+                    hasData = reader.Read()
+                Loop
+            Finally
+                reader.Close()
+            End Try
 
             ReadColumnValues = True
         End Function
@@ -87,7 +93,7 @@ Namespace DataAccess9
             Dim hasData As Boolean
 
             connection = AppState.ddt.GetFirstValue()
-            sql = ResourceLookup.GetString(57772) & condition & ResourceLookup.GetString(4328)
+            sql = ResourceLookup.GetString(57772) & MySqlHelper.EscapeString(CStr(condition)) & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
             index = -1
@@ -99,14 +105,17 @@ Namespace DataAccess9
                 Exit Function
             End If
 
-            hasData = reader.Read()
-            Do While hasData = True
-                index = index + 1
-                ReDim Preserve values(index)
-                values(index) = reader.GetValue(0)
+            Try
                 hasData = reader.Read()
-            Loop
-            reader.Close()
+                Do While hasData = True
+                    index = index + 1
+                    ReDim Preserve values(index)
+                    values(index) = reader.GetValue(0)
+                    hasData = reader.Read()
+                Loop
+            Finally
+                reader.Close()
+            End Try
 
             ReadFilteredColumn = True
         End Function
@@ -158,7 +167,7 @@ Namespace DataAccess9
             Dim hasRow As Boolean
 
             connection = AppState.ddt.GetFirstValue()
-            sql = ResourceLookup.GetString(57982) & firstValue & ResourceLookup.GetString(51776) & secondValue & ResourceLookup.GetString(4328)
+            sql = ResourceLookup.GetString(57982) & MySqlHelper.EscapeString(CStr(firstValue)) & ResourceLookup.GetString(51776) & MySqlHelper.EscapeString(CStr(secondValue)) & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
 
@@ -182,10 +191,11 @@ Namespace DataAccess9
 
             record = New Startup.StartupState
             connection = AppState.ddt.GetFirstValue()
-            sql = ResourceLookup.GetString(58048) & key & ResourceLookup.GetString(4328)
+            sql = ResourceLookup.GetString(58048) & MySqlHelper.EscapeString(CStr(key)) & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
 
+            Try
             hasRow = reader.Read()
             If hasRow = True Then
                 record.FirstValue = CStr(reader.GetValue(0))
@@ -202,6 +212,9 @@ Namespace DataAccess9
                 reader.Close()
                 result = record
             End If
+            Finally
+                reader.Close()
+            End Try
 
             Return result
         End Function
@@ -214,7 +227,7 @@ Namespace DataAccess9
             Dim hasRow As Boolean
 
             connection = AppState.ddt.GetFirstValue()
-            sql = ResourceLookup.GetString(58172) & key & ResourceLookup.GetString(4328)
+            sql = ResourceLookup.GetString(58172) & MySqlHelper.EscapeString(CStr(key)) & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
 
@@ -238,7 +251,7 @@ Namespace DataAccess9
             Dim hasRow As Boolean
 
             connection = AppState.ddt.GetFirstValue()
-            sql = ResourceLookup.GetString(58238) & key & ResourceLookup.GetString(4328)
+            sql = ResourceLookup.GetString(58238) & MySqlHelper.EscapeString(CStr(key)) & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
 
@@ -303,7 +316,7 @@ Namespace DataAccess9
             Dim sql As String
             Dim hasParameters As Boolean
 
-            sql = ResourceLookup.GetString(58542) & CType(record, Startup.StartupState).SecondValue & ResourceLookup.GetString(4328)
+            sql = ResourceLookup.GetString(58542) & MySqlHelper.EscapeString(CStr(CType(record, Startup.StartupState).SecondValue)) & ResourceLookup.GetString(4328)
             parameters = New MySqlParameter() {
                 New MySqlParameter(ResourceLookup.GetString(52132), MySqlDbType.VarChar),
                 New MySqlParameter(ResourceLookup.GetString(52142), MySqlDbType.VarChar),
@@ -343,7 +356,7 @@ Namespace DataAccess9
             Dim connection As MySqlConnection
             Dim sql As String
 
-            sql = ResourceLookup.GetString(58750) & key & ResourceLookup.GetString(4328)
+            sql = ResourceLookup.GetString(58750) & MySqlHelper.EscapeString(CStr(key)) & ResourceLookup.GetString(4328)
             connection = AppState.ddt.GetFirstValue()
             command = New MySqlCommand(sql, connection)
 
@@ -425,7 +438,7 @@ Namespace DataAccess9
             Dim sql As String
             Dim hasData As Boolean
 
-            sql = ResourceLookup.GetString(57772) & condition & ResourceLookup.GetString(4328)
+            sql = ResourceLookup.GetString(57772) & MySqlHelper.EscapeString(CStr(condition)) & ResourceLookup.GetString(4328)
             command = New MySqlCommand(sql, CType(connection, MySqlConnection))
             reader = command.ExecuteReader()
             index = -1
