@@ -33,17 +33,23 @@ Namespace App.Data
 
             If myreader.HasRows Then
 
-                While myreader.Read
+                Try
 
-                    iii = iii + 1
+                    While myreader.Read
 
-                    ReDim Preserve 出库信息(iii)
+                        iii = iii + 1
 
-                    出库信息(iii) = myreader.GetValue(0)
+                        ReDim Preserve 出库信息(iii)
 
-                End While
+                        出库信息(iii) = myreader.GetValue(0)
 
-                myreader.Close()
+                    End While
+
+                Finally
+
+                    myreader.Close()
+
+                End Try
 
                 Return True
 
@@ -77,17 +83,23 @@ Namespace App.Data
 
             If myreader.HasRows Then
 
-                While myreader.Read
+                Try
 
-                    iii = iii + 1
+                    While myreader.Read
 
-                    ReDim Preserve 出账件id(iii)
+                        iii = iii + 1
 
-                    出账件id(iii) = myreader.GetValue(0)
+                        ReDim Preserve 出账件id(iii)
 
-                End While
+                        出账件id(iii) = myreader.GetValue(0)
 
-                myreader.Close()
+                    End While
+
+                Finally
+
+                    myreader.Close()
+
+                End Try
 
                 Return True
 
@@ -125,21 +137,27 @@ Namespace App.Data
 
             If myreader.HasRows Then
 
-                While myreader.Read
+                Try
 
-                    iii = iii + 1
+                    While myreader.Read
 
-                    ReDim Preserve 出账件运费(iii)
+                        iii = iii + 1
 
-                    ReDim Preserve 出账件(iii)
+                        ReDim Preserve 出账件运费(iii)
 
-                    出账件运费(iii) = myreader.GetValue(0)
+                        ReDim Preserve 出账件(iii)
 
-                    出账件(iii) = myreader.GetValue(1)
+                        出账件运费(iii) = myreader.GetValue(0)
 
-                End While
+                        出账件(iii) = myreader.GetValue(1)
 
-                myreader.Close()
+                    End While
+
+                Finally
+
+                    myreader.Close()
+
+                End Try
 
                 Return True
 
@@ -355,7 +373,7 @@ Namespace App.Data
 
             msqlcon = Application2.AppState.ddt.GetFirstValue()
 
-            sql = Localization3.ResourceLookup.GetString(55512) & id & Localization3.ResourceLookup.GetString(4328)
+            sql = Localization3.ResourceLookup.GetString(55512) & Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(id)) & Localization3.ResourceLookup.GetString(4328)
 
             msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
@@ -425,7 +443,7 @@ Namespace App.Data
 
                 msqlcon = Application2.AppState.ddt.GetFirstValue()
 
-                sql = Localization3.ResourceLookup.GetString(55606) & id & Localization3.ResourceLookup.GetString(4328)
+                sql = Localization3.ResourceLookup.GetString(55606) & Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(id)) & Localization3.ResourceLookup.GetString(4328)
 
                 msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
@@ -617,7 +635,7 @@ Namespace App.Data
 
             Dim my_para As Global.MySql.Data.MySqlClient.MySqlParameter()
 
-            sql = Localization3.ResourceLookup.GetString(56938) & DirectCast(出账单, dp.SessionContext).出账单号 & Localization3.ResourceLookup.GetString(4328)
+            sql = Localization3.ResourceLookup.GetString(56938) & Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(DirectCast(出账单, dp.SessionContext).出账单号)) & Localization3.ResourceLookup.GetString(4328)
 
             my_para = New Global.MySql.Data.MySqlClient.MySqlParameter(19) {}
 
@@ -727,7 +745,7 @@ Namespace App.Data
 
             Dim sql As String
 
-            sql = Localization3.ResourceLookup.GetString(57608) & id & Localization3.ResourceLookup.GetString(4328)
+            sql = Localization3.ResourceLookup.GetString(57608) & Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(id)) & Localization3.ResourceLookup.GetString(4328)
 
             msqlcon = Application2.AppState.ddt.GetFirstValue()
 
