@@ -231,6 +231,7 @@ Namespace DataAccess9
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
 
+            Try
             hasRow = reader.Read()
             If hasRow = True Then
                 result = reader.GetValue(0)
@@ -239,6 +240,9 @@ Namespace DataAccess9
                 reader.Close()
                 result = ""
             End If
+            Finally
+                reader.Close()
+            End Try
 
             Return result
         End Function
@@ -255,6 +259,7 @@ Namespace DataAccess9
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
 
+            Try
             hasRow = reader.Read()
             If hasRow = True Then
                 result = reader.GetValue(0)
@@ -263,6 +268,9 @@ Namespace DataAccess9
                 reader.Close()
                 result = ""
             End If
+            Finally
+                reader.Close()
+            End Try
 
             Return result
         End Function
@@ -386,16 +394,19 @@ Namespace DataAccess9
                 Exit Function
             End If
 
-            hasData = reader.Read()
-            Do While hasData = True
-                index = index + 1
-                ReDim Preserve firstValues(index)
-                ReDim Preserve secondValues(index)
-                firstValues(index) = reader.GetValue(0)
-                secondValues(index) = reader.GetValue(1)
+            Try
                 hasData = reader.Read()
-            Loop
-            reader.Close()
+                Do While hasData = True
+                    index = index + 1
+                    ReDim Preserve firstValues(index)
+                    ReDim Preserve secondValues(index)
+                    firstValues(index) = reader.GetValue(0)
+                    secondValues(index) = reader.GetValue(1)
+                    hasData = reader.Read()
+                Loop
+            Finally
+                reader.Close()
+            End Try
 
             ReadOptionalColumns = True
         End Function
@@ -419,14 +430,17 @@ Namespace DataAccess9
                 Exit Function
             End If
 
-            hasData = reader.Read()
-            Do While hasData = True
-                index = index + 1
-                ReDim Preserve values(index)
-                values(index) = reader.GetValue(0)
+            Try
                 hasData = reader.Read()
-            Loop
-            reader.Close()
+                Do While hasData = True
+                    index = index + 1
+                    ReDim Preserve values(index)
+                    values(index) = reader.GetValue(0)
+                    hasData = reader.Read()
+                Loop
+            Finally
+                reader.Close()
+            End Try
 
             ReadColumnRows = True
         End Function
@@ -450,14 +464,17 @@ Namespace DataAccess9
                 Exit Function
             End If
 
-            hasData = reader.Read()
-            Do While hasData = True
-                index = index + 1
-                ReDim Preserve values(index)
-                values(index) = reader.GetValue(0)
+            Try
                 hasData = reader.Read()
-            Loop
-            reader.Close()
+                Do While hasData = True
+                    index = index + 1
+                    ReDim Preserve values(index)
+                    values(index) = reader.GetValue(0)
+                    hasData = reader.Read()
+                Loop
+            Finally
+                reader.Close()
+            End Try
 
             ReadColumnValuesFromCommand = True
         End Function

@@ -191,6 +191,8 @@ Namespace App.Data
 
             myreader = msqlcmd.ExecuteReader
 
+            Try
+
             If myreader.Read Then
 
                 id = myreader.GetValue(0)
@@ -204,6 +206,12 @@ Namespace App.Data
                 id = ""
 
             End If
+
+            Finally
+
+                myreader.Close()
+
+            End Try
 
             Return id
 
@@ -225,6 +233,7 @@ Namespace App.Data
             sql = Localization3.ResourceLookup.GetString(55112) & 出库单号 & Localization3.ResourceLookup.GetString(4328)
             msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
             myreader = msqlcmd.ExecuteReader
+            Try
             If myreader.Read Then
                 id = myreader.GetValue(0)
                 myreader.Close()
@@ -232,6 +241,9 @@ Namespace App.Data
                 myreader.Close()
                 id = ""
             End If
+            Finally
+                myreader.Close()
+            End Try
             Return id
         End Function
 
@@ -251,6 +263,8 @@ Namespace App.Data
 
             myreader = msqlcmd.ExecuteReader
 
+            Try
+
             If myreader.Read Then
 
                 id = myreader.GetValue(0)
@@ -264,6 +278,12 @@ Namespace App.Data
                 id = ""
 
             End If
+
+            Finally
+
+                myreader.Close()
+
+            End Try
 
             Return id
 
@@ -285,6 +305,8 @@ Namespace App.Data
 
             myreader = msqlcmd.ExecuteReader
 
+            Try
+
             If myreader.Read Then
 
                 id = myreader.GetValue(0)
@@ -298,6 +320,12 @@ Namespace App.Data
                 id = ""
 
             End If
+
+            Finally
+
+                myreader.Close()
+
+            End Try
 
             Return id
 
@@ -433,7 +461,7 @@ Namespace App.Data
 
             Dim msqlcon As Global.MySql.Data.MySqlClient.MySqlConnection
 
-            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader
+            Dim myreader As Global.MySql.Data.MySqlClient.MySqlDataReader = Nothing
 
             Dim sql As String
 
@@ -506,6 +534,8 @@ Namespace App.Data
                 End If
 
             Catch ex As Exception
+
+                If myreader IsNot Nothing AndAlso Not myreader.IsClosed Then myreader.Close()
 
                 Return 出账单
 
