@@ -185,7 +185,7 @@ Namespace App.Data
 
             msqlcon = Application2.AppState.ddt.GetFirstValue()
 
-            sql = Localization3.ResourceLookup.GetString(55040) & 运单号 & Localization3.ResourceLookup.GetString(4328)
+            sql = Localization3.ResourceLookup.GetString(55040) & Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(运单号)) & Localization3.ResourceLookup.GetString(4328)
 
             msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
@@ -230,7 +230,7 @@ Namespace App.Data
             Dim id As String
 
             msqlcon = Application2.AppState.ddt.GetFirstValue()
-            sql = Localization3.ResourceLookup.GetString(55112) & 出库单号 & Localization3.ResourceLookup.GetString(4328)
+            sql = Localization3.ResourceLookup.GetString(55112) & Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(出库单号)) & Localization3.ResourceLookup.GetString(4328)
             msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
             myreader = msqlcmd.ExecuteReader
             Try
@@ -257,7 +257,7 @@ Namespace App.Data
 
             Dim id As String
 
-            sql = Localization3.ResourceLookup.GetString(55040) & 运单号 & Localization3.ResourceLookup.GetString(4328)
+            sql = Localization3.ResourceLookup.GetString(55040) & Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(运单号)) & Localization3.ResourceLookup.GetString(4328)
 
             msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, conn)
 
@@ -299,7 +299,7 @@ Namespace App.Data
 
             Dim id As String
 
-            sql = Localization3.ResourceLookup.GetString(55112) & 出库单号 & Localization3.ResourceLookup.GetString(4328)
+            sql = Localization3.ResourceLookup.GetString(55112) & Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(出库单号)) & Localization3.ResourceLookup.GetString(4328)
 
             msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, conn)
 
@@ -434,7 +434,7 @@ Namespace App.Data
 
             msqlcon = Application2.AppState.ddt.GetFirstValue()
 
-            sql = Localization3.ResourceLookup.GetString(55512) & 字段名 & Localization3.ResourceLookup.GetString(55580) & 查询值 & Localization3.ResourceLookup.GetString(4328)
+            sql = Localization3.ResourceLookup.GetString(55512) & Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(字段名)) & Localization3.ResourceLookup.GetString(55580) & Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(CStr(查询值)) & Localization3.ResourceLookup.GetString(4328)
 
             msqlcmd = New Global.MySql.Data.MySqlClient.MySqlCommand(sql, msqlcon)
 
