@@ -361,6 +361,7 @@ Namespace DataAccess2
             Dim sql As String = GetLocalizedText(20468) & CStr(suffix) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
+            Try
             If reader.Read() Then
                 rec.usy = CLng(reader.GetValue(0))
                 rec.usz = CStr(reader.GetValue(1))
@@ -381,6 +382,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return rec
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function ReadParameters(ByVal code As Object, ByVal footer As Object, ByVal tooltip As Object) As cd.ExportItem
@@ -527,6 +531,7 @@ Namespace DataAccess2
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Dim index As Long = -1
+            Try
             If reader.HasRows Then
                 Do While reader.Read()
                     index += 1
@@ -545,6 +550,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return False
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function FillKeyArray(ByRef keys() As String, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
@@ -553,6 +561,7 @@ Namespace DataAccess2
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Dim index As Long = -1
+            Try
             If reader.HasRows Then
                 Do While reader.Read()
                     index += 1
@@ -565,6 +574,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return False
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function FillParameterArray(ByVal category As Object, ByRef values() As String, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean

@@ -29,6 +29,7 @@ Namespace DataAccess4
             ' Starting at -1 makes the first row land in values(0). Three rows give indexes 0, 1
             ' and 2, so the array ends with length 3.
             index = -1
+            Try
             If reader.HasRows Then
                 Do While reader.Read()
                     index += 1
@@ -44,6 +45,9 @@ Namespace DataAccess4
                 reader.Close()
                 result = False
             End If
+            Finally
+                reader.Close()
+            End Try
             Return result
         End Function
 
@@ -63,6 +67,7 @@ Namespace DataAccess4
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
             index = -1
+            Try
             If reader.HasRows Then
                 Do While reader.Read()
                     index += 1
@@ -75,6 +80,9 @@ Namespace DataAccess4
                 reader.Close()
                 result = False
             End If
+            Finally
+                reader.Close()
+            End Try
             Return result
         End Function
 
@@ -238,6 +246,7 @@ Namespace DataAccess4
             command = New MySqlCommand(sql, connection)
             reader = command.ExecuteReader()
             found = reader.Read()
+            Try
             If found Then
                 ' Columns are read by position, so the query must return Offset, Caption,
                 ' Description and Scale in that order. A NULL in any of them makes the conversion
@@ -252,6 +261,9 @@ Namespace DataAccess4
                 reader.Close()
                 result = record
             End If
+            Finally
+                reader.Close()
+            End Try
             Return result
         End Function
 

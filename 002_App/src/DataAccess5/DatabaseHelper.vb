@@ -22,6 +22,7 @@ Namespace DataAccess5
                 myReader.Close()
                 Return False
             End If
+            Try
             bHasRows = myReader.Read
             Do While bHasRows
                 n = n + 1
@@ -29,7 +30,9 @@ Namespace DataAccess5
                 rows(n) = CStr(myReader.GetValue(0))
                 bHasRows = myReader.Read
             Loop
-            myReader.Close()
+            Finally
+                myReader.Close()
+            End Try
             Return True
         End Function
 
@@ -46,6 +49,7 @@ Namespace DataAccess5
                 myReader.Close()
                 Return False
             End If
+            Try
             bHasRows = myReader.Read
             Do While bHasRows
                 n = n + 1
@@ -53,7 +57,9 @@ Namespace DataAccess5
                 rows(n) = CStr(myReader.GetValue(0))
                 bHasRows = myReader.Read
             Loop
-            myReader.Close()
+            Finally
+                myReader.Close()
+            End Try
             Return True
         End Function
 

@@ -25,6 +25,7 @@ Class DatabaseGateway
         sql = "SELECT channelID,channelName FROM `salesguide` "
         mycmd = New MySqlCommand(sql, con)
         myrader = mycmd.ExecuteReader
+        Try
         If myrader.HasRows Then
             While myrader.Read
 
@@ -47,6 +48,9 @@ Class DatabaseGateway
             myrader.Close()
             FillStringColumn = False
         End If
+        Finally
+            myrader.Close()
+        End Try
     End Function
     Public Shared Function FillStringsFromQuery(ByRef items As String(), id As Object) As Boolean
         Dim mycmd As MySqlCommand
@@ -61,6 +65,7 @@ Class DatabaseGateway
         ' concatenated queries below.
         mycmd.Parameters.AddWithValue("@ancestorID", Convert.ToString(id))
         myrader = mycmd.ExecuteReader
+        Try
         If myrader.HasRows Then
             While myrader.Read
 
@@ -76,6 +81,9 @@ Class DatabaseGateway
             myrader.Close()
             FillStringsFromQuery = False
         End If
+        Finally
+            myrader.Close()
+        End Try
     End Function
     Public Shared Function GetDataTableByKey(key As Object) As DataTable
         Dim sql As String

@@ -12,6 +12,7 @@ Namespace DataAccess7
             Dim reader As MySqlDataReader = command.ExecuteReader()
             Dim index As Long = -1
 
+            Try
             If reader.HasRows Then
                 While reader.Read()
                     index += 1
@@ -24,6 +25,9 @@ Namespace DataAccess7
                 reader.Close()
                 Return False
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function ReadStringColumnWithArg(ByRef values As String(), filter As Object) As Boolean
@@ -33,6 +37,7 @@ Namespace DataAccess7
             Dim reader As MySqlDataReader = command.ExecuteReader()
             Dim index As Long = -1
 
+            Try
             If reader.HasRows Then
                 While reader.Read()
                     index += 1
@@ -45,6 +50,9 @@ Namespace DataAccess7
                 reader.Close()
                 Return False
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function GetDataTable(keyValue As Object) As DataTable
@@ -149,6 +157,7 @@ Namespace DataAccess7
             Dim command As New MySqlCommand(sql, connection)
             Dim reader As MySqlDataReader = command.ExecuteReader()
 
+            Try
             If reader.Read() Then
                 info.Id = CLng(reader.GetValue(0))
                 info.Name = CStr(reader.GetValue(1))
@@ -166,6 +175,9 @@ Namespace DataAccess7
                 reader.Close()
                 Return info
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function InsertEntityRecord(record As Object) As Boolean

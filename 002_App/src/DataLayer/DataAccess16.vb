@@ -21,6 +21,7 @@ Namespace DataLayer
             ' Starting at -1 makes the first row land at index 0 and keeps the final array length
             ' equal to the row count. For example, 3 rows give ydcells(0) to ydcells(2).
             i = -1
+            Try
             If reader.HasRows Then
                 Do While reader.Read
                     i = i + 1
@@ -38,6 +39,9 @@ Namespace DataLayer
                 reader.Close()
                 ab = False
             End If
+            Finally
+                reader.Close()
+            End Try
 
             Return ab
         End Function
@@ -171,8 +175,9 @@ Namespace DataLayer
             ' Returns the first column of the first row only. An empty string means no row was
             ' found.
             If reader.Read Then
-                value = CStr(reader.GetValue(0))
+                Dim firstValue As Object = reader.GetValue(0)
                 reader.Close()
+                value = CStr(firstValue)
             Else
                 reader.Close()
                 value = ""
@@ -192,8 +197,9 @@ Namespace DataLayer
             mysqlcomm = New MySqlCommand(sql, mysqlconn)
             reader = mysqlcomm.ExecuteReader
             If reader.Read Then
-                value = CStr(reader.GetValue(0))
+                Dim firstValue As Object = reader.GetValue(0)
                 reader.Close()
+                value = CStr(firstValue)
             Else
                 reader.Close()
                 value = ""
@@ -217,6 +223,7 @@ Namespace DataLayer
             sql = GetResourceString(20468) & EscapeValue(myname) & GetResourceString(4328)
             mysqlcomm = New MySqlCommand(sql, mysqlconn)
             reader = mysqlcomm.ExecuteReader
+            Try
             If reader.Read Then
                 ' Columns are read by position from 0 to 12, so the select text must list them in
                 ' exactly this order. CLng, CStr and CDbl throw on a NULL column.
@@ -239,6 +246,9 @@ Namespace DataLayer
                 reader.Close()
                 Return kudparam
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function UpdateRecord(ByVal mypar As Object) As Boolean
@@ -353,6 +363,7 @@ Namespace DataLayer
             comm = New MySqlCommand(sql, conn)
             reader = comm.ExecuteReader
             i = -1
+            Try
             If reader.HasRows Then
                 Do While reader.Read
                     i = i + 1
@@ -365,6 +376,9 @@ Namespace DataLayer
                 reader.Close()
                 ab = False
             End If
+            Finally
+                reader.Close()
+            End Try
 
             Return ab
         End Function
