@@ -482,7 +482,7 @@ Namespace DataAccess2
         Public Shared Function LoadDetailInfo(ByVal code As Object, ByVal area As Object, ByVal weight As Double) As cq.DetailInfo
             Dim detailRow As New cq.DetailInfo()
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(21278) & CStr(weight) & GetLocalizedText(21430) & CStr(weight) & GetLocalizedText(21456) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(21278) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21430) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21456) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             If reader.Read() Then
@@ -507,7 +507,7 @@ Namespace DataAccess2
         Public Shared Function LoadItemInfo(ByVal code As Object, ByVal weight As Double) As App.State.SessionState
             Dim item As New App.State.SessionState()
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(21484) & CStr(code) & GetLocalizedText(21608) & CStr(weight) & GetLocalizedText(21430) & CStr(weight)
+            Dim sql As String = GetLocalizedText(21484) & CStr(code) & GetLocalizedText(21608) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21430) & weight.ToString(Globalization.CultureInfo.InvariantCulture)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             If reader.Read() Then
@@ -527,7 +527,7 @@ Namespace DataAccess2
 
         Public Shared Function LoadItems(ByVal code As Object, ByVal weight As Double, ByRef items() As App.State.SessionState) As Boolean
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(21484) & CStr(code) & GetLocalizedText(21608) & CStr(weight)
+            Dim sql As String = GetLocalizedText(21484) & CStr(code) & GetLocalizedText(21608) & weight.ToString(Globalization.CultureInfo.InvariantCulture)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Dim index As Long = -1

@@ -137,7 +137,7 @@ Namespace DataAccess7
 
         Public Shared Function SaveRecordWithRange(keyValue As Object, codeValue As Object, firstNumber As Double, secondNumber As Double) As Boolean
             Dim connection As MySqlConnection = CType(CType(AppState.ddt, Global.Configuration.SettingsLoader).GetFirstValue(), MySqlConnection)
-            Dim sql As String = CStr(ResourceLookup.GetString(46612)) & CStr(keyValue) & CStr(ResourceLookup.GetString(20810)) & CStr(codeValue) & CStr(ResourceLookup.GetString(43974)) & CStr(firstNumber) & CStr(ResourceLookup.GetString(44000)) & CStr(secondNumber)
+            Dim sql As String = CStr(ResourceLookup.GetString(46612)) & CStr(keyValue) & CStr(ResourceLookup.GetString(20810)) & CStr(codeValue) & CStr(ResourceLookup.GetString(43974)) & firstNumber.ToString(Globalization.CultureInfo.InvariantCulture) & CStr(ResourceLookup.GetString(44000)) & secondNumber.ToString(Globalization.CultureInfo.InvariantCulture)
             Dim command As New MySqlCommand(sql, connection)
             Dim reader As MySqlDataReader = command.ExecuteReader()
 
