@@ -32,7 +32,7 @@ Namespace DataAccess7
 
         Public Shared Function ReadStringColumnWithArg(ByRef values As String(), filter As Object) As Boolean
             Dim connection As MySqlConnection = CType(CType(AppState.ddt, Global.Configuration.SettingsLoader).GetFirstValue(), MySqlConnection)
-            Dim sql As String = CStr(ResourceLookup.GetString(46038)) & CStr(filter) & CStr(ResourceLookup.GetString(37556))
+            Dim sql As String = CStr(ResourceLookup.GetString(46038)) & MySqlHelper.EscapeString(CStr(filter)) & CStr(ResourceLookup.GetString(37556))
             Dim command As New MySqlCommand(sql, connection)
             Dim reader As MySqlDataReader = command.ExecuteReader()
             Dim index As Long = -1
@@ -57,14 +57,14 @@ Namespace DataAccess7
 
         Public Shared Function GetDataTable(keyValue As Object) As DataTable
             Dim connection As MySqlConnection = CType(CType(AppState.ddt, Global.Configuration.SettingsLoader).GetFirstValue(), MySqlConnection)
-            Dim sql As String = CStr(ResourceLookup.GetString(46148)) & CStr(keyValue) & CStr(ResourceLookup.GetString(4328))
+            Dim sql As String = CStr(ResourceLookup.GetString(46148)) & MySqlHelper.EscapeString(CStr(keyValue)) & CStr(ResourceLookup.GetString(4328))
             Dim tableName As String = CStr(ResourceLookup.GetString(14102))
             Return FillDataTableWithCommand(sql, tableName, connection)
         End Function
 
         Public Shared Function GetDataTableByFilter(filter As Object) As DataTable
             Dim connection As MySqlConnection = CType(CType(AppState.ddt, Global.Configuration.SettingsLoader).GetFirstValue(), MySqlConnection)
-            Dim sql As String = CStr(ResourceLookup.GetString(46304)) & CStr(filter) & CStr(ResourceLookup.GetString(37556))
+            Dim sql As String = CStr(ResourceLookup.GetString(46304)) & MySqlHelper.EscapeString(CStr(filter)) & CStr(ResourceLookup.GetString(37556))
             Dim tableName As String = CStr(ResourceLookup.GetString(14102))
             Return FillDataTableWithCommand(sql, tableName, connection)
         End Function
@@ -107,7 +107,7 @@ Namespace DataAccess7
 
         Public Shared Function CheckRecordExists(keyValue As Object) As Boolean
             Dim connection As MySqlConnection = CType(CType(AppState.ddt, Global.Configuration.SettingsLoader).GetFirstValue(), MySqlConnection)
-            Dim sql As String = CStr(ResourceLookup.GetString(46538)) & CStr(keyValue) & CStr(ResourceLookup.GetString(4328))
+            Dim sql As String = CStr(ResourceLookup.GetString(46538)) & MySqlHelper.EscapeString(CStr(keyValue)) & CStr(ResourceLookup.GetString(4328))
             Dim command As New MySqlCommand(sql, connection)
             Dim reader As MySqlDataReader = command.ExecuteReader()
 
@@ -122,7 +122,7 @@ Namespace DataAccess7
 
         Public Shared Function SaveRecord(keyValue As Object, codeValue As Object) As Boolean
             Dim connection As MySqlConnection = CType(CType(AppState.ddt, Global.Configuration.SettingsLoader).GetFirstValue(), MySqlConnection)
-            Dim sql As String = CStr(ResourceLookup.GetString(46612)) & CStr(keyValue) & CStr(ResourceLookup.GetString(20810)) & CStr(codeValue) & CStr(ResourceLookup.GetString(4328))
+            Dim sql As String = CStr(ResourceLookup.GetString(46612)) & MySqlHelper.EscapeString(CStr(keyValue)) & CStr(ResourceLookup.GetString(20810)) & MySqlHelper.EscapeString(CStr(codeValue)) & CStr(ResourceLookup.GetString(4328))
             Dim command As New MySqlCommand(sql, connection)
             Dim reader As MySqlDataReader = command.ExecuteReader()
 
@@ -137,7 +137,7 @@ Namespace DataAccess7
 
         Public Shared Function SaveRecordWithRange(keyValue As Object, codeValue As Object, firstNumber As Double, secondNumber As Double) As Boolean
             Dim connection As MySqlConnection = CType(CType(AppState.ddt, Global.Configuration.SettingsLoader).GetFirstValue(), MySqlConnection)
-            Dim sql As String = CStr(ResourceLookup.GetString(46612)) & CStr(keyValue) & CStr(ResourceLookup.GetString(20810)) & CStr(codeValue) & CStr(ResourceLookup.GetString(43974)) & firstNumber.ToString(Globalization.CultureInfo.InvariantCulture) & CStr(ResourceLookup.GetString(44000)) & secondNumber.ToString(Globalization.CultureInfo.InvariantCulture)
+            Dim sql As String = CStr(ResourceLookup.GetString(46612)) & MySqlHelper.EscapeString(CStr(keyValue)) & CStr(ResourceLookup.GetString(20810)) & MySqlHelper.EscapeString(CStr(codeValue)) & CStr(ResourceLookup.GetString(43974)) & firstNumber.ToString(Globalization.CultureInfo.InvariantCulture) & CStr(ResourceLookup.GetString(44000)) & secondNumber.ToString(Globalization.CultureInfo.InvariantCulture)
             Dim command As New MySqlCommand(sql, connection)
             Dim reader As MySqlDataReader = command.ExecuteReader()
 
@@ -153,7 +153,7 @@ Namespace DataAccess7
         Public Shared Function ReadRecord(keyValue As Object) As cq.DetailInfo
             Dim info As New cq.DetailInfo()
             Dim connection As MySqlConnection = CType(CType(AppState.ddt, Global.Configuration.SettingsLoader).GetFirstValue(), MySqlConnection)
-            Dim sql As String = CStr(ResourceLookup.GetString(46692)) & CStr(keyValue) & CStr(ResourceLookup.GetString(4328))
+            Dim sql As String = CStr(ResourceLookup.GetString(46692)) & MySqlHelper.EscapeString(CStr(keyValue)) & CStr(ResourceLookup.GetString(4328))
             Dim command As New MySqlCommand(sql, connection)
             Dim reader As MySqlDataReader = command.ExecuteReader()
 
@@ -252,7 +252,7 @@ Namespace DataAccess7
 
         Public Shared Function SaveEntityRecord(record As Object) As Boolean
             Dim info As cq.DetailInfo = CType(record, cq.DetailInfo)
-            Dim sql As String = CStr(ResourceLookup.GetString(47382)) & info.Name & CStr(ResourceLookup.GetString(20810)) & info.Category & CStr(ResourceLookup.GetString(4328))
+            Dim sql As String = CStr(ResourceLookup.GetString(47382)) & MySqlHelper.EscapeString(CStr(info.Name)) & CStr(ResourceLookup.GetString(20810)) & MySqlHelper.EscapeString(CStr(info.Category)) & CStr(ResourceLookup.GetString(4328))
             Dim parameters As MySqlParameter() = New MySqlParameter(8) {}
             parameters(0) = New MySqlParameter(CStr(ResourceLookup.GetString(40068)), MySqlDbType.VarChar)
             parameters(1) = New MySqlParameter(CStr(ResourceLookup.GetString(38288)), MySqlDbType.VarChar)
@@ -297,7 +297,7 @@ Namespace DataAccess7
         End Function
 
         Public Shared Function RunNamedQuery(keyValue As Object, codeValue As Object) As Boolean
-            Dim sql As String = CStr(ResourceLookup.GetString(47696)) & CStr(keyValue) & CStr(ResourceLookup.GetString(20810)) & CStr(codeValue) & CStr(ResourceLookup.GetString(4328))
+            Dim sql As String = CStr(ResourceLookup.GetString(47696)) & MySqlHelper.EscapeString(CStr(keyValue)) & CStr(ResourceLookup.GetString(20810)) & MySqlHelper.EscapeString(CStr(codeValue)) & CStr(ResourceLookup.GetString(4328))
             Dim connection As MySqlConnection = CType(CType(AppState.ddt, Global.Configuration.SettingsLoader).GetFirstValue(), MySqlConnection)
             Dim command As New MySqlCommand(sql, connection)
 
@@ -308,7 +308,7 @@ Namespace DataAccess7
         End Function
 
         Public Shared Function RemoveRecord(keyValue As Object) As Boolean
-            Dim sql As String = CStr(ResourceLookup.GetString(47696)) & CStr(keyValue) & CStr(ResourceLookup.GetString(4328))
+            Dim sql As String = CStr(ResourceLookup.GetString(47696)) & MySqlHelper.EscapeString(CStr(keyValue)) & CStr(ResourceLookup.GetString(4328))
             Dim connection As MySqlConnection = CType(CType(AppState.ddt, Global.Configuration.SettingsLoader).GetFirstValue(), MySqlConnection)
             Dim command As New MySqlCommand(sql, connection)
 
