@@ -218,10 +218,14 @@ Partial Class ReportForm
     ''' DoWork.
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        MyProgress1.Visible = False
+        If e.Error IsNot Nothing Then
+            If Not Me.IsDisposed Then MessageBox.Show(Me, e.Error.Message)
+            Return
+        End If
         Label4.Text = totals.Index.ToString()
         Label5.Text = totals.Low.ToString()
         Label7.Text = totals.High.ToString()
-        MyProgress1.Visible = False
         DrawItems()
         DrawReport()
     End Sub

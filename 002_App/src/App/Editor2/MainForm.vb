@@ -247,6 +247,9 @@ Namespace App.Editor2
 
         Private Sub OnLoadWorkerFinished(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
             SetControlVisible(GetMyProgress1(Me), False)
+            If e.Error IsNot Nothing AndAlso Not Me.IsDisposed Then
+                MessageBox.Show(Me, e.Error.Message)
+            End If
         End Sub
 
         Private Sub OnRefreshRequested(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -272,6 +275,9 @@ Namespace App.Editor2
 
         Private Sub OnSaveWorkerFinished(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
             SetControlVisible(GetMyProgress1(Me), False)
+            If e.Error IsNot Nothing AndAlso Not Me.IsDisposed Then
+                MessageBox.Show(Me, e.Error.Message)
+            End If
         End Sub
 
         Private Sub OnCellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
