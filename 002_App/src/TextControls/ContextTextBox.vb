@@ -347,11 +347,11 @@ Partial Friend Class ContextTextBox
                 End If
             Case TextDataType.IPAddress
                 newText = Me.Text
-                newText = newText & e.KeyChar.ToString()
+                newText = newText.Remove(Me.SelectionStart, Me.SelectionLength).Insert(Me.SelectionStart, e.KeyChar.ToString())
 
-                ' The check always treats the key as appended to the end of the current text,
-                ' whatever the caret position or selection. A False result blocks printable keys;
-                ' backspace and other control characters still get through.
+                ' The check judges the text as it will be after the key replaces the selection at
+                ' the caret. A False result blocks printable keys; backspace and other control
+                ' characters still get through.
                 If Not ValidateText(newText) Then
 
                     If Char.IsDigit(e.KeyChar) Or Char.IsLower(e.KeyChar) Or Char.IsNumber(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsSeparator(e.KeyChar) Or Char.IsSymbol(e.KeyChar) Or Char.IsUpper(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) Then
