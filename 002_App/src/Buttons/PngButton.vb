@@ -90,15 +90,15 @@ Friend Class PngButton
     End Sub
 
     ''' <summary>
-    ''' True when the cursor lies in the rectangle anchored at the last press origin; both edges are
-    ''' inclusive, so an offset of exactly Width or Height still counts as inside.
+    ''' True when the cursor lies in the rectangle anchored at the last press origin; an offset of
+    ''' exactly Width or Height is outside.
     ''' </summary>
     Private Function IsCursorInside() As Boolean
         Dim pos As Point = System.Windows.Forms.Cursor.Position
         Dim result As Boolean
-        Dim insideX As Boolean = pos.X - pressOrigin.X >= 0 And pos.X - pressOrigin.X <= Me.Width
+        Dim insideX As Boolean = pos.X - pressOrigin.X >= 0 And pos.X - pressOrigin.X < Me.Width
         If insideX Then
-            Dim insideY As Boolean = pos.Y - pressOrigin.Y >= 0 And pos.Y - pressOrigin.Y <= Me.Height
+            Dim insideY As Boolean = pos.Y - pressOrigin.Y >= 0 And pos.Y - pressOrigin.Y < Me.Height
             If insideY Then
                 result = True
             Else
