@@ -20,11 +20,12 @@ Public Class ImportData
 
     Public Function InPutData(ByVal filepath As String) As Boolean
         Try
-            Dim file As New FileStream(filepath, FileMode.Open, FileAccess.Read)
-            Dim fbyte(CInt(file.Length - 1)) As Byte
-            file.Read(fbyte, 0, CInt(file.Length))
-            file.Close()
-            datalist = Deserialize(fbyte)
+            Using file As New FileStream(filepath, FileMode.Open, FileAccess.Read)
+                Dim fbyte(CInt(file.Length - 1)) As Byte
+                file.Read(fbyte, 0, CInt(file.Length))
+                file.Close()
+                datalist = Deserialize(fbyte)
+            End Using
             Return True
         Catch ex As Exception
             Return False
