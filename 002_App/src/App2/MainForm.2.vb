@@ -26,18 +26,21 @@ Namespace App2
             If Not hasText Then
                 emptyMsg = New DraggableForm(CStr(GetText(23724)), CStr(GetText(3332)))
                 ShowModalDialog(emptyMsg)
+                emptyMsg.Dispose()
                 Exit Sub
             End If
             ok = IsMatchingValue(record.Label, record.Title)
             If ok Then
                 matchMsg = New DraggableForm(CStr(GetText(47896)), CStr(GetText(3332)))
                 ShowModalDialog(matchMsg)
+                matchMsg.Dispose()
                 Exit Sub
             End If
             ok = IsValidInput(record)
             If Not ok Then
                 invalidMsg = New DraggableForm(CStr(GetText(34854)), CStr(GetText(3332)))
                 ShowModalDialog(invalidMsg)
+                invalidMsg.Dispose()
                 Exit Sub
             End If
             _lastText = record.Label
@@ -51,6 +54,7 @@ Namespace App2
             End If
             doneMsg = New DraggableForm(CStr(GetText(34840)), CStr(GetText(3332)))
             ShowModalDialog(doneMsg)
+            doneMsg.Dispose()
         End Sub
 
         ''' <summary>
@@ -69,10 +73,12 @@ Namespace App2
             If Not confirmed Then
                 deniedMsg = New DraggableForm(CStr(GetText(25614)), CStr(GetText(3332)))
                 ShowModalDialog(deniedMsg)
+                deniedMsg.Dispose()
                 Exit Sub
             End If
             prompt = New PromptForm(CStr(JoinFourParts(GetText(47922), record.Label, GetText(4334), record.Title)), CStr(GetText(16034)))
             confirmed = ShowModalDialog(prompt) = DialogResult.OK
+            prompt.Dispose()
             If Not confirmed Then
                 Exit Sub
             End If
@@ -80,6 +86,7 @@ Namespace App2
             If Not ok Then
                 missingMsg = New DraggableForm(CStr(GetText(25614)), CStr(GetText(3332)))
                 ShowModalDialog(missingMsg)
+                missingMsg.Dispose()
                 Exit Sub
             End If
             _lastText = record.Label
@@ -91,6 +98,7 @@ Namespace App2
             End If
             doneMsg = New DraggableForm(CStr(GetText(25600)), CStr(GetText(3332)))
             ShowModalDialog(doneMsg)
+            doneMsg.Dispose()
         End Sub
 
         ''' <summary>
@@ -159,6 +167,7 @@ Namespace App2
             itemText = CStr(GetSubItemText(GetSubItemAt(GetSubItems(GetSelectedItemAt(GetSelectedItems(GetRecordList(Me)), 0)), 0)))
             prompt = New PromptForm(CStr(JoinThreeParts(GetText(47936), itemText, GetText(47950))), CStr(GetText(16034)))
             ok = ShowModalDialog(prompt) = DialogResult.OK
+            prompt.Dispose()
             If Not ok Then
                 Exit Sub
             End If
@@ -166,6 +175,7 @@ Namespace App2
             If Not allowed Then
                 deniedMsg = New DraggableForm(CStr(GetText(47972)), CStr(GetText(3332)))
                 ShowModalDialog(deniedMsg)
+                deniedMsg.Dispose()
                 Exit Sub
             End If
             SetWorkerReportsProgress(GetRecordSource(Me), True)
@@ -176,6 +186,7 @@ Namespace App2
             End If
             doneMsg = New DraggableForm(CStr(GetText(47958)), CStr(GetText(3332)))
             ShowModalDialog(doneMsg)
+            doneMsg.Dispose()
         End Sub
 
         ''' <summary>
@@ -194,6 +205,7 @@ Namespace App2
 
             entryDialog = New EntryForm
             ok = ShowModalDialog(entryDialog) = DialogResult.OK
+            entryDialog.Dispose()
             If Not ok Then
                 Exit Sub
             End If
@@ -236,11 +248,13 @@ Namespace App2
                 doneMsg = New DraggableForm(CStr(GetText(48022)), CStr(GetText(3332)))
                 FocusControl(Me)
                 ShowModalDialog(doneMsg)
+                doneMsg.Dispose()
             Catch ex
                 SetControlVisible(GetProgressBar1(Me), False)
                 errorMsg = New DraggableForm(CStr(GetText(48042)), CStr(GetText(3332)))
                 FocusControl(Me)
                 ShowModalDialog(errorMsg)
+                errorMsg.Dispose()
             End Try
         End Sub
 
@@ -260,9 +274,11 @@ Namespace App2
             SetRestoreDirectory(fileDialog, True)
             selected = ShowFileDialog(fileDialog) = DialogResult.OK
             If Not selected Then
+                fileDialog.Dispose()
                 Exit Sub
             End If
             allowed = IsAccessAllowed(GetRecordGrid(Me), GetFileName(fileDialog))
+            fileDialog.Dispose()
             ' A refused file exits silently.
             If Not allowed Then
                 Exit Sub
@@ -274,6 +290,7 @@ Namespace App2
             If allowed Then
                 pendingMsg = New DraggableForm(CStr(GetText(26634)), CStr(GetText(3332)))
                 ShowModalDialog(pendingMsg)
+                pendingMsg.Dispose()
             Else
                 ResetForm(Me)
             End If
@@ -324,6 +341,7 @@ Namespace App2
             End If
             doneMsg = New DraggableForm(CStr(GetText(26228)), CStr(GetText(3332)))
             ShowModalDialog(doneMsg)
+            doneMsg.Dispose()
         End Sub
 
         Private Sub HandleFileDragEnter(ByVal sender As Object, ByVal e As DragEventArgs)
@@ -359,6 +377,7 @@ Namespace App2
             If ok Then
                 pendingMsg = New DraggableForm(CStr(GetText(26634)), CStr(GetText(3332)))
                 ShowModalDialog(pendingMsg)
+                pendingMsg.Dispose()
             Else
                 ResetForm(Me)
             End If

@@ -291,13 +291,16 @@ Namespace App2
                     ' The load is started before the modal dialog opens, so it runs while the
                     ' dialog is shown.
                     ShowModalDialog(doneDialog)
+                    doneDialog.Dispose()
                 Else
                     Dim emptyDialog As New App.Dialogs.DraggableForm(DirectCast(LookupString(27688), String), DirectCast(LookupString(3332), String))
                     ShowModalDialog(emptyDialog)
+                    emptyDialog.Dispose()
                 End If
             Else
                 Dim invalidDialog As New App.Dialogs.DraggableForm(DirectCast(LookupString(27688), String), DirectCast(LookupString(3332), String))
                 ShowModalDialog(invalidDialog)
+                invalidDialog.Dispose()
             End If
         End Sub
     End Class

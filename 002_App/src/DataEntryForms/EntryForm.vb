@@ -75,12 +75,13 @@ Friend Class EntryForm
             ' Only labels that pass this check need confirmation, and the others close straight
             ' away.
             If App2.MainForm.HasLabel(CType(Application2.AppState.CurrentCalibration, Calibration.Calibrator).Label) Then
-                Dim prompt As New App.Dialogs3.PromptForm(Localization3.ResourceLookup.GetString(48232), Localization3.ResourceLookup.GetString(16034))
-                If prompt.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    ' DialogResult is set before Close so FormClosing leaves it as OK.
-                    Me.DialogResult = Windows.Forms.DialogResult.OK
-                    Me.Close()
-                End If
+                Using prompt As New App.Dialogs3.PromptForm(Localization3.ResourceLookup.GetString(48232), Localization3.ResourceLookup.GetString(16034))
+                    If prompt.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        ' DialogResult is set before Close so FormClosing leaves it as OK.
+                        Me.DialogResult = Windows.Forms.DialogResult.OK
+                        Me.Close()
+                    End If
+                End Using
             Else
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
@@ -89,6 +90,7 @@ Friend Class EntryForm
         Else
             Dim message As New App.Dialogs.DraggableForm(Localization3.ResourceLookup.GetString(23724), Localization3.ResourceLookup.GetString(3332))
             message.ShowDialog()
+            message.Dispose()
         End If
 
     End Sub

@@ -95,8 +95,9 @@ Partial Class MainForm
     End Function
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim about As New Global.AppUI.MainForm()
-        about.ShowDialog()
+        Using about As New Global.AppUI.MainForm()
+            about.ShowDialog()
+        End Using
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click

@@ -148,11 +148,13 @@ Namespace Views2
             If Not IsValidLong(record.Offset) Then
                 Dim offsetDialog As New DraggableForm(GetString(27688), GetString(3332))
                 offsetDialog.ShowDialog()
+                offsetDialog.Dispose()
                 Return
             End If
             If Not IsValidValue(record) Then
                 Dim valueDialog As New DraggableForm(GetString(27688), GetString(3332))
                 valueDialog.ShowDialog()
+                valueDialog.Dispose()
                 Return
             End If
             _currentKey = record.Caption
@@ -165,6 +167,7 @@ Namespace Views2
             ' started. It does not wait for the work to finish.
             Dim doneDialog As New DraggableForm(GetString(27674), GetString(3332))
             doneDialog.ShowDialog()
+            doneDialog.Dispose()
         End Sub
 
         Private Sub ApplySelectedRecord(sender As Object, e As EventArgs)
@@ -173,11 +176,13 @@ Namespace Views2
             If Trim(record.Caption) = "" Then
                 Dim emptyDialog As New DraggableForm(GetString(23724), GetString(3332))
                 emptyDialog.ShowDialog()
+                emptyDialog.Dispose()
                 Return
             End If
             If MatchesValue(record.Caption, record.Description) Then
                 Dim matchDialog As New DraggableForm(GetString(47896), GetString(3332))
                 matchDialog.ShowDialog()
+                matchDialog.Dispose()
                 Return
             End If
             ' The record is applied only when IsEmptyValue holds for it. Otherwise the dialog is
@@ -185,6 +190,7 @@ Namespace Views2
             If Not IsEmptyValue(record) Then
                 Dim existsDialog As New DraggableForm(GetString(34854), GetString(3332))
                 existsDialog.ShowDialog()
+                existsDialog.Dispose()
                 Return
             End If
             _currentKey = record.Caption
@@ -195,6 +201,7 @@ Namespace Views2
             End If
             Dim doneDialog As New DraggableForm(GetString(34840), GetString(3332))
             doneDialog.ShowDialog()
+            doneDialog.Dispose()
         End Sub
 
         Private Sub ShowEditDialog(sender As Object, e As EventArgs)
@@ -203,14 +210,17 @@ Namespace Views2
             If Not MatchesValue(record.Caption, record.Description) Then
                 Dim matchDialog As New DraggableForm(GetString(25614), GetString(3332))
                 matchDialog.ShowDialog()
+                matchDialog.Dispose()
                 Return
             End If
             ' The user confirms before the range check. Cancelling returns with no state changed.
-            Dim prompt As New PromptForm(GetString(47922) & record.Caption & GetString(4334) & record.Description, GetString(16034))
-            If prompt.ShowDialog() <> DialogResult.OK Then Return
+            Using prompt As New PromptForm(GetString(47922) & record.Caption & GetString(4334) & record.Description, GetString(16034))
+                If prompt.ShowDialog() <> DialogResult.OK Then Return
+            End Using
             If Not IsInRange(record.Caption, record.Description) Then
                 Dim rangeDialog As New DraggableForm(GetString(25614), GetString(3332))
                 rangeDialog.ShowDialog()
+                rangeDialog.Dispose()
                 Return
             End If
             _currentKey = record.Caption
@@ -221,6 +231,7 @@ Namespace Views2
             End If
             Dim doneDialog As New DraggableForm(GetString(25600), GetString(3332))
             doneDialog.ShowDialog()
+            doneDialog.Dispose()
         End Sub
 
         Private Sub ReadSelectedRow(sender As Object, e As MouseEventArgs)
@@ -262,11 +273,13 @@ Namespace Views2
         Private Sub ConfirmSelection(sender As Object, e As EventArgs)
             If ItemList.SelectedItems.Count = 0 Then Return
             Dim selectedText As String = ItemList.SelectedItems(0).SubItems(0).Text
-            Dim prompt As New PromptForm(GetString(47936) & selectedText & GetString(47950), GetString(16034))
-            If prompt.ShowDialog() <> DialogResult.OK Then Return
+            Using prompt As New PromptForm(GetString(47936) & selectedText & GetString(47950), GetString(16034))
+                If prompt.ShowDialog() <> DialogResult.OK Then Return
+            End Using
             If Not IsNullOrBlank(selectedText) Then
                 Dim errorDialog As New DraggableForm(GetString(47972), GetString(3332))
                 errorDialog.ShowDialog()
+                errorDialog.Dispose()
                 Return
             End If
             RowSourceWorker.WorkerReportsProgress = True
@@ -276,6 +289,7 @@ Namespace Views2
             End If
             Dim doneDialog As New DraggableForm(GetString(47958), GetString(3332))
             doneDialog.ShowDialog()
+            doneDialog.Dispose()
         End Sub
     End Class
 End Namespace

@@ -18,6 +18,7 @@ Partial Friend Class MainForm
         editor = New EditorForms.MainForm()
         ' Nothing is saved unless the editor dialog returns OK.
         confirmed = ShowFormDialog(editor) = DialogResult.OK
+        DisposeObject(editor)
         If Not confirmed Then
             Exit Sub
         End If
@@ -67,11 +68,13 @@ Partial Friend Class MainForm
             message = New DraggableForm(DecryptString(48022), DecryptString(3332))
             TrySetFocus(Me)
             ShowFormDialog(message)
+            DisposeObject(message)
         Catch ex As Exception
             SetStatusVisible(GetStatusBar(Me), False)
             message = New DraggableForm(DecryptString(48042), DecryptString(3332))
             TrySetFocus(Me)
             ShowFormDialog(message)
+            DisposeObject(message)
         End Try
     End Sub
 
@@ -89,10 +92,12 @@ Partial Friend Class MainForm
         SetRestoreDirectory(dialog, True)
         confirmed = ShowCommonDialog(dialog) = DialogResult.OK
         If Not confirmed Then
+            DisposeObject(dialog)
             Exit Sub
         End If
 
         result = CompareValues(GetDataGrid(Me), GetSelectedFileName(dialog))
+        DisposeObject(dialog)
         If Not result Then
             Exit Sub
         End If
@@ -105,6 +110,7 @@ Partial Friend Class MainForm
         If result Then
             message = New DraggableForm(DecryptString(26634), DecryptString(3332))
             ShowFormDialog(message)
+            DisposeObject(message)
             Exit Sub
         End If
         ResetForm(Me)
@@ -148,6 +154,7 @@ Partial Friend Class MainForm
         End If
         message = New DraggableForm(DecryptString(26228), DecryptString(3332))
         ShowFormDialog(message)
+        DisposeObject(message)
     End Sub
 
     Private Sub HandleDragEnter(ByVal sender As Object, ByVal e As DragEventArgs)
@@ -185,6 +192,7 @@ Partial Friend Class MainForm
         If result Then
             message = New DraggableForm(DecryptString(26634), DecryptString(3332))
             ShowFormDialog(message)
+            DisposeObject(message)
             Exit Sub
         End If
         ResetForm(Me)
@@ -215,6 +223,7 @@ Partial Friend Class MainForm
         TrySetFocus(Me)
         confirmDialog = New PromptForm(DecryptString(48056), DecryptString(16034))
         confirmed = ShowFormDialog(confirmDialog) = DialogResult.OK
+        DisposeObject(confirmDialog)
         If Not confirmed Then
             Exit Sub
         End If
@@ -263,6 +272,7 @@ Partial Friend Class MainForm
                     If result Then
                         overwriteDialog = New PromptForm(DecryptString(48136), DecryptString(16034))
                         result = ShowFormDialog(overwriteDialog) = DialogResult.OK
+                        DisposeObject(overwriteDialog)
                         If result Then
                             overwrite = True
                         Else
@@ -295,6 +305,7 @@ Partial Friend Class MainForm
         End If
         message = New DraggableForm(DecryptString(48168), DecryptString(3332))
         ShowFormDialog(message)
+        DisposeObject(message)
     End Sub
 
     Private Sub HandleMenuAction1(ByVal sender As Object, ByVal e As EventArgs)

@@ -102,8 +102,9 @@ Namespace App.Editor2
                 ' Or does not short-circuit, so all six picker reads run every time.
                 proceed = startDate.Year <> GetPickerValue(GetDateTimePicker2(Me)).Year Or GetPickerValue(GetDateTimePicker3(Me)).Month <> GetPickerValue(GetDateTimePicker2(Me)).Month Or GetPickerValue(GetDateTimePicker3(Me)).Day <> GetPickerValue(GetDateTimePicker2(Me)).Day
                 If proceed Then
-                    Dim dialog As New App.Dialogs.DraggableForm(DirectCast(ResolveResource(26152), String), DirectCast(ResolveResource(3332), String))
-                    ShowFormDialog(dialog)
+                    Using dialog As New App.Dialogs.DraggableForm(DirectCast(ResolveResource(26152), String), DirectCast(ResolveResource(3332), String))
+                        ShowFormDialog(dialog)
+                    End Using
                     Return
                 End If
             End If

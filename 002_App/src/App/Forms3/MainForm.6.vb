@@ -105,11 +105,13 @@ Namespace App.Forms3
             SetRestoreDirectory(dialog, True)
             Dim selected As Boolean = ShowDialogBox(dialog) = DialogResult.OK
             If Not selected Then
+                dialog.Dispose()
                 Return
             End If
             ' If loading the file into the grid fails, the method stops and the row-count label
             ' keeps its old value.
             Dim loaded As Boolean = ValidatePair(GetDataGridView1(Me), GetFileName(dialog))
+            dialog.Dispose()
             If Not loaded Then
                 Return
             End If

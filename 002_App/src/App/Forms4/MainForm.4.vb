@@ -100,11 +100,13 @@ Namespace App.Forms4
                     If Not IsReady(Me) Then
                         Dim warnForm As New DraggableForm(CStr(LookupObject(26634)), CStr(LookupObject(3332)))
                         ShowFormDialog(warnForm)
+                        warnForm.Dispose()
                     Else
                         RefreshState(Me)
                     End If
                 End If
             End If
+            openfile.Dispose()
         End Sub
 
         Private Function ValidateInputs() As Boolean

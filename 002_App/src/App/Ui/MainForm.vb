@@ -153,23 +153,27 @@ Partial Class 快递出账易综合版
     End Sub
 
     Private Sub SetPasswordMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SetPasswordMenuItem.Click
-        Dim dialog As New Global.App.Ui7.MainForm()
-        dialog.ShowDialog()
+        Using dialog As New Global.App.Ui7.MainForm()
+            dialog.ShowDialog()
+        End Using
     End Sub
 
     Private Sub ChangePasswordMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChangePasswordMenuItem.Click
-        Dim dialog As New Global.App.Ui6.BorderlessForm()
-        dialog.ShowDialog()
+        Using dialog As New Global.App.Ui6.BorderlessForm()
+            dialog.ShowDialog()
+        End Using
     End Sub
 
     Private Sub TemplateDesignerMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TemplateDesignerMenuItem.Click
-        Dim dialog As New Global.App.Editor.MainForm()
-        dialog.ShowDialog()
+        Using dialog As New Global.App.Editor.MainForm()
+            dialog.ShowDialog()
+        End Using
     End Sub
 
     Private Sub FileNameMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FileNameMenuItem.Click
-        Dim dialog As New Global.App.Forms.InputDialog()
-        dialog.ShowDialog()
+        Using dialog As New Global.App.Forms.InputDialog()
+            dialog.ShowDialog()
+        End Using
     End Sub
 
     Private Sub PngButton1_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PngButton1.MouseClick

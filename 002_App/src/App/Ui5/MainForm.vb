@@ -126,6 +126,7 @@ Partial Class MainForm
             End If
             SetLabelText(GetLabel4(Me), IntToText(GetGridRowCount(GetDataGridView1(Me)) - 0))
         End If
+        DisposeObject(openDialog)
     End Sub
 
     Private Sub SaveRecord(sender As Object, e As EventArgs)
