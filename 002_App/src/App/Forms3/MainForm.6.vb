@@ -19,6 +19,7 @@ Namespace App.Forms3
             Dim itemText As String = CStr(GetSubItemText(GetSubItemAt(GetListItemSubItems(GetSelectedListItem(GetSelectedListItems(GetListView1(Me)), 0)), 0)))
             Dim prompt As New PromptForm(CStr(ConcatStrings(GetResourceObject(47936), itemText, GetResourceObject(47950))), CStr(GetResourceObject(16034)))
             Dim confirmed As Boolean = ShowFormDialog(prompt) = DialogResult.OK
+            prompt.Dispose()
             If Not confirmed Then
                 Return
             End If
@@ -28,6 +29,7 @@ Namespace App.Forms3
             If Not accepted Then
                 Dim invalidMessage As New DraggableForm(CStr(GetResourceObject(47972)), CStr(GetResourceObject(3332)))
                 ShowFormDialog(invalidMessage)
+                invalidMessage.Dispose()
                 Return
             End If
             SetWorkerReportsProgress(GetFormState(Me), True)
@@ -40,11 +42,13 @@ Namespace App.Forms3
             End If
             Dim message As New DraggableForm(CStr(GetResourceObject(47958)), CStr(GetResourceObject(3332)))
             ShowFormDialog(message)
+            message.Dispose()
         End Sub
 
         Private Sub OnImportClick(sender As Object, e As EventArgs)
             Dim progress As New ProgressDialog()
             Dim confirmed As Boolean = ShowFormDialog(progress) = DialogResult.OK
+            progress.Dispose()
             If Not confirmed Then
                 Return
             End If
@@ -89,11 +93,13 @@ Namespace App.Forms3
                 Dim message As New DraggableForm(CStr(GetResourceObject(48022)), CStr(GetResourceObject(3332)))
                 FocusControl(Me)
                 ShowFormDialog(message)
+                message.Dispose()
             Catch ex As Exception
                 SetVisible(GetProgressBar(Me), False)
                 Dim errorMessage As New DraggableForm(CStr(GetResourceObject(48042)), CStr(GetResourceObject(3332)))
                 FocusControl(Me)
                 ShowFormDialog(errorMessage)
+                errorMessage.Dispose()
             End Try
         End Sub
 
@@ -122,6 +128,7 @@ Namespace App.Forms3
             If blocked Then
                 Dim message As New DraggableForm(CStr(GetResourceObject(26634)), CStr(GetResourceObject(3332)))
                 ShowFormDialog(message)
+                message.Dispose()
                 Return
             End If
             RunQuery(Me)
@@ -160,6 +167,7 @@ Namespace App.Forms3
             End If
             Dim message As New DraggableForm(CStr(GetResourceObject(26228)), CStr(GetResourceObject(3332)))
             ShowFormDialog(message)
+            message.Dispose()
         End Sub
 
         Private Sub OnFileDragEnter(sender As Object, e As DragEventArgs)
@@ -189,6 +197,7 @@ Namespace App.Forms3
             If blocked Then
                 Dim message As New DraggableForm(CStr(GetResourceObject(26634)), CStr(GetResourceObject(3332)))
                 ShowFormDialog(message)
+                message.Dispose()
                 Return
             End If
             RunQuery(Me)
@@ -203,6 +212,7 @@ Namespace App.Forms3
             Next
             Dim prompt As New PromptForm(CStr(GetResourceObject(48056)), CStr(GetResourceObject(16034)))
             Dim confirmed As Boolean = ShowFormDialog(prompt) = DialogResult.OK
+            prompt.Dispose()
             If Not confirmed Then
                 Return
             End If
@@ -270,6 +280,7 @@ Namespace App.Forms3
                         If IsFlagged(state.Label) Then
                             Dim overwritePrompt As New PromptForm(CStr(GetResourceObject(48136)), CStr(GetResourceObject(16034)))
                             overwrite = ShowFormDialog(overwritePrompt) = DialogResult.OK
+                            overwritePrompt.Dispose()
                         End If
                         asked = True
                     End If
@@ -296,6 +307,7 @@ Namespace App.Forms3
             End If
             Dim message As New DraggableForm(CStr(GetResourceObject(48168)), CStr(GetResourceObject(3332)))
             ShowFormDialog(message)
+            message.Dispose()
         End Sub
 
         Private Sub OnHelpClick(sender As Object, e As EventArgs)

@@ -15,30 +15,34 @@ Namespace App.Forms4
                 Exit Sub
             End If
             Dim itemText As String = CStr(GetSubItemText(GetSubItemAt(GetSubItems(GetSelectedItemAt(GetSelectedItems(GetListView1(Me)), 0)), 0)))
-            Dim prompt As New PromptForm(CStr(JoinThreeStrings(LookupObject(47936), itemText, LookupObject(47950))), CStr(LookupObject(16034)))
-            If ShowFormDialog(prompt) = DialogResult.OK Then
-                If CanProcessValue(itemText) Then
-                    SetWorkerReportsProgress(LoadAuxData(Me), True)
-                    SetWorkerSupportsCancellation(LoadAuxData(Me), True)
-                    ' A running worker is not restarted, yet the started message below still
-                    ' appears.
-                    If Not IsWorkerBusy(LoadAuxData(Me)) Then
-                        StartWorker(LoadAuxData(Me))
+            Using prompt As New PromptForm(CStr(JoinThreeStrings(LookupObject(47936), itemText, LookupObject(47950))), CStr(LookupObject(16034)))
+                If ShowFormDialog(prompt) = DialogResult.OK Then
+                    If CanProcessValue(itemText) Then
+                        SetWorkerReportsProgress(LoadAuxData(Me), True)
+                        SetWorkerSupportsCancellation(LoadAuxData(Me), True)
+                        ' A running worker is not restarted, yet the started message below still
+                        ' appears.
+                        If Not IsWorkerBusy(LoadAuxData(Me)) Then
+                            StartWorker(LoadAuxData(Me))
+                        End If
+                        Dim startedForm As New DraggableForm(CStr(LookupObject(47958)), CStr(LookupObject(3332)))
+                        ShowFormDialog(startedForm)
+                        startedForm.Dispose()
+                    Else
+                        Dim refusedForm As New DraggableForm(CStr(LookupObject(47972)), CStr(LookupObject(3332)))
+                        ShowFormDialog(refusedForm)
+                        refusedForm.Dispose()
                     End If
-                    Dim startedForm As New DraggableForm(CStr(LookupObject(47958)), CStr(LookupObject(3332)))
-                    ShowFormDialog(startedForm)
-                Else
-                    Dim refusedForm As New DraggableForm(CStr(LookupObject(47972)), CStr(LookupObject(3332)))
-                    ShowFormDialog(refusedForm)
                 End If
-            End If
+            End Using
         End Sub
 
         Private Sub HandleSaveClick(sender As Object, e As EventArgs)
-            Dim selectForm As New Database3.MainForm()
-            If Not ShowFormDialog(selectForm) = DialogResult.OK Then
-                Exit Sub
-            End If
+            Using selectForm As New Database3.MainForm()
+                If Not ShowFormDialog(selectForm) = DialogResult.OK Then
+                    Exit Sub
+                End If
+            End Using
             SetSessionLimit(ReadProgress(Me), 0L)
             SetSessionPath(ReadProgress(Me), LookupObject(47986))
             ForwardSessionReset(ReadProgress(Me))
@@ -77,11 +81,13 @@ Namespace App.Forms4
                 Dim doneForm As New DraggableForm(CStr(LookupObject(48022)), CStr(LookupObject(3332)))
                 FocusControl(Me)
                 ShowFormDialog(doneForm)
+                doneForm.Dispose()
             Catch ex As Exception
                 SetControlVisible(ReadProgress(Me), False)
                 Dim errorForm As New DraggableForm(CStr(LookupObject(48042)), CStr(LookupObject(3332)))
                 FocusControl(Me)
                 ShowFormDialog(errorForm)
+                errorForm.Dispose()
             End Try
         End Sub
 
@@ -138,6 +144,7 @@ Namespace App.Forms4
             If ExportHelper.ExportGridWithDialog(ReadDataGrid(Me), CStr(LookupObject(26216)), CStr(LookupObject(3540))) Then
                 Dim doneForm As New DraggableForm(CStr(LookupObject(26228)), CStr(LookupObject(3332)))
                 ShowFormDialog(doneForm)
+                doneForm.Dispose()
             End If
         End Sub
 
@@ -164,6 +171,7 @@ Namespace App.Forms4
             If Not IsReady(Me) Then
                 Dim warnForm As New DraggableForm(CStr(LookupObject(26634)), CStr(LookupObject(3332)))
                 ShowFormDialog(warnForm)
+                warnForm.Dispose()
             Else
                 RefreshState(Me)
             End If
@@ -181,10 +189,11 @@ Namespace App.Forms4
                 ProcessPendingEvents()
                 SetCellValue(GetCellAt(GetCells(GetRowAt(GetGridRows(ReadDataGrid(Me)), row)), 0), "")
             Next
-            Dim startPrompt As New PromptForm(CStr(LookupObject(48056)), CStr(LookupObject(16034)))
-            If Not ShowFormDialog(startPrompt) = DialogResult.OK Then
-                Exit Sub
-            End If
+            Using startPrompt As New PromptForm(CStr(LookupObject(48056)), CStr(LookupObject(16034)))
+                If Not ShowFormDialog(startPrompt) = DialogResult.OK Then
+                    Exit Sub
+                End If
+            End Using
             SetSessionLimit(ReadProgress(Me), 0L)
             SetSessionPath(ReadProgress(Me), LookupObject(48092))
             ForwardSessionReset(ReadProgress(Me))
@@ -250,12 +259,13 @@ Namespace App.Forms4
                     ' placeholder, no prompt is shown and accepted stays False.
                     If Not asked Then
                         If IsPlaceholder(info.Name) Then
-                            Dim confirmPrompt As New PromptForm(CStr(LookupObject(48136)), CStr(LookupObject(16034)))
-                            If ShowFormDialog(confirmPrompt) = DialogResult.OK Then
-                                accepted = True
-                            Else
-                                accepted = False
-                            End If
+                            Using confirmPrompt As New PromptForm(CStr(LookupObject(48136)), CStr(LookupObject(16034)))
+                                If ShowFormDialog(confirmPrompt) = DialogResult.OK Then
+                                    accepted = True
+                                Else
+                                    accepted = False
+                                End If
+                            End Using
                         End If
                         asked = True
                     End If
@@ -280,6 +290,7 @@ Namespace App.Forms4
             End If
             Dim doneForm As New DraggableForm(CStr(LookupObject(48168)), CStr(LookupObject(3332)))
             ShowFormDialog(doneForm)
+            doneForm.Dispose()
         End Sub
 
         Private Sub ExecuteCommand1(sender As Object, e As EventArgs)

@@ -136,6 +136,7 @@ Partial Class MainForm
             If Not IsValidState(Me) Then
                 Dim invalidDialog As New DraggableForm(CStr(LookupResource(26634)), CStr(LookupResource(3332)))
                 ShowFormDialog(invalidDialog)
+                DisposeObject(invalidDialog)
                 Exit Sub
             End If
             Dim tracker As New TimestampTracker
@@ -193,9 +194,11 @@ Partial Class MainForm
             SetControlVisible(GetMyProgress1(Me), False)
             Dim doneDialog As New DraggableForm(CStr(LookupResource(26692)), CStr(LookupResource(3332)))
             ShowFormDialog(doneDialog)
+            DisposeObject(doneDialog)
         Else
             Dim nothingDialog As New DraggableForm(CStr(LookupResource(26706)), CStr(LookupResource(3332)))
             ShowFormDialog(nothingDialog)
+            DisposeObject(nothingDialog)
         End If
     End Sub
 
@@ -239,9 +242,11 @@ Partial Class MainForm
                         If lastValue - firstValue >= 100000L Then
                             Dim tooManyDialog As New DraggableForm(CStr(LookupResource(70440)), CStr(LookupResource(3332)))
                             ShowFormDialog(tooManyDialog)
+                            DisposeObject(tooManyDialog)
                         ElseIf lastValue - firstValue < 0L Then
                             Dim reversedDialog As New DraggableForm(CStr(LookupResource(70150)), CStr(LookupResource(3332)))
                             ShowFormDialog(reversedDialog)
+                            DisposeObject(reversedDialog)
                         Else
                             ' This runs on the UI thread. ProcessPendingEvents lets queued input
                             ' run between numbers, and only then is _cancelRequested read.
@@ -271,14 +276,17 @@ Partial Class MainForm
                 Else
                     Dim missingLastDialog As New DraggableForm(CStr(LookupResource(70224)), CStr(LookupResource(3332)))
                     ShowFormDialog(missingLastDialog)
+                    DisposeObject(missingLastDialog)
                 End If
             Else
                 Dim missingFirstDialog As New DraggableForm(CStr(LookupResource(70246)), CStr(LookupResource(3332)))
                 ShowFormDialog(missingFirstDialog)
+                DisposeObject(missingFirstDialog)
             End If
         Else
             Dim missingCarrierDialog As New DraggableForm(CStr(LookupResource(70268)), CStr(LookupResource(3332)))
             ShowFormDialog(missingCarrierDialog)
+            DisposeObject(missingCarrierDialog)
         End If
     End Sub
 
