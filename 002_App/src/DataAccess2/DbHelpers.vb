@@ -396,6 +396,7 @@ Namespace DataAccess2
             Dim sql As String = GetLocalizedText(20660) & CStr(code) & GetLocalizedText(20810) & CStr(footer) & GetLocalizedText(20834) & CStr(tooltip) & GetLocalizedText(20860)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
+            Try
             If reader.Read() Then
                 item.Id = CLng(reader.GetValue(0))
                 item.Code = CStr(reader.GetValue(1))
@@ -413,6 +414,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return item
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function LoadRateInfo(ByVal code As Object, ByVal area As Object) As Calibration.Calibrator
@@ -421,6 +425,7 @@ Namespace DataAccess2
             Dim sql As String = GetLocalizedText(20916) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
+            Try
             If reader.Read() Then
                 rateRow.Offset = CLng(reader.GetValue(0))
                 rateRow.Label = CStr(reader.GetValue(1))
@@ -434,6 +439,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return rateRow
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function LoadTermInfo(ByVal code As Object, ByVal area As Object) As App.Defaults.DefaultValues
@@ -442,6 +450,7 @@ Namespace DataAccess2
             Dim sql As String = GetLocalizedText(21032) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
+            Try
             If reader.Read() Then
                 termRow.Offset = CLng(reader.GetValue(0))
                 termRow.Caption = CStr(reader.GetValue(1))
@@ -453,6 +462,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return termRow
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function LoadScheduleInfo(ByVal code As Object, ByVal area As Object) As Controls.InitState
@@ -461,6 +473,7 @@ Namespace DataAccess2
             Dim sql As String = GetLocalizedText(21128) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
+            Try
             If reader.Read() Then
                 scheduleRow.Count = CLng(reader.GetValue(0))
                 scheduleRow.Label = CStr(reader.GetValue(1))
@@ -477,6 +490,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return scheduleRow
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function LoadDetailInfo(ByVal code As Object, ByVal area As Object, ByVal weight As Double) As cq.DetailInfo
@@ -485,6 +501,7 @@ Namespace DataAccess2
             Dim sql As String = GetLocalizedText(21278) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21430) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21456) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
+            Try
             If reader.Read() Then
                 detailRow.Id = CLng(reader.GetValue(0))
                 detailRow.Name = CStr(reader.GetValue(1))
@@ -502,6 +519,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return detailRow
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function LoadItemInfo(ByVal code As Object, ByVal weight As Double) As App.State.SessionState
@@ -510,6 +530,7 @@ Namespace DataAccess2
             Dim sql As String = GetLocalizedText(21484) & CStr(code) & GetLocalizedText(21608) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21430) & weight.ToString(Globalization.CultureInfo.InvariantCulture)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
+            Try
             If reader.Read() Then
                 item.Position = CLng(reader.GetValue(0))
                 item.Label = CStr(reader.GetValue(1))
@@ -523,6 +544,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return item
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function LoadItems(ByVal code As Object, ByVal weight As Double, ByRef items() As App.State.SessionState) As Boolean
@@ -585,6 +609,7 @@ Namespace DataAccess2
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Dim index As Long = -1
+            Try
             If reader.HasRows Then
                 Do While reader.Read()
                     index += 1
@@ -597,6 +622,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return False
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function FillNameArray(ByRef names() As String, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
@@ -605,6 +633,7 @@ Namespace DataAccess2
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Dim index As Long = -1
+            Try
             If reader.HasRows Then
                 Do While reader.Read()
                     index += 1
@@ -617,6 +646,9 @@ Namespace DataAccess2
                 reader.Close()
                 Return False
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function LoadTable(ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
