@@ -42,15 +42,15 @@ Public Class AccountsTests
 
     <Fact>
     Public Sub AccountsStripGatesItsTilesByTheSignedInUser()
-        Dim user = Application2.AppState.dda
-        Application2.AppState.dda = New App.Workflow.WorkflowState With {.Note = "66698"}
+        Dim user = Application2.AppState.CurrentUser
+        Application2.AppState.CurrentUser = New App.Workflow.WorkflowState With {.Note = "66698"}
         Using strip As New App.Ui4.MainForm()
             Try
                 For Each handler As String In {"帐套管理_Load", "帐套管理_Closing"}
                     GetType(App.Ui4.MainForm).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(strip, {strip, Nothing})
                 Next
             Finally
-                Application2.AppState.dda = user
+                Application2.AppState.CurrentUser = user
             End Try
             Assert.False(strip.PngButtonLable1.Enabled)
             Assert.True(strip.PngButtonLable2.Enabled)

@@ -66,7 +66,7 @@ Public Class StartTests
         IO.File.Copy(IO.Path.Combine(Environment.CurrentDirectory, "..", "..", "..", "..", "002_App", "src", "Resources", "Regions.dat"), regions, True)
         Dim login As Views.登录 = ProgramForm("登录")
         SignIn(login, "28612", "28626", "AB12")
-        Assert.True(Application2.AppState.dda.IsReady)
+        Assert.True(Application2.AppState.CurrentUser.IsReady)
         Assert.False(login.Visible)
         Dim firstRun As Screens.FirstRunForm = ProgramForm("FirstRunForm")
         Assert.True(firstRun.Visible)

@@ -12,12 +12,12 @@ Namespace Application2
         ''' <summary>The connection holder, loaded from the settings file when first used.</summary>
         Public Shared ddt As Configuration.SettingsLoader = LoadSettings()
         ''' <summary>The signed-in user.</summary>
-        Public Shared dda As New App.Workflow.WorkflowState
+        Public Shared CurrentUser As New App.Workflow.WorkflowState
         Public Shared Events As New Global.Events.EventHub
 
         ''' <summary>Signed-in user name and password, and the INI values read at login.</summary>
-        Public Shared dcy As String = ""
-        Public Shared dcz As String = ""
+        Public Shared UserName As String = ""
+        Public Shared UserPassword As String = ""
         Public Shared dcv As String = ""
         Public Shared dcw As String = ""
         ''' <summary>The working date: the server's date at login.</summary>

@@ -34,14 +34,14 @@ Partial Class MainForm
 
         ' The button is enabled only when this check passes. CType throws if CurrentWorkflow is
         ' not a WorkflowState.
-        allowed = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(36406), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        allowed = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(36406), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If allowed = True Then
             PngButtonLable1.Enabled = True
         Else
             PngButtonLable1.Enabled = False
         End If
 
-        allowed = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(36418), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        allowed = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(36418), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If allowed = True Then
             PngButtonLable2.Enabled = True
         Else

@@ -35,7 +35,7 @@ Friend Class MainForm
 
         ' Each tile is enabled only when HasPermission returns True for its resource key. These
         ' checks are the only place here that set Enabled, so they are applied once per load.
-        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25746), DirectCast(Application2.AppState.dda, WorkflowState).Note, DirectCast(Application2.AppState.dda, WorkflowState).IsReady) Then
+        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25746), DirectCast(Application2.AppState.CurrentUser, WorkflowState).Note, DirectCast(Application2.AppState.CurrentUser, WorkflowState).IsReady) Then
             Me.PngButtonLable1.Enabled = True
         Else
             Me.PngButtonLable1.Enabled = False
@@ -43,19 +43,19 @@ Friend Class MainForm
 
         ' Tile 3 opens the second dialog, so its key is checked here. Tile 2, checked next, opens
         ' the third dialog.
-        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25758), DirectCast(Application2.AppState.dda, WorkflowState).Note, DirectCast(Application2.AppState.dda, WorkflowState).IsReady) Then
+        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25758), DirectCast(Application2.AppState.CurrentUser, WorkflowState).Note, DirectCast(Application2.AppState.CurrentUser, WorkflowState).IsReady) Then
             Me.PngButtonLable3.Enabled = True
         Else
             Me.PngButtonLable3.Enabled = False
         End If
 
-        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25770), DirectCast(Application2.AppState.dda, WorkflowState).Note, DirectCast(Application2.AppState.dda, WorkflowState).IsReady) Then
+        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25770), DirectCast(Application2.AppState.CurrentUser, WorkflowState).Note, DirectCast(Application2.AppState.CurrentUser, WorkflowState).IsReady) Then
             Me.PngButtonLable2.Enabled = True
         Else
             Me.PngButtonLable2.Enabled = False
         End If
 
-        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25782), DirectCast(Application2.AppState.dda, WorkflowState).Note, DirectCast(Application2.AppState.dda, WorkflowState).IsReady) Then
+        If ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(25782), DirectCast(Application2.AppState.CurrentUser, WorkflowState).Note, DirectCast(Application2.AppState.CurrentUser, WorkflowState).IsReady) Then
             Me.PngButtonLable4.Enabled = True
         Else
             Me.PngButtonLable4.Enabled = False

@@ -33,9 +33,9 @@ Namespace PanelShell
         Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim allowed As Boolean
 
-            ' AppState.dda is cast again for every check. The form fails to load with
+            ' AppState.CurrentUser is cast again for every check. The form fails to load with
             ' InvalidCastException if it is not a WorkflowState.
-            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50266), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50266), DirectCast(AppState.CurrentUser, WorkflowState).Note, DirectCast(AppState.CurrentUser, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable1.Enabled = True
             Else
@@ -45,7 +45,7 @@ Namespace PanelShell
                 Me.MyPanel1.Visible = False
             End If
 
-            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50278), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50278), DirectCast(AppState.CurrentUser, WorkflowState).Note, DirectCast(AppState.CurrentUser, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable2.Enabled = True
             Else
@@ -53,7 +53,7 @@ Namespace PanelShell
                 Me.MyPanel2.Visible = False
             End If
 
-            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50290), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50290), DirectCast(AppState.CurrentUser, WorkflowState).Note, DirectCast(AppState.CurrentUser, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable3.Enabled = True
             Else
@@ -61,7 +61,7 @@ Namespace PanelShell
                 Me.MyPanel3.Visible = False
             End If
 
-            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50302), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50302), DirectCast(AppState.CurrentUser, WorkflowState).Note, DirectCast(AppState.CurrentUser, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable4.Enabled = True
             Else
@@ -69,7 +69,7 @@ Namespace PanelShell
                 Me.MyPanel4.Visible = False
             End If
 
-            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50314), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50314), DirectCast(AppState.CurrentUser, WorkflowState).Note, DirectCast(AppState.CurrentUser, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable5.Enabled = True
             Else
@@ -77,7 +77,7 @@ Namespace PanelShell
                 Me.MyPanel5.Visible = False
             End If
 
-            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50326), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50326), DirectCast(AppState.CurrentUser, WorkflowState).Note, DirectCast(AppState.CurrentUser, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable6.Enabled = True
             Else
@@ -85,7 +85,7 @@ Namespace PanelShell
                 Me.MyPanel6.Visible = False
             End If
 
-            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50338), DirectCast(AppState.dda, WorkflowState).Note, DirectCast(AppState.dda, WorkflowState).IsReady)
+            allowed = PermissionChecker.HasPermission(ResourceLookup.GetString(50338), DirectCast(AppState.CurrentUser, WorkflowState).Note, DirectCast(AppState.CurrentUser, WorkflowState).IsReady)
             If allowed Then
                 Me.PngButtonLable7.Enabled = True
             Else

@@ -51,14 +51,14 @@ Partial Class MainForm
 
         ' Each check passes a permission key plus the workflow's Note and IsReady. A False result
         ' disables the button, so that page cannot be opened from this toolbar.
-        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(69954), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(69954), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If BANGDINGYES Then
             PngButtonLable1.Enabled = True
         Else
             PngButtonLable1.Enabled = False
         End If
 
-        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(69966), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(69966), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If BANGDINGYES Then
             PngButtonLable2.Enabled = True
         Else
@@ -67,14 +67,14 @@ Partial Class MainForm
 
         ' The keys are not in button order: this key governs button 4, and the next one governs
         ' button 3.
-        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(69978), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(69978), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If BANGDINGYES Then
             PngButtonLable4.Enabled = True
         Else
             PngButtonLable4.Enabled = False
         End If
 
-        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(69990), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(69990), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If BANGDINGYES Then
             PngButtonLable3.Enabled = True
         Else
@@ -82,21 +82,21 @@ Partial Class MainForm
         End If
 
         ' Likewise, this key governs button 6, and the next one governs button 5.
-        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(70002), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(70002), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If BANGDINGYES Then
             PngButtonLable6.Enabled = True
         Else
             PngButtonLable6.Enabled = False
         End If
 
-        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(70014), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(70014), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If BANGDINGYES Then
             PngButtonLable5.Enabled = True
         Else
             PngButtonLable5.Enabled = False
         End If
 
-        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(70026), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        BANGDINGYES = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(70026), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If BANGDINGYES Then
             PngButtonLable7.Enabled = True
         Else

@@ -240,9 +240,9 @@ Partial Class 登录
                     Label9.Visible = True
                     Label9.Text = CStr(ResourceLookup.GetString(28572))
                 ElseIf DataAccessHelper.CheckRecordExists(userName, password) Then
-                    AppState.dda = DataAccessHelper.LoadRecord(userName)
-                    AppState.dcy = userName
-                    AppState.dcz = password
+                    AppState.CurrentUser = DataAccessHelper.LoadRecord(userName)
+                    AppState.UserName = userName
+                    AppState.UserPassword = password
                     Timer2.Enabled = False
                     Timer1.Enabled = False
                     If CheckTrial() Then
@@ -276,13 +276,13 @@ Partial Class 登录
                     Label9.Visible = True
                     Label9.Text = CStr(ResourceLookup.GetString(28572))
                 ElseIf Trim(MyTextBox1.Text) = CStr(ResourceLookup.GetString(28612)) And Trim(MyTextBox2.Text) = CStr(ResourceLookup.GetString(28626)) Then
-                    AppState.dcy = offlineUser
-                    AppState.dcz = offlinePassword
-                    CType(AppState.dda, WorkflowState).SecondText = ""
-                    CType(AppState.dda, WorkflowState).IsReady = True
-                    CType(AppState.dda, WorkflowState).ThirdText = CStr(ResourceLookup.GetString(28626))
-                    CType(AppState.dda, WorkflowState).Note = ""
-                    CType(AppState.dda, WorkflowState).FirstText = CStr(ResourceLookup.GetString(28612))
+                    AppState.UserName = offlineUser
+                    AppState.UserPassword = offlinePassword
+                    CType(AppState.CurrentUser, WorkflowState).SecondText = ""
+                    CType(AppState.CurrentUser, WorkflowState).IsReady = True
+                    CType(AppState.CurrentUser, WorkflowState).ThirdText = CStr(ResourceLookup.GetString(28626))
+                    CType(AppState.CurrentUser, WorkflowState).Note = ""
+                    CType(AppState.CurrentUser, WorkflowState).FirstText = CStr(ResourceLookup.GetString(28612))
                     Timer2.Enabled = False
                     Timer1.Enabled = False
                     If CheckTrial() Then

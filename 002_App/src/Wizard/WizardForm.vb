@@ -35,21 +35,21 @@ Namespace Wizard
 
             ' Permission keys do not follow tile order: 35280 gates tile 1, 35292 gates tile 3 and
             ' 35304 gates tile 2.
-            Dim IsAuth As Boolean = PermissionChecker.HasPermission(ResourceLookup.GetString(35280), CType(AppState.dda, WorkflowState).Note, CType(AppState.dda, WorkflowState).IsReady)
+            Dim IsAuth As Boolean = PermissionChecker.HasPermission(ResourceLookup.GetString(35280), CType(AppState.CurrentUser, WorkflowState).Note, CType(AppState.CurrentUser, WorkflowState).IsReady)
             If IsAuth Then
                 PngButtonLable1.Enabled = True
             Else
                 PngButtonLable1.Enabled = False
             End If
 
-            IsAuth = PermissionChecker.HasPermission(ResourceLookup.GetString(35292), CType(AppState.dda, WorkflowState).Note, CType(AppState.dda, WorkflowState).IsReady)
+            IsAuth = PermissionChecker.HasPermission(ResourceLookup.GetString(35292), CType(AppState.CurrentUser, WorkflowState).Note, CType(AppState.CurrentUser, WorkflowState).IsReady)
             If IsAuth Then
                 PngButtonLable3.Enabled = True
             Else
                 PngButtonLable3.Enabled = False
             End If
 
-            IsAuth = PermissionChecker.HasPermission(ResourceLookup.GetString(35304), CType(AppState.dda, WorkflowState).Note, CType(AppState.dda, WorkflowState).IsReady)
+            IsAuth = PermissionChecker.HasPermission(ResourceLookup.GetString(35304), CType(AppState.CurrentUser, WorkflowState).Note, CType(AppState.CurrentUser, WorkflowState).IsReady)
             If IsAuth Then
                 PngButtonLable2.Enabled = True
             Else

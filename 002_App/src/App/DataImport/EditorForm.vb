@@ -48,7 +48,7 @@ Namespace App.DataImport
                 Dim notes As String = ""
                 ' Read once before the loop, so every entry saved in this run carries the same
                 ' user name.
-                notes = CStr(Application2.AppState.dcy)
+                notes = CStr(Application2.AppState.UserName)
 
                 SetTaskProgressValue(GetTaskProgress(Me), 0)
                 SetTaskProgressStatus(GetTaskProgress(Me), LoadResourceById(35194))

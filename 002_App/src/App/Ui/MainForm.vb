@@ -118,7 +118,7 @@ Partial Class 快递出账易综合版
     ''' </summary>
     Private Sub MainWindow_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Me.ContextMenuStrip = ContextMenuStrip1
-        ToolStripStatusLabel1.Text = Application2.AppState.dcy
+        ToolStripStatusLabel1.Text = Application2.AppState.UserName
         ToolStripStatusLabel5.Text = Application2.AppState.ddb.ToShortDateString()
         ToolStripStatusLabel3.Text = ""
         ShowClock()

@@ -36,28 +36,28 @@ Partial Class MainForm
         AddHandler Application2.AppState.Events.StatusChanged, AddressOf 退出全局程序
         加载背景()
 
-        状态 = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(66686), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        状态 = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(66686), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If 状态 Then
             Me.PngButtonLable1.Enabled = True
         Else
             Me.PngButtonLable1.Enabled = False
         End If
 
-        状态 = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(66698), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        状态 = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(66698), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If 状态 Then
             Me.PngButtonLable2.Enabled = True
         Else
             Me.PngButtonLable2.Enabled = False
         End If
 
-        状态 = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(66710), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        状态 = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(66710), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If 状态 Then
             Me.PngButtonLable3.Enabled = True
         Else
             Me.PngButtonLable3.Enabled = False
         End If
 
-        状态 = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(66722), CType(Application2.AppState.dda, App.Workflow.WorkflowState).Note, CType(Application2.AppState.dda, App.Workflow.WorkflowState).IsReady)
+        状态 = ab.PermissionChecker.HasPermission(Localization3.ResourceLookup.GetString(66722), CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).Note, CType(Application2.AppState.CurrentUser, App.Workflow.WorkflowState).IsReady)
         If 状态 Then
             Me.PngButtonLable4.Enabled = True
         Else

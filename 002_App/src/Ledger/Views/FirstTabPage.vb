@@ -305,7 +305,7 @@ Partial Friend Class FirstTabPage
     End Sub
 
     Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
-        If ab.PermissionChecker.HasPermission(ResourceLookup.GetString(60184), Application2.AppState.dda.Note, Application2.AppState.dda.IsReady) Then
+        If ab.PermissionChecker.HasPermission(ResourceLookup.GetString(60184), Application2.AppState.CurrentUser.Note, Application2.AppState.CurrentUser.IsReady) Then
             ' Requires an account with name and ID; otherwise nothing is written.
             If _currentRecord.FirstText <> "" And _currentRecord.SecondText <> "" Then
                 Dim prompt As New PromptForm(ResourceLookup.GetString(60196) & _currentRecord.FirstText & ResourceLookup.GetString(60214), ResourceLookup.GetString(16034))

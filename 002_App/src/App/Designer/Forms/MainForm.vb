@@ -19,7 +19,7 @@ Friend Class MainForm
     ''' </summary>
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim allowed As Boolean
-        allowed = Global.ab.PermissionChecker.HasPermission("FirstTabPermission", CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).IsReady)
+        allowed = Global.ab.PermissionChecker.HasPermission("FirstTabPermission", CType(Global.Application2.AppState.CurrentUser, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.CurrentUser, Global.App.Workflow.WorkflowState).IsReady)
         If allowed Then
             PngButtonLable1.Enabled = True
         Else
@@ -28,14 +28,14 @@ Friend Class MainForm
             ' buttons stay side by side.
             MyPanel1.Visible = False
         End If
-        allowed = Global.ab.PermissionChecker.HasPermission("SecondTabPermission", CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).IsReady)
+        allowed = Global.ab.PermissionChecker.HasPermission("SecondTabPermission", CType(Global.Application2.AppState.CurrentUser, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.CurrentUser, Global.App.Workflow.WorkflowState).IsReady)
         If allowed Then
             PngButtonLable2.Enabled = True
         Else
             PngButtonLable2.Enabled = False
             MyPanel2.Visible = False
         End If
-        allowed = Global.ab.PermissionChecker.HasPermission("ThirdTabPermission", CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.dda, Global.App.Workflow.WorkflowState).IsReady)
+        allowed = Global.ab.PermissionChecker.HasPermission("ThirdTabPermission", CType(Global.Application2.AppState.CurrentUser, Global.App.Workflow.WorkflowState).Note, CType(Global.Application2.AppState.CurrentUser, Global.App.Workflow.WorkflowState).IsReady)
         If allowed Then
             PngButtonLable3.Enabled = True
         Else
