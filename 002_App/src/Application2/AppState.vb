@@ -21,7 +21,7 @@ Namespace Application2
         Public Shared dcv As String = ""
         Public Shared dcw As String = ""
         ''' <summary>The working date: the server's date at login.</summary>
-        Public Shared ddb As Date = Now
+        Public Shared WorkingDate As Date = Now
 
         ''' <summary>Dialog results, each set by the dialog and read by the form that opened it.</summary>
         Public Shared CurrentState As Object

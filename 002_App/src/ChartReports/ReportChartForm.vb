@@ -39,7 +39,7 @@ Partial Class ReportChartForm
             Chart2.Series(CStr(ResourceLookup.GetString(70686))).Points.Add(3)
             Chart2.Series(CStr(ResourceLookup.GetString(12418))).Points(Chart2.Series(CStr(ResourceLookup.GetString(12418))).Points.Count - 1).AxisLabel = index.ToString() & CStr(ResourceLookup.GetString(70966))
         Next
-        Dim baseDate As DateTime = CDate(Format(Application2.AppState.ddb, CStr(ResourceLookup.GetString(25520))))
+        Dim baseDate As DateTime = CDate(Format(Application2.AppState.WorkingDate, CStr(ResourceLookup.GetString(25520))))
         ' Both pickers take the work date's day and differ only in the time-of-day text appended
         ' from resources.
         CType(BegTime, DateTimePicker).Value = CDate(CStr(baseDate) & CStr(ResourceLookup.GetString(26108)))

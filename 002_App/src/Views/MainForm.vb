@@ -337,8 +337,8 @@ Partial Class 登录
 
     Private Sub BackgroundWorker2_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         If AppState.ddt.HasChanges() Then
-            If Not QueryServerTime(AppState.ddb, CType(AppState.ddt.GetFirstValue(), MySqlConnection)) Then
-                AppState.ddb = CDate(Format(Now, CStr(ResourceLookup.GetString(16046))))
+            If Not QueryServerTime(AppState.WorkingDate, CType(AppState.ddt.GetFirstValue(), MySqlConnection)) Then
+                AppState.WorkingDate = CDate(Format(Now, CStr(ResourceLookup.GetString(16046))))
             End If
         Else
             AppState.ddt.IsReady()

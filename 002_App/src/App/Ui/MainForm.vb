@@ -119,7 +119,7 @@ Partial Class 快递出账易综合版
     Private Sub MainWindow_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Me.ContextMenuStrip = ContextMenuStrip1
         ToolStripStatusLabel1.Text = Application2.AppState.UserName
-        ToolStripStatusLabel5.Text = Application2.AppState.ddb.ToShortDateString()
+        ToolStripStatusLabel5.Text = Application2.AppState.WorkingDate.ToShortDateString()
         ToolStripStatusLabel3.Text = ""
         ShowClock()
         _pendingItem = New Global.App.Designer.Forms.MainForm()
