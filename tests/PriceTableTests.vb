@@ -56,6 +56,6 @@ Public Class PriceTableTests
         End Using
         Assert.IsType(Of MySqlException)(failure)
         Assert.Contains("42256T14328", failure.Message)
-        Assert.Equal(3.0, CType(Application2.AppState.dec, Controls.InitState).Weight)
+        Assert.Equal(3.0, CType(Application2.AppState.CurrentInitState, Controls.InitState).Weight)
     End Sub
 End Class

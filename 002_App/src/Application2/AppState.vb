@@ -28,12 +28,12 @@ Namespace Application2
         Public Shared CurrentItem As Object
         Public Shared CurrentCalibration As Object
         Public Shared CalibrationChanged As Boolean
-        Public Shared dee As Object
-        Public Shared def As Boolean
+        Public Shared CurrentDetail As Object
+        Public Shared DetailChanged As Boolean
         Public Shared data1 As Object
         Public Shared DataChanged As Boolean
-        Public Shared deg As String = ""
-        Public Shared dec As Object
+        Public Shared InputText As String = ""
+        Public Shared CurrentInitState As Object
         Public Shared EditedRecord As Object
         Public Shared PeriodText As String = ""
 

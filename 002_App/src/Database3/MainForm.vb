@@ -71,14 +71,14 @@ Friend Class MainForm
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Shared state is written and the flag is set before validation, so it still holds this
         ' attempt when the name is blank or the prompt is declined.
-        Application2.AppState.dee = Me.CollectFormData()
-        Application2.AppState.def = True
+        Application2.AppState.CurrentDetail = Me.CollectFormData()
+        Application2.AppState.DetailChanged = True
 
         ' A name that is empty or only spaces shows a message and keeps the dialog open.
-        If Trim(CType(Application2.AppState.dee, cq.DetailInfo).Name) <> "" Then
+        If Trim(CType(Application2.AppState.CurrentDetail, cq.DetailInfo).Name) <> "" Then
             ' When the record already exists, the user must confirm. Declining leaves the dialog
             ' open with the data still in shared state.
-            If DataAccess7.DatabaseHelper.CheckRecordExists(CType(Application2.AppState.dee, cq.DetailInfo).Name) Then
+            If DataAccess7.DatabaseHelper.CheckRecordExists(CType(Application2.AppState.CurrentDetail, cq.DetailInfo).Name) Then
                 Dim prompt As New App.Dialogs3.PromptForm(CStr(Localization3.ResourceLookup.GetString(48232)), CStr(Localization3.ResourceLookup.GetString(16034)))
                 If prompt.ShowDialog() = DialogResult.OK Then
                     Me.DialogResult = DialogResult.OK

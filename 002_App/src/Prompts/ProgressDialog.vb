@@ -1,7 +1,7 @@
 Namespace Prompts
 ''' <summary>
 ''' The copy-to-all dialog of the price table (App.Forms3): the values typed here go, as an
-''' InitState in AppState.dec, to every region. Its own file is not in the first commit: written from
+''' InitState in AppState.CurrentInitState, to every region. Its own file is not in the first commit: written from
 ''' its caller as Database3.MainForm serves App.Forms4. No captions exist for its boxes: they take,
 ''' in order, Label, Scale, Ratio, Speed, Angle, Delay and Weight.
 ''' </summary>
@@ -29,7 +29,7 @@ Friend Class ProgressDialog
         Me.Controls.Add(Button2)
     End Sub
 
-    ''' <summary>The typed values are kept in AppState.dec before any check, as Database3.MainForm keeps its own.</summary>
+    ''' <summary>The typed values are kept in AppState.CurrentInitState before any check, as Database3.MainForm keeps its own.</summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
         Dim state As New Controls.InitState
         state.Label = Boxes(0).Text
@@ -39,7 +39,7 @@ Friend Class ProgressDialog
         state.Angle = Val(Boxes(4).Text)
         state.Delay = Val(Boxes(5).Text)
         state.Weight = Val(Boxes(6).Text)
-        Application2.AppState.dec = state
+        Application2.AppState.CurrentInitState = state
         If Trim(CStr(state.Label)) = "" Then
             Dim message As New App.Dialogs.DraggableForm(Localization3.ResourceLookup.GetString(23724), Localization3.ResourceLookup.GetString(3332))
             message.ShowDialog()

@@ -60,11 +60,11 @@ Partial Class InputDialog
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As System.EventArgs) Handles Button1.Click
-        ' The text is stored before validation, so a blank or declined entry still overwrites deg.
-        Application2.AppState.deg = TextBox1.Text
+        ' The text is stored before validation, so a blank or declined entry still overwrites InputText.
+        Application2.AppState.InputText = TextBox1.Text
         ' Whitespace-only input counts as blank, but the untrimmed text is what gets matched.
-        If Trim(Application2.AppState.deg) <> "" Then
-            If DataLayer.DataAccess16.HasMatchingRecord(Application2.AppState.deg) Then
+        If Trim(Application2.AppState.InputText) <> "" Then
+            If DataLayer.DataAccess16.HasMatchingRecord(Application2.AppState.InputText) Then
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
             Else

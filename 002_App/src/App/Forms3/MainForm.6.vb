@@ -58,9 +58,9 @@ Namespace App.Forms3
             SetVisible(GetProgressBar(Me), True)
             ProcessPendingEvents()
             Dim state As InitState = New InitState()
-            ' The fresh InitState is replaced at once by the shared AppState.dec object, and the
+            ' The fresh InitState is replaced at once by the shared AppState.CurrentInitState object, and the
             ' loop writes into that object.
-            state = DirectCast(AppState.dec, InitState)
+            state = DirectCast(AppState.CurrentInitState, InitState)
             ' The loop runs over whatever rows holds after ReadStringRows, not over this
             ' one-element starting array.
             Dim rows As String() = New String(0) {}

@@ -51,7 +51,7 @@ Namespace App.Forms4
             ' The same info instance is reused for every row, and only Category changes per row. Every
             ' IsValidEntry or IsEmptyValue call therefore receives that one object.
             Dim info As New cq.DetailInfo()
-            info = CType(AppState.dee, cq.DetailInfo)
+            info = CType(AppState.CurrentDetail, cq.DetailInfo)
             Dim rows(0) As String
             DatabaseHelper.ReadStringRows(rows)
             Try
