@@ -30,9 +30,9 @@ Public Class SharedLayerTests
         Dim hub As New Global.Events.EventHub()
         Dim seen As New List(Of String)
         Dim handler As New Global.Events.EventHub.StringEventHandler(AddressOf seen.Add)
-        hub.emk(handler)
+        hub.AddStatusHandler(handler)
         hub.NotifyThemeChanged("a")
-        hub.eml(handler)
+        hub.RemoveStatusHandler(handler)
         hub.NotifyThemeChanged("b")
         Assert.Equal({"a"}, seen.ToArray())
     End Sub

@@ -145,10 +145,10 @@ Partial Friend Class MainForm
         w.RunWorkerAsync()
     End Sub
     Friend Shared Sub RemoveHubHandler(hub As Events.EventHub, h As Events.EventHub.ProgressHandler)
-        hub.emo(h)
+        hub.RemoveProgressHandler(h)
     End Sub
     Friend Shared Sub RemoveHubRequestHandler(hub As Events.EventHub, h As Events.EventHub.StringEventHandler)
-        hub.eml(h)
+        hub.RemoveStatusHandler(h)
     End Sub
     Friend Shared Sub RefreshSearchView(f As MainForm)
         f.OnSpareHookA()

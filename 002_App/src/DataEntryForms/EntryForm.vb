@@ -31,8 +31,8 @@ Friend Class EntryForm
 
     '关闭窗体
     Private Sub MyForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Application2.AppState.Events.emo(AddressOf Messager_OK)
-        Application2.AppState.Events.eml(AddressOf Messager_Text)
+        Application2.AppState.Events.RemoveProgressHandler(AddressOf Messager_OK)
+        Application2.AppState.Events.RemoveStatusHandler(AddressOf Messager_Text)
         ' Every close that is not OK, including the title-bar button, reaches the caller as No.
         If Me.DialogResult <> DialogResult.OK Then
             DialogResult = Windows.Forms.DialogResult.No
@@ -41,9 +41,9 @@ Friend Class EntryForm
 
     Private Sub MyForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowBorderStyle = FormBorderStyle.FixedSingle
-        Application2.AppState.Events.emn(AddressOf Messager_OK)
+        Application2.AppState.Events.AddProgressHandler(AddressOf Messager_OK)
         HandleAppClose()
-        Application2.AppState.Events.emk(AddressOf Messager_Text)
+        Application2.AppState.Events.AddStatusHandler(AddressOf Messager_Text)
         HandleAppMessage()
     End Sub
 

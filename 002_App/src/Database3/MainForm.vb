@@ -10,8 +10,8 @@ Friend Class MainForm
     ''' No, so the caller sees only OK or No.
     ''' </summary>
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Application2.AppState.Events.emo(New Global.Events.EventHub.ProgressHandler(AddressOf Hub_Progress))
-        Application2.AppState.Events.eml(New Global.Events.EventHub.StringEventHandler(AddressOf Hub_Message))
+        Application2.AppState.Events.RemoveProgressHandler(New Global.Events.EventHub.ProgressHandler(AddressOf Hub_Progress))
+        Application2.AppState.Events.RemoveStatusHandler(New Global.Events.EventHub.StringEventHandler(AddressOf Hub_Message))
         If Me.DialogResult <> DialogResult.OK Then
             Me.DialogResult = DialogResult.No
         End If
@@ -22,9 +22,9 @@ Friend Class MainForm
         Me.WindowBorderStyle = FormBorderStyle.FixedSingle
         ' Subscribing first and then refreshing once means the form starts from the current state
         ' instead of waiting for the next event.
-        Application2.AppState.Events.emn(New Global.Events.EventHub.ProgressHandler(AddressOf Hub_Progress))
+        Application2.AppState.Events.AddProgressHandler(New Global.Events.EventHub.ProgressHandler(AddressOf Hub_Progress))
         UpdateProgress()
-        Application2.AppState.Events.emk(New Global.Events.EventHub.StringEventHandler(AddressOf Hub_Message))
+        Application2.AppState.Events.AddStatusHandler(New Global.Events.EventHub.StringEventHandler(AddressOf Hub_Message))
         UpdateMessage()
     End Sub
 

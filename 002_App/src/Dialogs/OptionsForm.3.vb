@@ -560,19 +560,19 @@ Partial Friend Class OptionsForm
     End Sub
 
     Friend Shared Sub AddChangedListener(ByVal e As Object, ByVal o As Object)
-        CType(e, Global.Events.EventHub).emn(CType(o, Global.Events.EventHub.ProgressHandler))
+        CType(e, Global.Events.EventHub).AddProgressHandler(CType(o, Global.Events.EventHub.ProgressHandler))
     End Sub
 
     Friend Shared Sub RemoveChangedListener(ByVal e As Object, ByVal o As Object)
-        CType(e, Global.Events.EventHub).emo(CType(o, Global.Events.EventHub.ProgressHandler))
+        CType(e, Global.Events.EventHub).RemoveProgressHandler(CType(o, Global.Events.EventHub.ProgressHandler))
     End Sub
 
     Friend Shared Sub AddErrorListener(ByVal e As Object, ByVal o As Object)
-        CType(e, Global.Events.EventHub).emk(CType(o, Global.Events.EventHub.StringEventHandler))
+        CType(e, Global.Events.EventHub).AddStatusHandler(CType(o, Global.Events.EventHub.StringEventHandler))
     End Sub
 
     Friend Shared Sub RemoveErrorListener(ByVal e As Object, ByVal o As Object)
-        CType(e, Global.Events.EventHub).eml(CType(o, Global.Events.EventHub.StringEventHandler))
+        CType(e, Global.Events.EventHub).RemoveStatusHandler(CType(o, Global.Events.EventHub.StringEventHandler))
     End Sub
 
     Friend Shared Sub RunPreviewStep(ByVal e As Object)

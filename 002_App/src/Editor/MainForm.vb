@@ -209,9 +209,9 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Pairs with the emn and emk calls in Load, using delegates to the same two handlers.
-        Global.Application2.AppState.Events.emo(New Global.Events.EventHub.ProgressHandler(AddressOf OnProgressChanged))
-        Global.Application2.AppState.Events.eml(New Global.Events.EventHub.StringEventHandler(AddressOf OnStatusChanged))
+        ' Pairs with the AddProgressHandler and AddStatusHandler calls in Load, using delegates to the same two handlers.
+        Global.Application2.AppState.Events.RemoveProgressHandler(New Global.Events.EventHub.ProgressHandler(AddressOf OnProgressChanged))
+        Global.Application2.AppState.Events.RemoveStatusHandler(New Global.Events.EventHub.StringEventHandler(AddressOf OnStatusChanged))
     End Sub
 
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
@@ -219,9 +219,9 @@ Partial Friend Class MainForm
         ' The form is shown and painted before the event hookups and the refresh calls run.
         Me.Show()
         Me.Refresh()
-        Global.Application2.AppState.Events.emn(New Global.Events.EventHub.ProgressHandler(AddressOf OnProgressChanged))
+        Global.Application2.AppState.Events.AddProgressHandler(New Global.Events.EventHub.ProgressHandler(AddressOf OnProgressChanged))
         RefreshProgress()
-        Global.Application2.AppState.Events.emk(New Global.Events.EventHub.StringEventHandler(AddressOf OnStatusChanged))
+        Global.Application2.AppState.Events.AddStatusHandler(New Global.Events.EventHub.StringEventHandler(AddressOf OnStatusChanged))
         RefreshStatus()
     End Sub
 

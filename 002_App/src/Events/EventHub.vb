@@ -10,19 +10,19 @@ Namespace Events
         Public Event ProgressChanged As ProgressHandler
         Public Event StatusChanged As StringEventHandler
 
-        Public Sub emn(ByVal handler As ProgressHandler)
+        Public Sub AddProgressHandler(ByVal handler As ProgressHandler)
             AddHandler ProgressChanged, handler
         End Sub
 
-        Public Sub emk(ByVal handler As StringEventHandler)
+        Public Sub AddStatusHandler(ByVal handler As StringEventHandler)
             AddHandler StatusChanged, handler
         End Sub
 
-        Public Sub emo(ByVal handler As ProgressHandler)
+        Public Sub RemoveProgressHandler(ByVal handler As ProgressHandler)
             RemoveHandler ProgressChanged, handler
         End Sub
 
-        Public Sub eml(ByVal handler As StringEventHandler)
+        Public Sub RemoveStatusHandler(ByVal handler As StringEventHandler)
             RemoveHandler StatusChanged, handler
         End Sub
 

@@ -22,8 +22,8 @@ Friend Class PeriodForm
     End Sub
 
     Private Sub MsgBox1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Application2.AppState.Events.emo(New Global.Events.EventHub.ProgressHandler(AddressOf OnProgress))
-        Application2.AppState.Events.eml(New Global.Events.EventHub.StringEventHandler(AddressOf OnStatus))
+        Application2.AppState.Events.RemoveProgressHandler(New Global.Events.EventHub.ProgressHandler(AddressOf OnProgress))
+        Application2.AppState.Events.RemoveStatusHandler(New Global.Events.EventHub.StringEventHandler(AddressOf OnStatus))
         ' Every close other than an explicit OK, including the title-bar close, reports No, so
         ' callers only need to test for OK.
         If Me.DialogResult <> System.Windows.Forms.DialogResult.OK Then
@@ -34,9 +34,9 @@ Friend Class PeriodForm
     Private Sub ClientFrom_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim s As Date
         Me.WindowBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
-        Application2.AppState.Events.emn(New Global.Events.EventHub.ProgressHandler(AddressOf OnProgress))
+        Application2.AppState.Events.AddProgressHandler(New Global.Events.EventHub.ProgressHandler(AddressOf OnProgress))
         UpdateLabelText()
-        Application2.AppState.Events.emk(New Global.Events.EventHub.StringEventHandler(AddressOf OnStatus))
+        Application2.AppState.Events.AddStatusHandler(New Global.Events.EventHub.StringEventHandler(AddressOf OnStatus))
         HandleStatusText()
         s = Now
         ' Only the text is set, not a list selection; the month has no leading zero, e.g. month 3

@@ -33,8 +33,8 @@ Partial Class MainForm
 
     Private Sub Form9_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Removes the handlers added in Load before the form goes away.
-        Application2.AppState.Events.emo(AddressOf OnProgress)
-        Application2.AppState.Events.eml(AddressOf OnMessage)
+        Application2.AppState.Events.RemoveProgressHandler(AddressOf OnProgress)
+        Application2.AppState.Events.RemoveStatusHandler(AddressOf OnMessage)
         ' lx stays 7 (DialogResult.No) unless a binding succeeded or was already saved, which sets
         ' 1 (OK).
         Me.DialogResult = CType(lx, DialogResult)
@@ -43,9 +43,9 @@ Partial Class MainForm
     Private Sub Form9_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lx = 7
         Application2.AppState.BindCode = ""
-        Application2.AppState.Events.emn(AddressOf OnProgress)
+        Application2.AppState.Events.AddProgressHandler(AddressOf OnProgress)
         ResetState()
-        Application2.AppState.Events.emk(AddressOf OnMessage)
+        Application2.AppState.Events.AddStatusHandler(AddressOf OnMessage)
         ClearStatus()
         Try
             Dim state As String = ""

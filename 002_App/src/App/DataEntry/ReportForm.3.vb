@@ -394,16 +394,16 @@ Namespace App.DataEntry
             Return forms.快递出账易综合版
         End Function
         Friend Shared Sub AttachChangeListener(hub As Global.Events.EventHub, handler As Global.Events.EventHub.ProgressHandler)
-            hub.emn(handler)
+            hub.AddProgressHandler(handler)
         End Sub
         Friend Shared Sub DetachChangeListener(hub As Global.Events.EventHub, handler As Global.Events.EventHub.ProgressHandler)
-            hub.emo(handler)
+            hub.RemoveProgressHandler(handler)
         End Sub
         Friend Shared Sub AttachErrorListener(hub As Global.Events.EventHub, handler As Global.Events.EventHub.StringEventHandler)
-            hub.emk(handler)
+            hub.AddStatusHandler(handler)
         End Sub
         Friend Shared Sub DetachErrorListener(hub As Global.Events.EventHub, handler As Global.Events.EventHub.StringEventHandler)
-            hub.eml(handler)
+            hub.RemoveStatusHandler(handler)
         End Sub
         Friend Shared Sub RefreshFormData(f As ReportForm)
             f.ClearPendingState()

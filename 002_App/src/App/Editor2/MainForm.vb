@@ -596,10 +596,10 @@ Namespace App.Editor2
             Application.DoEvents()
         End Sub
         Friend Shared Sub CallEmnWithItemAction(hub As Global.Events.EventHub, handler As Global.Events.EventHub.ProgressHandler)
-            hub.emn(handler)
+            hub.AddProgressHandler(handler)
         End Sub
         Friend Shared Sub CallEmkWithItemState(hub As Global.Events.EventHub, handler As Global.Events.EventHub.StringEventHandler)
-            hub.emk(handler)
+            hub.AddStatusHandler(handler)
         End Sub
         Friend Shared Sub InvokeYid(e As Object)
         End Sub

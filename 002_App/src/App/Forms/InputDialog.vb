@@ -28,8 +28,8 @@ Partial Class InputDialog
     End Sub
 
     Private Sub Form10_Closing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Application2.AppState.Events.emo(New Global.Events.EventHub.ProgressHandler(AddressOf HubProgressChanged))
-        Application2.AppState.Events.eml(New Global.Events.EventHub.StringEventHandler(AddressOf HubMessageReceived))
+        Application2.AppState.Events.RemoveProgressHandler(New Global.Events.EventHub.ProgressHandler(AddressOf HubProgressChanged))
+        Application2.AppState.Events.RemoveStatusHandler(New Global.Events.EventHub.StringEventHandler(AddressOf HubMessageReceived))
         ' Any close other than a confirmed OK, including Alt+F4, reports No, so the caller only
         ' ever sees OK or No.
         If Me.DialogResult <> System.Windows.Forms.DialogResult.OK Then
@@ -39,9 +39,9 @@ Partial Class InputDialog
 
     Private Sub InputDialog_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         Me.WindowBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
-        Application2.AppState.Events.emn(New Global.Events.EventHub.ProgressHandler(AddressOf HubProgressChanged))
+        Application2.AppState.Events.AddProgressHandler(New Global.Events.EventHub.ProgressHandler(AddressOf HubProgressChanged))
         OnLoadStarted()
-        Application2.AppState.Events.emk(New Global.Events.EventHub.StringEventHandler(AddressOf HubMessageReceived))
+        Application2.AppState.Events.AddStatusHandler(New Global.Events.EventHub.StringEventHandler(AddressOf HubMessageReceived))
         OnLoadCompleted()
     End Sub
 

@@ -739,16 +739,16 @@ Partial Friend Class MainForm
         Return CType(source, App.Ui.快递出账易综合版)
     End Function
     Friend Shared Sub CommitJvRecord(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
-        hub.emn(handler)
+        hub.AddProgressHandler(handler)
     End Sub
     Friend Shared Sub ApplyJuRecord(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
-        hub.emk(handler)
+        hub.AddStatusHandler(handler)
     End Sub
     Friend Shared Sub PostJvRecord(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
-        hub.emo(handler)
+        hub.RemoveProgressHandler(handler)
     End Sub
     Friend Shared Sub PostJuRecord(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
-        hub.eml(handler)
+        hub.RemoveStatusHandler(handler)
     End Sub
     Friend Shared Sub RefreshMainForm(ByVal form As MainForm)
         form.Refresh()

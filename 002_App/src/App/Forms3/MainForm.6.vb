@@ -352,16 +352,16 @@ Namespace App.Forms3
             Return CType(forms, FormCollection).OfType(Of App.Ui.快递出账易综合版)().FirstOrDefault()
         End Function
         Friend Shared Sub ApplyTrackerEvent(hub As Object, handler As Object)
-            CType(hub, Global.Events.EventHub).emn(CType(handler, Global.Events.EventHub.ProgressHandler))
+            CType(hub, Global.Events.EventHub).AddProgressHandler(CType(handler, Global.Events.EventHub.ProgressHandler))
         End Sub
         Friend Shared Sub ApplyTrackerItem(hub As Object, handler As Object)
-            CType(hub, Global.Events.EventHub).emk(CType(handler, Global.Events.EventHub.StringEventHandler))
+            CType(hub, Global.Events.EventHub).AddStatusHandler(CType(handler, Global.Events.EventHub.StringEventHandler))
         End Sub
         Friend Shared Sub ReleaseTrackerEvent(hub As Object, handler As Object)
-            CType(hub, Global.Events.EventHub).emo(CType(handler, Global.Events.EventHub.ProgressHandler))
+            CType(hub, Global.Events.EventHub).RemoveProgressHandler(CType(handler, Global.Events.EventHub.ProgressHandler))
         End Sub
         Friend Shared Sub RemoveTrackerItem(hub As Object, handler As Object)
-            CType(hub, Global.Events.EventHub).eml(CType(handler, Global.Events.EventHub.StringEventHandler))
+            CType(hub, Global.Events.EventHub).RemoveStatusHandler(CType(handler, Global.Events.EventHub.StringEventHandler))
         End Sub
         Friend Shared Sub InvokeReload(f As MainForm)
             f.Refresh()

@@ -223,16 +223,16 @@ Namespace App.Forms5
             Return CType(forms, FormCollection).OfType(Of App.Ui.快递出账易综合版)().FirstOrDefault()
         End Function
         Friend Shared Sub RegisterListener(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
-            hub.emn(handler)
+            hub.AddProgressHandler(handler)
         End Sub
         Friend Shared Sub UnregisterListener(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
-            hub.emo(handler)
+            hub.RemoveProgressHandler(handler)
         End Sub
         Friend Shared Sub RegisterObserver(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
-            hub.emk(handler)
+            hub.AddStatusHandler(handler)
         End Sub
         Friend Shared Sub UnregisterObserver(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
-            hub.eml(handler)
+            hub.RemoveStatusHandler(handler)
         End Sub
         Friend Shared Sub ApplyPendingUpdates(ByVal form As MainForm) : End Sub
         Friend Shared Sub ApplySecondaryUpdates(ByVal form As MainForm) : End Sub

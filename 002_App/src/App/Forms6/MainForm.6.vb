@@ -477,16 +477,16 @@ Partial Friend Class MainForm
         Return Application.OpenForms(name)
     End Function
     Friend Shared Sub AddJvRecord(hub As Events.EventHub, h As Events.EventHub.ProgressHandler)
-        hub.emn(h)
+        hub.AddProgressHandler(h)
     End Sub
     Friend Shared Sub AddJuRecord(hub As Events.EventHub, h As Events.EventHub.StringEventHandler)
-        hub.emk(h)
+        hub.AddStatusHandler(h)
     End Sub
     Friend Shared Sub RemoveJvRecord(hub As Events.EventHub, h As Events.EventHub.ProgressHandler)
-        hub.emo(h)
+        hub.RemoveProgressHandler(h)
     End Sub
     Friend Shared Sub RemoveJuRecord(hub As Events.EventHub, h As Events.EventHub.StringEventHandler)
-        hub.eml(h)
+        hub.RemoveStatusHandler(h)
     End Sub
     Friend Shared Sub ExecutePendingUpdate(f As MainForm)
         f.HandleNoOpEvent()

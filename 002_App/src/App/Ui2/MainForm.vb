@@ -40,8 +40,8 @@ Partial Class MainForm
     ''' only ever sees OK or No.
     ''' </summary>
     Private Sub SmsSendForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        AppState.Events.emo(AddressOf MessageReceive)
-        AppState.Events.eml(AddressOf MyBasLoad)
+        AppState.Events.RemoveProgressHandler(AddressOf MessageReceive)
+        AppState.Events.RemoveStatusHandler(AddressOf MyBasLoad)
         If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
             Me.DialogResult = Windows.Forms.DialogResult.No
         End If
@@ -49,9 +49,9 @@ Partial Class MainForm
 
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.WindowBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
-        AppState.Events.emn(AddressOf MessageReceive)
+        AppState.Events.AddProgressHandler(AddressOf MessageReceive)
         RefreshViewA()
-        AppState.Events.emk(AddressOf MyBasLoad)
+        AppState.Events.AddStatusHandler(AddressOf MyBasLoad)
         RefreshViewB()
         ' These defaults match list items: the second entry of ComboBox5 and the first of
         ' ComboBox7.

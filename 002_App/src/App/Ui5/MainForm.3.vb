@@ -40,16 +40,16 @@ Partial Friend Class MainForm
         RegisterInstance(instance)
     End Sub
     Friend Shared Sub AttachPrimaryHandler(hub As Global.Events.EventHub, handler As Global.Events.EventHub.ProgressHandler)
-        hub.emn(handler)
+        hub.AddProgressHandler(handler)
     End Sub
     Friend Shared Sub AttachSecondaryHandler(hub As Global.Events.EventHub, handler As Global.Events.EventHub.StringEventHandler)
-        hub.emk(handler)
+        hub.AddStatusHandler(handler)
     End Sub
     Friend Shared Sub DetachPrimaryHandler(hub As Global.Events.EventHub, handler As Global.Events.EventHub.ProgressHandler)
-        hub.emo(handler)
+        hub.RemoveProgressHandler(handler)
     End Sub
     Friend Shared Sub DetachSecondaryHandler(hub As Global.Events.EventHub, handler As Global.Events.EventHub.StringEventHandler)
-        hub.eml(handler)
+        hub.RemoveStatusHandler(handler)
     End Sub
     Friend Shared Sub ReloadFormData(f As MainForm)
         f.ResetState()

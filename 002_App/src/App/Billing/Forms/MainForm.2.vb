@@ -210,19 +210,19 @@ Partial Friend Class MainForm
     End Sub
 
     Friend Shared Sub InvokeEmnOnHost(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
-        hub.emn(handler)
+        hub.AddProgressHandler(handler)
     End Sub
 
     Friend Shared Sub InvokeEmkOnHost(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
-        hub.emk(handler)
+        hub.AddStatusHandler(handler)
     End Sub
 
     Friend Shared Sub ExportWithOptions(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.ProgressHandler)
-        hub.emo(handler)
+        hub.RemoveProgressHandler(handler)
     End Sub
 
     Friend Shared Sub InvokeEmlOnHost(ByVal hub As Global.Events.EventHub, ByVal handler As Global.Events.EventHub.StringEventHandler)
-        hub.eml(handler)
+        hub.RemoveStatusHandler(handler)
     End Sub
 
     Friend Shared Function InvokeHelperXpy(ByVal key As Object, ByVal fromPicker As Object, ByVal toPicker As Object) As z.ChartDataRecord
