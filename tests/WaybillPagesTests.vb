@@ -94,8 +94,8 @@ Public Class WaybillPagesTests
         Dim saved = Application2.AppState.Scripts
         Application2.AppState.Scripts = {New Application2.AppState.Script With {.Name = "extra", .Content = "2*3+1"}}
         Try
-            Assert.Equal(7.0, cc.InterestCalculator.nwj("extra", 1.5, "", ""))
-            Assert.Equal(0.0, cc.InterestCalculator.nwj("none", 1.5, "", ""))
+            Assert.Equal(7.0, cc.InterestCalculator.EvaluateScript("extra", 1.5, "", ""))
+            Assert.Equal(0.0, cc.InterestCalculator.EvaluateScript("none", 1.5, "", ""))
         Finally
             Application2.AppState.Scripts = saved
         End Try

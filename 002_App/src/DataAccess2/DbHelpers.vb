@@ -61,7 +61,7 @@ Namespace DataAccess2
                             End If
                         End If
                     End If
-                    amount = total + cc.InterestCalculator.nwj(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
+                    amount = total + cc.InterestCalculator.EvaluateScript(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
                 Else
                     fee = 0
                     fee = ComputeFee(e, Parameters)
@@ -75,7 +75,7 @@ Namespace DataAccess2
                             End If
                         End If
                     End If
-                    amount = fee + cc.InterestCalculator.nwj(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
+                    amount = fee + cc.InterestCalculator.EvaluateScript(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
                 End If
             Else
                 amount = 0
@@ -99,11 +99,11 @@ Namespace DataAccess2
                 If prm.Address <> "" Then
                     total = 0
                     total = ComputeTotal(e, Parameters)
-                    balance = total + cc.InterestCalculator.nwj(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
+                    balance = total + cc.InterestCalculator.EvaluateScript(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
                 Else
                     fee = 0
                     fee = ComputeFee(e, Parameters)
-                    balance = fee + cc.InterestCalculator.nwj(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
+                    balance = fee + cc.InterestCalculator.EvaluateScript(prm.Price, info.ScoreOne, info.Footer, info.Tooltip)
                 End If
             Else
                 balance = 0
