@@ -59,7 +59,7 @@ Friend Class EntryForm
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.WindowBorderStyle = FormBorderStyle.FixedSingle
         AddHandler Application2.AppState.Events.ProgressChanged, AddressOf ON_Label_Handle_HDK
-        oth()
+        ApplyLanguage()
         AddHandler Application2.AppState.Events.StatusChanged, AddressOf ON_Label_Handle
         ClearState()
         Me.BackgroundWorker1.WorkerReportsProgress = True
@@ -74,10 +74,10 @@ Friend Class EntryForm
     End Sub
 
     Private Sub ON_Label_Handle_HDK(e As Integer)
-        oth()
+        ApplyLanguage()
     End Sub
 
-    Private Sub oth()
+    Private Sub ApplyLanguage()
 
     End Sub
 
