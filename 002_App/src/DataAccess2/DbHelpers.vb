@@ -26,24 +26,24 @@ Namespace DataAccess2
             Dim totalFraction As Double
             Dim fee As Double
             Dim feeFraction As Double
-            If DirectCast(Record, dk.DataRecord).usz <> info.Suffix Then
+            If DirectCast(Record, dk.DataRecord).Name <> info.Suffix Then
                 Record = ReadRecord(info.Suffix)
             End If
             Dim rec As dk.DataRecord = DirectCast(Record, dk.DataRecord)
-            If rec.utj > 0 And rec.utj <= 1 Then
+            If rec.ScoreRounding > 0 And rec.ScoreRounding <= 1 Then
                 fraction = Math.Round(info.ScoreOne - Fix(info.ScoreOne), 2)
                 If fraction > 0 Then
-                    If fraction < rec.utj Then
-                        info.ScoreOne = info.ScoreOne + (rec.utj - fraction)
-                    ElseIf fraction > rec.utj Then
+                    If fraction < rec.ScoreRounding Then
+                        info.ScoreOne = info.ScoreOne + (rec.ScoreRounding - fraction)
+                    ElseIf fraction > rec.ScoreRounding Then
                         info.ScoreOne = info.ScoreOne + (1 - fraction)
                     End If
                 End If
             End If
-            If DirectCast(Parameters, cd.ExportItem).Code <> rec.uti Or DirectCast(Parameters, cd.ExportItem).Name <> info.Footer Or DirectCast(Parameters, cd.ExportItem).Spec <> info.Tooltip Then
-                Parameters = ReadParameters(rec.uti, info.Footer, info.Tooltip)
+            If DirectCast(Parameters, cd.ExportItem).Code <> rec.SchemeCode Or DirectCast(Parameters, cd.ExportItem).Name <> info.Footer Or DirectCast(Parameters, cd.ExportItem).Spec <> info.Tooltip Then
+                Parameters = ReadParameters(rec.SchemeCode, info.Footer, info.Tooltip)
                 If DirectCast(Parameters, cd.ExportItem).Code = "" Then
-                    Parameters = ReadParameters(rec.uti, info.Header, info.Tooltip)
+                    Parameters = ReadParameters(rec.SchemeCode, info.Header, info.Tooltip)
                 End If
             End If
             Dim prm As cd.ExportItem = DirectCast(Parameters, cd.ExportItem)
@@ -51,12 +51,12 @@ Namespace DataAccess2
                 If prm.Address <> "" Then
                     total = 0
                     total = ComputeTotal(e, Parameters)
-                    If rec.utk > 0 And rec.utk <= 1 Then
+                    If rec.ChargeRounding > 0 And rec.ChargeRounding <= 1 Then
                         totalFraction = Math.Round(total - Fix(total), 2)
                         If totalFraction > 0 Then
-                            If totalFraction < rec.utk Then
-                                total += rec.utk - totalFraction
-                            ElseIf totalFraction > rec.utk Then
+                            If totalFraction < rec.ChargeRounding Then
+                                total += rec.ChargeRounding - totalFraction
+                            ElseIf totalFraction > rec.ChargeRounding Then
                                 total += 1 - totalFraction
                             End If
                         End If
@@ -65,12 +65,12 @@ Namespace DataAccess2
                 Else
                     fee = 0
                     fee = ComputeFee(e, Parameters)
-                    If rec.utk > 0 And rec.utk <= 1 Then
+                    If rec.ChargeRounding > 0 And rec.ChargeRounding <= 1 Then
                         feeFraction = Math.Round(fee - Fix(fee), 2)
                         If feeFraction > 0 Then
-                            If feeFraction < rec.utk Then
-                                fee += rec.utk - feeFraction
-                            ElseIf feeFraction > rec.utk Then
+                            If feeFraction < rec.ChargeRounding Then
+                                fee += rec.ChargeRounding - feeFraction
+                            ElseIf feeFraction > rec.ChargeRounding Then
                                 fee += 1 - feeFraction
                             End If
                         End If
@@ -363,8 +363,8 @@ Namespace DataAccess2
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Try
             If reader.Read() Then
-                rec.usy = CLng(reader.GetValue(0))
-                rec.usz = CStr(reader.GetValue(1))
+                rec.Id = CLng(reader.GetValue(0))
+                rec.Name = CStr(reader.GetValue(1))
                 rec.uta = CStr(reader.GetValue(2))
                 rec.utb = CStr(reader.GetValue(3))
                 rec.utc = CStr(reader.GetValue(4))
@@ -373,9 +373,9 @@ Namespace DataAccess2
                 rec.utf = CStr(reader.GetValue(7))
                 rec.utg = CStr(reader.GetValue(8))
                 rec.uth = CStr(reader.GetValue(9))
-                rec.uti = CStr(reader.GetValue(10))
-                rec.utj = CDbl(reader.GetValue(11))
-                rec.utk = CDbl(reader.GetValue(12))
+                rec.SchemeCode = CStr(reader.GetValue(10))
+                rec.ScoreRounding = CDbl(reader.GetValue(11))
+                rec.ChargeRounding = CDbl(reader.GetValue(12))
                 reader.Close()
                 Return rec
             Else

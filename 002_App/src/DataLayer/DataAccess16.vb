@@ -227,8 +227,8 @@ Namespace DataLayer
             If reader.Read Then
                 ' Columns are read by position from 0 to 12, so the select text must list them in
                 ' exactly this order. CLng, CStr and CDbl throw on a NULL column.
-                kudparam.usy = CLng(reader.GetValue(0))
-                kudparam.usz = CStr(reader.GetValue(1))
+                kudparam.Id = CLng(reader.GetValue(0))
+                kudparam.Name = CStr(reader.GetValue(1))
                 kudparam.uta = CStr(reader.GetValue(2))
                 kudparam.utb = CStr(reader.GetValue(3))
                 kudparam.utc = CStr(reader.GetValue(4))
@@ -237,9 +237,9 @@ Namespace DataLayer
                 kudparam.utf = CStr(reader.GetValue(7))
                 kudparam.utg = CStr(reader.GetValue(8))
                 kudparam.uth = CStr(reader.GetValue(9))
-                kudparam.uti = CStr(reader.GetValue(10))
-                kudparam.utj = CDbl(reader.GetValue(11))
-                kudparam.utk = CDbl(reader.GetValue(12))
+                kudparam.SchemeCode = CStr(reader.GetValue(10))
+                kudparam.ScoreRounding = CDbl(reader.GetValue(11))
+                kudparam.ChargeRounding = CDbl(reader.GetValue(12))
                 reader.Close()
                 Return kudparam
             Else
@@ -280,8 +280,8 @@ Namespace DataLayer
                 ' AddRange still reaches the command.
                 comm.Parameters.AddRange(pars)
             End If
-            ' usy is not sent. Index 0 starts at usz, and only utj and utk go out as Decimal.
-            pars(0).Value = CType(mypar, dk.DataRecord).usz
+            ' Id is not sent. Index 0 starts at Name, and only ScoreRounding and ChargeRounding go out as Decimal.
+            pars(0).Value = CType(mypar, dk.DataRecord).Name
             pars(1).Value = CType(mypar, dk.DataRecord).uta
             pars(2).Value = CType(mypar, dk.DataRecord).utb
             pars(3).Value = CType(mypar, dk.DataRecord).utc
@@ -290,9 +290,9 @@ Namespace DataLayer
             pars(6).Value = CType(mypar, dk.DataRecord).utf
             pars(7).Value = CType(mypar, dk.DataRecord).utg
             pars(8).Value = CType(mypar, dk.DataRecord).uth
-            pars(9).Value = CType(mypar, dk.DataRecord).uti
-            pars(10).Value = CType(mypar, dk.DataRecord).utj
-            pars(11).Value = CType(mypar, dk.DataRecord).utk
+            pars(9).Value = CType(mypar, dk.DataRecord).SchemeCode
+            pars(10).Value = CType(mypar, dk.DataRecord).ScoreRounding
+            pars(11).Value = CType(mypar, dk.DataRecord).ChargeRounding
             ' Returns True only when at least one row was affected.
             Return comm.ExecuteNonQuery > 0
         End Function
@@ -302,8 +302,8 @@ Namespace DataLayer
             Dim conn As MySqlConnection
             Dim sql As String, pars() As MySqlParameter
 
-            ' usz goes into the SQL text in escaped form and is also bound as parameter 0.
-            sql = GetResourceString(53552) & EscapeValue(CType(mypar, dk.DataRecord).usz) & GetResourceString(4328)
+            ' Name goes into the SQL text in escaped form and is also bound as parameter 0.
+            sql = GetResourceString(53552) & EscapeValue(CType(mypar, dk.DataRecord).Name) & GetResourceString(4328)
             pars = New MySqlParameter() {
                 New MySqlParameter(GetResourceString(19518), MySqlDbType.VarChar),
                 New MySqlParameter(GetResourceString(53440), MySqlDbType.VarChar),
@@ -323,7 +323,7 @@ Namespace DataLayer
             If pars IsNot Nothing Then
                 comm.Parameters.AddRange(pars)
             End If
-            pars(0).Value = CType(mypar, dk.DataRecord).usz
+            pars(0).Value = CType(mypar, dk.DataRecord).Name
             pars(1).Value = CType(mypar, dk.DataRecord).uta
             pars(2).Value = CType(mypar, dk.DataRecord).utb
             pars(3).Value = CType(mypar, dk.DataRecord).utc
@@ -332,9 +332,9 @@ Namespace DataLayer
             pars(6).Value = CType(mypar, dk.DataRecord).utf
             pars(7).Value = CType(mypar, dk.DataRecord).utg
             pars(8).Value = CType(mypar, dk.DataRecord).uth
-            pars(9).Value = CType(mypar, dk.DataRecord).uti
-            pars(10).Value = CType(mypar, dk.DataRecord).utj
-            pars(11).Value = CType(mypar, dk.DataRecord).utk
+            pars(9).Value = CType(mypar, dk.DataRecord).SchemeCode
+            pars(10).Value = CType(mypar, dk.DataRecord).ScoreRounding
+            pars(11).Value = CType(mypar, dk.DataRecord).ChargeRounding
             Return comm.ExecuteNonQuery > 0
         End Function
 

@@ -1,7 +1,7 @@
 Namespace dk
 Class DataRecord
-    Public usy As Long
-    Public usz As String
+    Public Id As Long
+    Public Name As String
     Public uta As String
     Public utb As String
     Public utc As String
@@ -10,8 +10,8 @@ Class DataRecord
     Public utf As String
     Public utg As String
     Public uth As String
-    Public uti As String
-    Public utj As Double
-    Public utk As Double
+    Public SchemeCode As String
+    Public ScoreRounding As Double
+    Public ChargeRounding As Double
 End Class
 End Namespace

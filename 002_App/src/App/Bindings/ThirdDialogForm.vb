@@ -111,9 +111,9 @@ Namespace App.Bindings
         Private Sub LoadDetails(ByVal sender As Object, ByVal e As EventArgs)
             Dim details As DataRecord = New DataRecord()
             details = ResolveValue(GetComboText(GetComboBox2(Me)))
-            ' An empty usz means no match, and TextBox7 and TextBox8 then keep their previous
+            ' An empty Name means no match, and TextBox7 and TextBox8 then keep their previous
             ' contents.
-            If CompareStrings(details.usz, "", False) <> 0 Then
+            If CompareStrings(details.Name, "", False) <> 0 Then
                 SetTextBoxText(GetTextBox7(Me), details.utb)
                 SetTextBoxText(GetTextBox8(Me), details.utc)
             End If
