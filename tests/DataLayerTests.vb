@@ -39,8 +39,8 @@ Public Class DataLayerTests
             TestDatabase.Execute(connection, "DROP TABLE IF EXISTS 提货预录")
             TestDatabase.Execute(connection, "CREATE TABLE 提货预录 (读单编号 VARCHAR(20))")
             TestDatabase.Execute(connection, "INSERT INTO 提货预录 VALUES ('A1')")
-            Assert.True(DataAccess15.MySqlDataHelper.ExistsInDatabase("A1"))
-            Assert.False(DataAccess15.MySqlDataHelper.ExistsInDatabase("A1"))
+            Assert.True(DataAccess15.MySqlDataHelper.DeletePreEntry("A1"))
+            Assert.False(DataAccess15.MySqlDataHelper.DeletePreEntry("A1"))
 
             TestDatabase.Execute(connection, "DROP TABLE IF EXISTS 用户参数")
             TestDatabase.Execute(connection, "CREATE TABLE 用户参数 (客户快递 VARCHAR(20), 客户工号 DATETIME, 读单编号 VARCHAR(20))")

@@ -80,7 +80,7 @@ Namespace DataAccess15
             Return result
         End Function
 
-        Public Shared Function ExistsInDatabase(orderNumber As Object) As Boolean
+        Public Shared Function DeletePreEntry(orderNumber As Object) As Boolean
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim sql As String = "DELETE FROM 提货预录 WHERE 读单编号=?"
             Dim dc As New MySqlCommand(sql, conn)
