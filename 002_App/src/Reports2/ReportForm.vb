@@ -101,27 +101,29 @@ Partial Class ReportForm
     End Function
 
     Private Sub DrawReport()
-        Using font As New Font(ResourceLookup.GetString(5214), 10.0F), brush As Brush = New SolidBrush(Color.Black)
-            For i As Integer = 1 To 32
-                panelGraphics.DrawImage(ScaleRecordImage(iniT(i).SecondValue, GetRecordRatio(i)), iniT(i).Origin.X / 4.2F, iniT(i).Origin.Y / 4.2F, iniT(i).Dimensions.Width / 4.2F, iniT(i).Dimensions.Height / 4.2F)
-            Next
-            For i As Integer = 1 To 32
-                ' Each title is placed at the centre point of its region, in the same scaled
-                ' coordinates.
-                panelGraphics.DrawString(iniT(i).ThirdValue, font, brush, New Point(CInt((iniT(i).Origin.X + iniT(i).Dimensions.Width / 2) / 4.2F), CInt((iniT(i).Origin.Y + iniT(i).Dimensions.Height / 2) / 4.2F)))
-            Next
-            Dim line As Long = 0
-            For j As Integer = UBound(rows) To 1 Step -1
-                line += 1
-                If RadioButton1.Checked Then
-                    panelGraphics.DrawString(rows(j).Title & ResourceLookup.GetString(36398) & rows(j).Quantity.ToString(), font, brush, New Point(714, CInt(10 + line * 15)))
-                ElseIf RadioButton2.Checked Then
-                    panelGraphics.DrawString(rows(j).Title & ResourceLookup.GetString(36398) & rows(j).Average.ToString(), font, brush, New Point(714, CInt(10 + line * 15)))
-                Else
-                    panelGraphics.DrawString(rows(j).Title & ResourceLookup.GetString(36398) & rows(j).Total.ToString(), font, brush, New Point(714, CInt(10 + line * 15)))
-                End If
-            Next
-        End Using
+        Dim font As New Font(ResourceLookup.GetString(5214), 10.0F)
+        Dim brush As Brush = New SolidBrush(Color.Black)
+        For i As Integer = 1 To 32
+            panelGraphics.DrawImage(ScaleRecordImage(iniT(i).SecondValue, GetRecordRatio(i)), iniT(i).Origin.X / 4.2F, iniT(i).Origin.Y / 4.2F, iniT(i).Dimensions.Width / 4.2F, iniT(i).Dimensions.Height / 4.2F)
+        Next
+        For i As Integer = 1 To 32
+            ' Each title is placed at the centre point of its region, in the same scaled
+            ' coordinates.
+            panelGraphics.DrawString(iniT(i).ThirdValue, font, brush, New Point(CInt((iniT(i).Origin.X + iniT(i).Dimensions.Width / 2) / 4.2F), CInt((iniT(i).Origin.Y + iniT(i).Dimensions.Height / 2) / 4.2F)))
+        Next
+        Dim line As Long = 0
+        For j As Integer = UBound(rows) To 1 Step -1
+            line += 1
+            If RadioButton1.Checked Then
+                panelGraphics.DrawString(rows(j).Title & ResourceLookup.GetString(36398) & rows(j).Quantity.ToString(), font, brush, New Point(714, CInt(10 + line * 15)))
+            ElseIf RadioButton2.Checked Then
+                panelGraphics.DrawString(rows(j).Title & ResourceLookup.GetString(36398) & rows(j).Average.ToString(), font, brush, New Point(714, CInt(10 + line * 15)))
+            Else
+                panelGraphics.DrawString(rows(j).Title & ResourceLookup.GetString(36398) & rows(j).Total.ToString(), font, brush, New Point(714, CInt(10 + line * 15)))
+            End If
+        Next
+        font.Dispose()
+        brush.Dispose()
     End Sub
 
     ''' <summary>
