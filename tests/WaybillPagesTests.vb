@@ -77,7 +77,7 @@ Public Class WaybillPagesTests
 
     <Fact>
     Public Sub EntryPageRefusesAnEmptyNumberAndFiltersTheFee()
-        Using page As New App.Bindings.ThirdDialogForm()
+        Using connection = TestDatabase.Open(), page As New App.Bindings.ThirdDialogForm()
             page.Show()
             Assert.Equal(ResourceLookup.GetString(25628), MessageOf(Sub() Run(page, "ConfirmAndProcess", page, EventArgs.Empty)))
             Assert.Throws(Of InvalidCastException)(Sub() Run(page, "SaveRecord", page, EventArgs.Empty))
@@ -86,6 +86,9 @@ Public Class WaybillPagesTests
             Run(page, "ValidateKeyPress", page.TextBox3, digit)
             Assert.True(letter.Handled)
             Assert.False(digit.Handled)
+            ' A typed name with an apostrophe reaches the server as text, escaped, and ends at the hidden SQL.
+            page.ComboBox2.Text = "O'Neil"
+            Assert.Contains("near '\'Neil", Assert.Throws(Of MySql.Data.MySqlClient.MySqlException)(Sub() Run(page, "LoadDetails", page.ComboBox2, EventArgs.Empty)).Message)
         End Using
     End Sub
 

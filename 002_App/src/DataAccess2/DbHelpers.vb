@@ -358,7 +358,7 @@ Namespace DataAccess2
         Public Shared Function ReadRecord(ByVal suffix As Object) As dk.DataRecord
             Dim rec As New dk.DataRecord()
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(20468) & CStr(suffix) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(20468) & MySqlHelper.EscapeString(Convert.ToString(suffix)) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Try
@@ -393,7 +393,7 @@ Namespace DataAccess2
             End If
             Dim item As New cd.ExportItem()
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(20660) & CStr(code) & GetLocalizedText(20810) & CStr(footer) & GetLocalizedText(20834) & CStr(tooltip) & GetLocalizedText(20860)
+            Dim sql As String = GetLocalizedText(20660) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(20810) & MySqlHelper.EscapeString(Convert.ToString(footer)) & GetLocalizedText(20834) & MySqlHelper.EscapeString(Convert.ToString(tooltip)) & GetLocalizedText(20860)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Try
@@ -422,7 +422,7 @@ Namespace DataAccess2
         Public Shared Function LoadRateInfo(ByVal code As Object, ByVal area As Object) As Calibration.Calibrator
             Dim rateRow As New Calibration.Calibrator()
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(20916) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(20916) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(20810) & MySqlHelper.EscapeString(Convert.ToString(area)) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Try
@@ -447,7 +447,7 @@ Namespace DataAccess2
         Public Shared Function LoadTermInfo(ByVal code As Object, ByVal area As Object) As App.Defaults.DefaultValues
             Dim termRow As New App.Defaults.DefaultValues()
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(21032) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(21032) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(20810) & MySqlHelper.EscapeString(Convert.ToString(area)) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Try
@@ -470,7 +470,7 @@ Namespace DataAccess2
         Public Shared Function LoadScheduleInfo(ByVal code As Object, ByVal area As Object) As Controls.InitState
             Dim scheduleRow As New Controls.InitState()
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(21128) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(21128) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(20810) & MySqlHelper.EscapeString(Convert.ToString(area)) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Try
@@ -498,7 +498,7 @@ Namespace DataAccess2
         Public Shared Function LoadDetailInfo(ByVal code As Object, ByVal area As Object, ByVal weight As Double) As cq.DetailInfo
             Dim detailRow As New cq.DetailInfo()
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(21278) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21430) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21456) & CStr(code) & GetLocalizedText(20810) & CStr(area) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(21278) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21430) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21456) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(20810) & MySqlHelper.EscapeString(Convert.ToString(area)) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Try
@@ -527,7 +527,7 @@ Namespace DataAccess2
         Public Shared Function LoadItemInfo(ByVal code As Object, ByVal weight As Double) As App.State.SessionState
             Dim item As New App.State.SessionState()
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(21484) & CStr(code) & GetLocalizedText(21608) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21430) & weight.ToString(Globalization.CultureInfo.InvariantCulture)
+            Dim sql As String = GetLocalizedText(21484) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(21608) & weight.ToString(Globalization.CultureInfo.InvariantCulture) & GetLocalizedText(21430) & weight.ToString(Globalization.CultureInfo.InvariantCulture)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Try
@@ -551,7 +551,7 @@ Namespace DataAccess2
 
         Public Shared Function LoadItems(ByVal code As Object, ByVal weight As Double, ByRef items() As App.State.SessionState) As Boolean
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(21484) & CStr(code) & GetLocalizedText(21608) & weight.ToString(Globalization.CultureInfo.InvariantCulture)
+            Dim sql As String = GetLocalizedText(21484) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(21608) & weight.ToString(Globalization.CultureInfo.InvariantCulture)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Dim index As Long = -1
@@ -581,7 +581,7 @@ Namespace DataAccess2
 
         Public Shared Function FillKeyArray(ByRef keys() As String, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(16340) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
+            Dim sql As String = GetLocalizedText(16340) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(code))
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Dim index As Long = -1
@@ -605,7 +605,7 @@ Namespace DataAccess2
 
         Public Shared Function FillParameterArray(ByVal category As Object, ByRef values() As String, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(16472) & CStr(category) & GetLocalizedText(16574) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
+            Dim sql As String = GetLocalizedText(16472) & MySqlHelper.EscapeString(Convert.ToString(category)) & GetLocalizedText(16574) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(code))
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Dim index As Long = -1
@@ -629,7 +629,7 @@ Namespace DataAccess2
 
         Public Shared Function FillNameArray(ByRef names() As String, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(21634) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
+            Dim sql As String = GetLocalizedText(21634) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(code))
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             Dim index As Long = -1
@@ -653,42 +653,42 @@ Namespace DataAccess2
 
         Public Shared Function LoadTable(ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(16620) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
+            Dim sql As String = GetLocalizedText(16620) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(code))
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
 
         Public Shared Function LoadTableById(ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(21740) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
+            Dim sql As String = GetLocalizedText(21740) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(code))
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
 
         Public Shared Function LoadReportTable(ByVal category As Object, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(16944) & CStr(category) & GetLocalizedText(17252) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
+            Dim sql As String = GetLocalizedText(16944) & MySqlHelper.EscapeString(Convert.ToString(category)) & GetLocalizedText(17252) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(code))
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
 
         Public Shared Function LoadSummaryTable(ByVal category As Object, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(17296) & CStr(category) & GetLocalizedText(16574) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
+            Dim sql As String = GetLocalizedText(17296) & MySqlHelper.EscapeString(Convert.ToString(category)) & GetLocalizedText(16574) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(code))
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
 
         Public Shared Function LoadDetailTable(ByVal category As Object, ByVal code As Object, ByVal startPicker As Object, ByVal endPicker As Object) As DataTable
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(16944) & CStr(category) & GetLocalizedText(22064) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(code)
+            Dim sql As String = GetLocalizedText(16944) & MySqlHelper.EscapeString(Convert.ToString(category)) & GetLocalizedText(22064) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(code))
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
 
         Public Shared Function LoadTableByName(ByVal code As Object) As DataTable
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(22108) & CStr(code) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(22108) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(4328)
             Dim tableName As String = GetLocalizedText(14102)
             Return FetchDataTable(sql, tableName, conn)
         End Function
@@ -715,7 +715,7 @@ Namespace DataAccess2
             Dim result As New z.ChartDataRecord()
             Try
                 Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-                Dim sql As String = GetLocalizedText(17970) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
+                Dim sql As String = GetLocalizedText(17970) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(category)) & GetLocalizedText(22412) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(4328)
                 Dim cmd As New MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader()
                 If reader.Read() Then
@@ -740,7 +740,7 @@ Namespace DataAccess2
             Dim result As New z.ChartDataRecord()
             Try
                 Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-                Dim sql As String = GetLocalizedText(22438) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
+                Dim sql As String = GetLocalizedText(22438) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(category)) & GetLocalizedText(22412) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(4328)
                 Dim cmd As New MySqlCommand(sql, conn)
                 reader = cmd.ExecuteReader()
                 If reader.Read() Then
@@ -763,7 +763,7 @@ Namespace DataAccess2
 
 #Region "数据写入"
         Public Shared Function InsertRecord(ByVal code As Object, ByVal value As Object, ByVal category As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
-            Dim sql As String = GetLocalizedText(22580) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(22580) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(category)) & GetLocalizedText(22412) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(4328)
             Dim sqlParams As MySqlParameter() = {New MySqlParameter(GetLocalizedText(19518), MySqlDbType.VarChar)}
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
@@ -779,7 +779,7 @@ Namespace DataAccess2
         End Function
 
         Public Shared Function UpdateRecord(ByVal code As Object, ByVal value As Object, ByVal category As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
-            Dim sql As String = GetLocalizedText(22684) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(22684) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(category)) & GetLocalizedText(22412) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(4328)
             Dim sqlParams As MySqlParameter() = {New MySqlParameter(GetLocalizedText(19518), MySqlDbType.VarChar)}
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
@@ -795,7 +795,7 @@ Namespace DataAccess2
         End Function
 
         Public Shared Function DeleteRecord(ByVal code As Object, ByVal category As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
-            Dim sql As String = GetLocalizedText(22788) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(22788) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(category)) & GetLocalizedText(22412) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(4328)
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
             If cmd.ExecuteNonQuery() > 0 Then
@@ -806,7 +806,7 @@ Namespace DataAccess2
         End Function
 
         Public Shared Function InsertItem(ByVal code As Object, ByVal category As Object, ByVal startPicker As Object, ByVal endPicker As Object) As Boolean
-            Dim sql As String = GetLocalizedText(22894) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & CStr(category) & GetLocalizedText(22412) & CStr(code) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(22894) & Format(DirectCast(startPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16446) & Format(DirectCast(endPicker, DateTimePicker).Value, GetLocalizedText(16046)) & GetLocalizedText(16464) & MySqlHelper.EscapeString(Convert.ToString(category)) & GetLocalizedText(22412) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(4328)
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
             If cmd.ExecuteNonQuery() > 0 Then
@@ -817,7 +817,7 @@ Namespace DataAccess2
         End Function
 
         Public Shared Function RowExists(ByVal code As Object) As Boolean
-            Dim sql As String = GetLocalizedText(23000) & CStr(code) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(23000) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(4328)
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
             Dim cmd As New MySqlCommand(sql, conn)
             If cmd.ExecuteNonQuery() > 0 Then
@@ -829,7 +829,7 @@ Namespace DataAccess2
 
         Public Shared Function HasRecord(ByVal code As Object) As Boolean
             Dim conn As MySqlConnection = Application2.AppState.ddt.GetFirstValue()
-            Dim sql As String = GetLocalizedText(23114) & CStr(code) & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(23114) & MySqlHelper.EscapeString(Convert.ToString(code)) & GetLocalizedText(4328)
             Dim cmd As New MySqlCommand(sql, conn)
             Dim reader As MySqlDataReader = cmd.ExecuteReader()
             If reader.Read() Then
@@ -843,7 +843,7 @@ Namespace DataAccess2
 
         Public Shared Function InsertDetailRecord(ByVal e As Object) As Boolean
             Dim info As App.Models.TimingState = DirectCast(e, App.Models.TimingState)
-            Dim sql As String = GetLocalizedText(19778) & info.Caption & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(19778) & MySqlHelper.EscapeString(Convert.ToString(info.Caption)) & GetLocalizedText(4328)
             Dim sqlParams As MySqlParameter() = {
                 New MySqlParameter(GetLocalizedText(19396), MySqlDbType.DateTime),
                 New MySqlParameter(GetLocalizedText(19410), MySqlDbType.DateTime),
@@ -910,7 +910,7 @@ Namespace DataAccess2
 
         Public Shared Function AddRecordParameter(ByVal e As Object) As Boolean
             Dim info As App.Models.TimingState = DirectCast(e, App.Models.TimingState)
-            Dim sql As String = GetLocalizedText(23236) & info.Caption & GetLocalizedText(4328)
+            Dim sql As String = GetLocalizedText(23236) & MySqlHelper.EscapeString(Convert.ToString(info.Caption)) & GetLocalizedText(4328)
             Dim sqlParams As MySqlParameter() = {
                 New MySqlParameter(GetLocalizedText(19490), MySqlDbType.Decimal),
                 New MySqlParameter(GetLocalizedText(19500), MySqlDbType.VarChar)
