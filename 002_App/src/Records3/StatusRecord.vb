@@ -93,13 +93,13 @@ Namespace Persistence
             Dim 有数据 As Boolean
             临时数据库连接 = AppState.ddt.GetFirstValue()
             串 = CStr(ResourceLookup.GetString(68108)) &
-                CStr(值1) &
+                MySqlHelper.EscapeString(Convert.ToString(值1)) &
                 CStr(ResourceLookup.GetString(68186)) &
-                CStr(值2) &
+                MySqlHelper.EscapeString(Convert.ToString(值2)) &
                 CStr(ResourceLookup.GetString(18108)) &
-                CStr(值3) &
+                MySqlHelper.EscapeString(Convert.ToString(值3)) &
                 CStr(ResourceLookup.GetString(68214)) &
-                CStr(值4) &
+                MySqlHelper.EscapeString(Convert.ToString(值4)) &
                 CStr(ResourceLookup.GetString(4328))
             读取命令 = New MySqlCommand(串, 临时数据库连接)
             读取器 = 读取命令.ExecuteReader
@@ -153,11 +153,11 @@ Namespace Persistence
             Dim 写入参数 As MySqlParameter()
             Dim 串 As String
             串 = CStr(ResourceLookup.GetString(68506)) &
-                CStr(DirectCast(出账, StatusRecord).Title) &
+                MySqlHelper.EscapeString(Convert.ToString(DirectCast(出账, StatusRecord).Title)) &
                 CStr(ResourceLookup.GetString(68186)) &
-                CStr(DirectCast(出账, StatusRecord).Description) &
+                MySqlHelper.EscapeString(Convert.ToString(DirectCast(出账, StatusRecord).Description)) &
                 CStr(ResourceLookup.GetString(68722)) &
-                CStr(DirectCast(出账, StatusRecord).Owner) &
+                MySqlHelper.EscapeString(Convert.ToString(DirectCast(出账, StatusRecord).Owner)) &
                 CStr(ResourceLookup.GetString(4328))
             写入参数 = New MySqlParameter() {
                 New MySqlParameter(CStr(ResourceLookup.GetString(67520)), MySqlDbType.DateTime),
