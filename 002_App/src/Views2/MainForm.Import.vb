@@ -263,9 +263,8 @@ Partial Friend Class MainForm
             ' prompt.
             confirmed = Not (CompareStrings(record.Caption, "", False) = 0)
             If confirmed Then
-                ' The overwrite prompt is considered only for the first row with a non-empty
-                ' caption. If that caption fails IsValidEntry, no prompt is shown and overwrite
-                ' stays False for every row.
+                ' The overwrite prompt is shown at most once, on the first row whose caption
+                ' passes IsValidEntry, and its answer holds for every later row.
                 proceed = Not asked
                 If proceed Then
                     result = IsValidEntry(record.Caption)
@@ -278,8 +277,8 @@ Partial Friend Class MainForm
                         Else
                             overwrite = False
                         End If
+                        asked = True
                     End If
-                    asked = True
                 End If
 
                 result = MatchesValue(record.Caption, record.Description)

@@ -273,16 +273,15 @@ Namespace App.Forms3
                 ' prompt.
                 Dim hasLabel As Boolean = Not (CompareTextValues(state.Label, "", False) = 0)
                 If hasLabel Then
-                    ' The overwrite prompt is asked at most once per run, on the first row with a
-                    ' non-empty label. If that row's label is not flagged, asked still becomes
-                    ' True and overwrite stays False for every later row.
+                    ' The overwrite prompt is asked at most once per run, on the first row whose
+                    ' label is flagged, and its answer holds for every later row.
                     If Not asked Then
                         If IsFlagged(state.Label) Then
                             Dim overwritePrompt As New PromptForm(CStr(GetResourceObject(48136)), CStr(GetResourceObject(16034)))
                             overwrite = ShowFormDialog(overwritePrompt) = DialogResult.OK
                             overwritePrompt.Dispose()
+                            asked = True
                         End If
-                        asked = True
                     End If
                     ' When Label equals Title, IsShortValue runs only if the user confirmed
                     ' overwrite. Otherwise IsValueEmpty runs whatever the answer was.

@@ -254,9 +254,8 @@ Namespace App.Forms4
                 ' Rows with an empty code are skipped entirely and go to neither IsValidEntry nor
                 ' IsEmptyValue.
                 If CompareStrings(info.Name, "", False) <> 0 Then
-                    ' The confirmation is asked at most once, on the first row with a non-empty
-                    ' code, and its answer applies to every later row. If that first code is not a
-                    ' placeholder, no prompt is shown and accepted stays False.
+                    ' The confirmation is asked at most once, on the first row whose code is a
+                    ' placeholder, and its answer applies to every later row.
                     If Not asked Then
                         If IsPlaceholder(info.Name) Then
                             Using confirmPrompt As New PromptForm(CStr(LookupObject(48136)), CStr(LookupObject(16034)))
@@ -266,8 +265,8 @@ Namespace App.Forms4
                                     accepted = False
                                 End If
                             End Using
+                            asked = True
                         End If
-                        asked = True
                     End If
                     ' Rows outside the range always go to IsEmptyValue, whatever the user
                     ' answered. Rows inside it reach IsValidEntry only when accepted is True.
