@@ -69,7 +69,10 @@ Public Class ChartReportsTests
         TestDatabase.Open()
         Using form As New ReportForm()
             Run(form, "LoadHelper")
+            ' An earlier run's larger figures do not stay as the maxima of this one.
+            Field(form, "maxima").SetValue(form, New Samples.SampleStats With {.High = 9, .Index = 9, .Low = 9})
             Run(form, "BackgroundWorker1_DoWork", form.BackgroundWorker1, New DoWorkEventArgs(Nothing))
+            Assert.Equal(0.0, DirectCast(Field(form, "maxima").GetValue(form), Samples.SampleStats).High)
             Assert.Equal(33, DirectCast(Field(form, "rows").GetValue(form), Array).Length)
             Assert.Equal(0.0, Run(form, "GetRecordRatio", 5L))
             Dim tile As New Drawing.Bitmap(2, 2, Drawing.Imaging.PixelFormat.Format32bppArgb)

@@ -166,6 +166,8 @@ Partial Class ReportForm
     End Sub
 
     Private Sub ReportForm_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+        ' The worker fills rows and the regions on its own thread; its completion draws them.
+        If BackgroundWorker1.IsBusy Then Return
         DrawItems()
         DrawReport()
     End Sub
@@ -184,11 +186,12 @@ Partial Class ReportForm
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        ' Totals restart on each run, and rows drop back to the placeholder so regions are not
-        ' listed twice.
+        ' Totals and maxima restart on each run, and rows drop back to the placeholder so regions
+        ' are not listed twice.
         totals.High = 0
         totals.Index = 0
         totals.Low = 0
+        maxima = New SampleStats
         ReDim rows(0)
         For i As Integer = 1 To 32
             Dim record As New SampleStats
