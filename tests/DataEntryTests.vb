@@ -35,6 +35,24 @@ Public Class DataEntryTests
             Assert.Equal("B2", form.ListView1.Items(1).Text)
             Assert.Equal("0", form.ListView1.Items(1).SubItems(4).Text)
             Assert.Equal("0", form.Label10.Text)
+            ' Closed, so the workers that the clicks start end at once and never share it with this thread.
+            connection.Close()
+            Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+            Dim handle As IntPtr = form.Handle
+            Run(form, "HandleLoadClick", form.Button2, EventArgs.Empty)
+            Run(form, "HandleLoadClick", form.Button2, EventArgs.Empty)
+            Do While form.LoadWorker.IsBusy
+                Application.DoEvents()
+            Loop
+            ' An export click that lands while the range list is being filled does not cut the fill short.
+            GetType(ReportForm).GetField("_hasPendingRows", Flags).SetValue(form, True)
+            GetType(ReportForm).GetField("_items", Flags).SetValue(form, New String() {"A1", "B2"})
+            form.BeginInvoke(New MethodInvoker(Sub() Run(form, "HandleExportClick", form.Button1, EventArgs.Empty)))
+            Run(form, "HandleWorkerCompleted", form, Nothing)
+            Assert.Equal("B2", form.ListView1.Items(form.ListView1.Items.Count - 1).Text)
+            Do While form.IndexWorker.IsBusy
+                Application.DoEvents()
+            Loop
         End Using
     End Sub
 

@@ -154,12 +154,14 @@ Partial Friend Class ReportForm
         ListView1.Items.Clear()
         If _hasPendingRows Then
             total = New Vector3
-            ' _items must be an Object() whose elements are Strings, or the casts below throw.
-            For index As Long = 0 To UBound(_items, 1)
+            ' _items must be an Object() whose elements are Strings, or the casts below throw. A
+            ' click during DoEvents may replace _items, so the loop keeps the array it started on.
+            Dim items As Object = _items
+            For index As Long = 0 To UBound(items, 1)
                 Application.DoEvents()
-                Dim item As New ListViewItem(DirectCast(DirectCast(_items, Object())(CInt(index)), String))
+                Dim item As New ListViewItem(DirectCast(DirectCast(items, Object())(CInt(index)), String))
                 Dim current As New Vector3
-                current = DirectCast(LoadDataSetFor(DirectCast(_items, Object())(CInt(index))), Vector3)
+                current = DirectCast(LoadDataSetFor(DirectCast(items, Object())(CInt(index))), Vector3)
                 item.SubItems.Add(CStr(current.X))
                 item.SubItems.Add(CStr(current.Y))
                 item.SubItems.Add(CStr(current.Z))

@@ -16,13 +16,15 @@ Namespace App.DataEntry
             If _hasPendingRows Then
                 Dim total As New Vector3()
                 ' The upper bound is inclusive, so an array with bounds 0 to 4 yields five rows.
-                For index As Long = 0 To GetArrayUpperBound(_items, 1)
+                ' A click during the pumped events may replace _items, so the loop keeps its array.
+                Dim items As Object = _items
+                For index As Long = 0 To GetArrayUpperBound(items, 1)
                     ' This pumps pending events inside the loop so the form stays responsive while
                     ' rows are added.
                     ProcessPendingEvents()
-                    Dim item As New ListViewItem(DirectCast(DirectCast(_items, Object())(CInt(index)), String))
+                    Dim item As New ListViewItem(DirectCast(DirectCast(items, Object())(CInt(index)), String))
                     Dim record As New Vector3()
-                    record = DirectCast(LoadDataSetFor(DirectCast(_items, Object())(CInt(index))), Vector3)
+                    record = DirectCast(LoadDataSetFor(DirectCast(items, Object())(CInt(index))), Vector3)
                     AddSubItemText(GetListViewItemSubItems(item), DoubleToText(record.X))
                     AddSubItemText(GetListViewItemSubItems(item), DoubleToText(record.Y))
                     AddSubItemText(GetListViewItemSubItems(item), DoubleToText(record.Z))

@@ -93,14 +93,16 @@ Partial Class ReportForm
         If _hasPendingRows Then
             Dim total As Metrics.Vector3
             total = New Metrics.Vector3()
-            For i As Long = 0 To UBound(_items, 1)
+            ' A click during DoEvents may replace _items, so the loop keeps the array it started on.
+            Dim items As Object = _items
+            For i As Long = 0 To UBound(items, 1)
                 ' The per-entry queries run on the UI thread, so DoEvents lets other handlers,
                 ' including the button clicks, run between rows.
                 Application.DoEvents()
-                Dim lvi = New ListViewItem(CStr(_items(i)))
+                Dim lvi = New ListViewItem(CStr(items(i)))
                 Dim innerTotal As Metrics.Vector3
                 innerTotal = New Metrics.Vector3()
-                innerTotal = CType(ExecuteQueryWithArgs(_items(i), _activeFilter, _sortOrder), Metrics.Vector3)
+                innerTotal = CType(ExecuteQueryWithArgs(items(i), _activeFilter, _sortOrder), Metrics.Vector3)
                 lvi.SubItems.Add(CStr(innerTotal.X))
                 lvi.SubItems.Add(CStr(innerTotal.Y))
                 lvi.SubItems.Add(CStr(innerTotal.Z))
@@ -131,7 +133,7 @@ Partial Class ReportForm
     Private Sub HandleLoadClick(sender As Object, e As EventArgs)
         GetFormOwnedValue(Me).WorkerReportsProgress = True
         GetFormOwnedValue(Me).WorkerSupportsCancellation = True
-        If Not GetFormInternalValue(Me).IsBusy Then
+        If Not GetFormInternalValue(Me).IsBusy And Not GetFormOwnedValue(Me).IsBusy Then
             _isDirty = True
             _cachedRecords = ""
             InvokeSinkValue(MyProgress1, 0L)
