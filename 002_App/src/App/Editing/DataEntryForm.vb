@@ -153,9 +153,15 @@ Partial Friend Class DataEntryForm
     End Sub
 
     Private Sub OkButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' If SaveSettings throws, the record is not handed to the application and the dialog stays
-        ' open.
-        SaveSettings()
+        ' If SaveSettings throws, its message is shown, the record is not handed to the application
+        ' and the dialog stays open.
+        Try
+            SaveSettings()
+        Catch ex As Exception
+            Dim errorMessage As New App.Dialogs.DraggableForm(ex.Message, CStr(GetResourceText2(3332)))
+            errorMessage.ShowDialog()
+            Return
+        End Try
         Application2.AppState.EditedRecord = _cachedObjectA
         ' The result is set before Close so that ConfirmClose keeps OK instead of turning it into
         ' No.
@@ -201,6 +207,10 @@ Partial Friend Class DataEntryForm
     End Sub
 
     Private Sub SaveSettings()
+        ' CDbl throws on empty or non-numeric text, so both scores are converted before any field
+        ' is written and a failed save leaves the record as it was.
+        Dim scoreOne As Double = CDbl(TextBox6.Text)
+        Dim scoreTwo As Double = CDbl(TextBox7.Text)
         ' DirectCast throws if the cached object is not a TimingState; it is never converted.
         With DirectCast(_cachedObjectA, App.Models.TimingState)
             .FirstCapturedAt = TextBox1.Value
@@ -208,10 +218,8 @@ Partial Friend Class DataEntryForm
             .Caption = TextBox3.Text
             .Subtitle = TextBox4.Text
             .Header = TextBox5.Text
-            ' CDbl throws on empty or non-numeric text. The fields above are already written by
-            ' then, so the record is left partly updated.
-            .ScoreOne = CDbl(TextBox6.Text)
-            .ScoreTwo = CDbl(TextBox7.Text)
+            .ScoreOne = scoreOne
+            .ScoreTwo = scoreTwo
             .Prefix = TextBox8.Text
             .Suffix = TextBox9.Text
             .Placeholder = TextBox10.Text
