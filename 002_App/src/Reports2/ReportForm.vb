@@ -104,7 +104,9 @@ Partial Class ReportForm
         Dim font As New Font(ResourceLookup.GetString(5214), 10.0F)
         Dim brush As Brush = New SolidBrush(Color.Black)
         For i As Integer = 1 To 32
-            panelGraphics.DrawImage(ScaleRecordImage(iniT(i).SecondValue, GetRecordRatio(i)), iniT(i).Origin.X / 4.2F, iniT(i).Origin.Y / 4.2F, iniT(i).Dimensions.Width / 4.2F, iniT(i).Dimensions.Height / 4.2F)
+            Using scaled As Bitmap = ScaleRecordImage(iniT(i).SecondValue, GetRecordRatio(i))
+                panelGraphics.DrawImage(scaled, iniT(i).Origin.X / 4.2F, iniT(i).Origin.Y / 4.2F, iniT(i).Dimensions.Width / 4.2F, iniT(i).Dimensions.Height / 4.2F)
+            End Using
         Next
         For i As Integer = 1 To 32
             ' Each title is placed at the centre point of its region, in the same scaled
