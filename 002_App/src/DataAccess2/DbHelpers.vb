@@ -88,7 +88,7 @@ Namespace DataAccess2
             Dim balance As Double
             Dim total As Double
             Dim fee As Double
-            If DirectCast(Parameters, cd.ExportItem).Code <> CStr(code) Then
+            If DirectCast(Parameters, cd.ExportItem).Code <> CStr(code) Or DirectCast(Parameters, cd.ExportItem).Name <> info.Footer Or DirectCast(Parameters, cd.ExportItem).Spec <> info.Tooltip Then
                 Parameters = ReadParameters(code, info.Footer, info.Tooltip)
                 If DirectCast(Parameters, cd.ExportItem).Code = "" Then
                     Parameters = ReadParameters(code, info.Header, info.Tooltip)
