@@ -17,7 +17,7 @@ Public Class BillRecordsTests
     End Function
 
     ''' <summary>The record's own constructor stops at the hidden date format (EditStopsAtTheHiddenDateFormat), so the dialog gets a record built without it, as a grid row gives one.</summary>
-    Private Shared Function NewRecord() As App.Models.TimingState
+    Friend Shared Function NewRecord() As App.Models.TimingState
         Dim record = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(App.Models.TimingState)), App.Models.TimingState)
         record.FirstCapturedAt = Now : record.SecondCapturedAt = Now : record.ThirdCapturedAt = Now
         Return record

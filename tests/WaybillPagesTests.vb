@@ -48,8 +48,8 @@ Public Class WaybillPagesTests
             Assert.Throws(Of InvalidCastException)(Sub() Run(list, "LoadDetails", list, EventArgs.Empty))
         End Using
         ' The editor itself, given a record as a grid row gives one: an emptied score keeps it open and the record unchanged.
-        Dim record = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(App.Models.TimingState)), App.Models.TimingState)
-        record.FirstCapturedAt = Now : record.SecondCapturedAt = Now : record.ThirdCapturedAt = Now : record.Caption = "W100"
+        Dim record = BillRecordsTests.NewRecord()
+        record.Caption = "W100"
         Using editor As New App.Editing.DataEntryForm(record)
             Run(editor, "LoadSettings", record)
             editor.TextBox3.Text = "W200"
